@@ -1,0 +1,51 @@
+Partial Class FrmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuUlohaAkt As ToolStripMenuItem
+    Friend WithEvents MenuUlohaDeakt As ToolStripMenuItem
+    Friend WithEvents MenuUlohaSpace1 As ToolStripSeparator
+    Friend WithEvents MenuUlohaLog As ToolStripMenuItem
+    Friend WithEvents MenuUlohaSpace2 As ToolStripSeparator
+    Friend WithEvents MenuUlohaCopy As ToolStripMenuItem
+    Friend WithEvents MenuUlohaNew As ToolStripMenuItem
+    Friend WithEvents MenuUlohaDel As ToolStripMenuItem
+    Friend WithEvents MenuUlohaSave As ToolStripMenuItem
+    Friend WithEvents MenuUlohaSpace4 As ToolStripSeparator
+    Friend WithEvents MenuUlohaU As ToolStripMenuItem
+    Friend WithEvents MenuUlohaUAdd As ToolStripMenuItem
+    Friend WithEvents MenuUlohaSestaveni As ToolStripMenuItem
+    Friend WithEvents MenuUlohaExpimp As ToolStripMenuItem
+    Friend WithEvents MenuUlohaExpimpExp As ToolStripMenuItem
+    Friend WithEvents MenuUlohaExpimpImp As ToolStripMenuItem
+    Friend WithEvents BtnUlohaRefresh As Button
+    Friend WithEvents MenuUlohaExpimpSpace1 As ToolStripSeparator
+    Friend WithEvents MenuUlohaExpimpUpdImp As ToolStripMenuItem
+    Friend WithEvents MenuAdminFolder As ToolStripMenuItem
+    Friend WithEvents MenuAdminFolderApp As ToolStripMenuItem
+    Friend WithEvents MenuAdminFolderUsr As ToolStripMenuItem
+    Friend WithEvents MenuAdminCfgFiles As ToolStripMenuItem
+    Friend WithEvents MenuAdminCfgFilesPrgExp As ToolStripMenuItem
+    Friend WithEvents MenuAdminCfgFilesPrgImp As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem9 As ToolStripSeparator
+    Friend WithEvents MenuAdminCfgFilesUiExp As ToolStripMenuItem
+    Friend WithEvents MenuAdminCfgFilesUiImp As ToolStripMenuItem
+    Friend WithEvents MenuUlohaExpimpUpdExp As ToolStripMenuItem
+    Friend WithEvents MenuUlohaRefresh As ToolStripMenuItem
+    Friend WithEvents MenuUlohaExpimpLog As ToolStripMenuItem
+    Friend WithEvents MenuUlohaExpimpSpace2 As ToolStripSeparator
+    Friend WithEvents PanelL1A As Panel
+    Friend WithEvents BtnUlozisteAdd As Button
+    Friend WithEvents BtnUlozisteDel As Button
+    Friend WithEvents BtnUlohaCopy As Button
+    Friend WithEvents BtnUlohaDel As Button
+    Friend WithEvents BtnUlohaLog As Button
+    Friend WithEvents MenuUlohaMail As ToolStripMenuItem
+    Friend WithEvents BtnUlohaAkt As Button
+    Friend WithEvents ImageListBtnAkt As ImageList
+    Friend WithEvents MenuAdminSettings As ToolStripMenuItem
+    Friend WithEvents MenuAdminSettingsNet As ToolStripMenuItem
+    Friend WithEvents MenuAdminFolderTmp As ToolStripMenuItem
+    Friend WithEvents SplitContainerHead As SplitContainer
+    Friend WithEvents LblResize As Label
+    Friend WithEvents LblHead As Label
+End Class
