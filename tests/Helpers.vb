@@ -1,0 +1,56 @@
+' Pomocné funkce testů: cesty k sestavení a spuštění programu tak, jak ho spouští uživatel (mono, MONO_IOMAP=all).
+Public Module Helpers
+
+    ''' <summary>kořen repozitáře (složka s VSTOOLS.slnx)</summary>
+    Public ReadOnly Property Koren As String
+        Get
+            Dim d = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+            While Not File.Exists(Path.Combine(d.FullName, "VSTOOLS.slnx"))
+                d = d.Parent
+            End While
+            Return d.FullName
+        End Get
+    End Property
+
+    ''' <summary>společná výstupní složka programů</summary>
+    Public ReadOnly Property BinDir As String
+        Get
+            Return Path.Combine(Koren, "bin")
+        End Get
+    End Property
+
+    ''' <summary>nová prázdná dočasná složka</summary>
+    Public Function NovaSlozka() As String
+        Dim d = Path.Combine(Path.GetTempPath(), "vstools-test-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(d)
+        Return d
+    End Function
+
+    ''' <summary>
+    ''' Spustí bin/&lt;program&gt;.exe pod mono s argumenty; uživatelská data (ApplicationData) jdou do slozkaUzivatele.
+    ''' Vrací návratový kód; po 120 s proces ukončí a vrací -999.
+    ''' </summary>
+    Public Function Spustit(program As String, slozkaUzivatele As String, ParamArray args() As String) As Integer
+        Dim psi As New ProcessStartInfo("mono")
+        psi.Arguments = """" & Path.Combine(BinDir, program & ".exe") & """"
+        For Each a In args
+            psi.Arguments &= " """ & a & """"
+        Next
+        psi.UseShellExecute = False
+        psi.EnvironmentVariables("MONO_IOMAP") = "all"
+        psi.EnvironmentVariables("XDG_CONFIG_HOME") = slozkaUzivatele
+        Using p = Process.Start(psi)
+            If Not p.WaitForExit(120000) Then
+                p.Kill()
+                Return -999
+            End If
+            Return p.ExitCode
+        End Using
+    End Function
+
+    ''' <summary>zapíše textový soubor (řádky CRLF) a vytvoří jeho složku</summary>
+    Public Sub Zapsat(soubor As String, ParamArray radky() As String)
+        Directory.CreateDirectory(Path.GetDirectoryName(soubor))
+        File.WriteAllText(soubor, String.Join(vbCrLf, radky) & vbCrLf, Text.Encoding.Default)
+    End Sub
+End Module
