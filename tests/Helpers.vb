@@ -1,3 +1,6 @@
+' Testy běží jeden po druhém: testy UI sdílejí výchozí instance formulářů.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ' Pomocné funkce testů: cesty k sestavení a spuštění programu tak, jak ho spouští uživatel (mono, MONO_IOMAP=all).
 Public Module Helpers
 
