@@ -628,6 +628,7 @@ lblspustitdialog:
 
             If zpracovani = "COMPARE" Then
 
+                If Directory.Exists(adresarusr) = False Then Directory.CreateDirectory(adresarusr)
                 FileOpen(1, souborcomp, OpenMode.Output)
 
                 PrintLine(1, "Výsledky porovnání úloh:")

@@ -246,7 +246,7 @@ Partial Public Class FrmMain
             sloupcek1 = DLLTOOLS.ClassArrays.raditPole2d(sloupcek1, primkl1, primkltyp1, primkltyp2, LblUkN)
             sloupceksoub1 = DLLTOOLS.ClassArrays.raditPole2d(sloupceksoub1, primkl1, primkltyp1, primkltyp2, LblUkN)
 
-            ' One slot per file-2 record. "OK" marks records reached by the matching.
+            ' One slot per file-2 record. "OK" marks records matched by a file-1 record.
             ReDim sloupcek2(UBound(sloupceksoub1, 2))
             zacatek = 0
             oddelovat1 = Split(primkl1, ";")
@@ -263,8 +263,8 @@ Partial Public Class FrmMain
                             If b < UBound(sloupceksoub1, 2) Then GoTo dalsibs
                         End If
                     Next e
-                    sloupcek2(b) = "OK"
                     If stejny = True Then
+                        sloupcek2(b) = "OK"
 
                         ' Both arrays are sorted, so the scan for the next file-1 record starts
                         ' after this match. File-2 records skipped over are never marked "OK" and
