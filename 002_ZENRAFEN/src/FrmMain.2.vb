@@ -95,7 +95,7 @@ Partial Public Class FrmMain
 
                 hodnota = zpravaInput(Me.Text, "Počet vypsaných rozdílných záznamů" & vbCrLf & "(pro všechny záznamy " & Chr(34) & "-1" & Chr(34) & ")", hodnota, False, True, "INPUT")
 
-                If Mid$(hodnota, 1, 3) = "CANCEL" Then
+                If Mid$(hodnota, 1, 6) = "CANCEL" Then
                     GoTo ukonceni
                 ElseIf Mid$(hodnota, 1, 3) = "YES" And IsNumeric(Mid$(hodnota, 4)) = False Then
                     zprava(Me.Text, "Počet vypisovaných rozdílných záznamů musí být číslo !", False, False, "CRITICAL")
@@ -302,7 +302,7 @@ lblspustitdialog:
                 ElseIf InStr(hodnota, "FILE#@RZ_DAT#", CompareMethod.Text) = 1 Then
                     souborrzdatnm = adresarvar & "\" & separator(2)
                     If InStr(souborrzdatnm, "*") = 0 Then
-                        souborrzdatnm = Replace(souborrzdatnm, ".", "*.", InStrRev(souborrzdatnm, "."), 1)
+                        souborrzdatnm = Mid(souborrzdatnm, 1, InStrRev(souborrzdatnm, ".") - 1) & Replace(souborrzdatnm, ".", "*.", InStrRev(souborrzdatnm, "."), 1)
                     End If
 
                 ElseIf InStr(hodnota, "FILE#", CompareMethod.Text) = 1 Then
