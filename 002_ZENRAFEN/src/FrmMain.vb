@@ -234,6 +234,7 @@ Partial Public Class FrmMain
                 ' dokonceno must be set before Close, or FormClosing cancels the close.
                 dokonceno = True
                 Me.Close()
+                Exit Sub
             End If
         End If
         Me.Text = prgfullname
