@@ -4,10 +4,10 @@ Partial Public Class FrmMain
     Inherits Form
 
     Public Function VypocetVyparu(ByVal mm, ByVal mesic, ByVal nadrzid, ByVal objem, ByVal stalenadrzeni)
-        Dim objem2 = 0
-        Dim plocha2 = 0
-        Dim objem1 = 0
-        Dim plocha1 = 0
+        Dim objem2 As Double = 0
+        Dim plocha2 As Double = 0
+        Dim objem1 As Double = 0
+        Dim plocha1 As Double = 0
         ' The target is dead storage plus the given amount, both turned from flow into volume for
         ' this month and step.
         Dim objemprumu = ClassMath.PrutokNaObjem(stalenadrzeni, 1000, mesic, krok) + ClassMath.PrutokNaObjem(objem, 1000, mesic, krok)
@@ -38,11 +38,11 @@ Partial Public Class FrmMain
         Return vypar
     End Function
     Public Function VypocetKotyHladiny(ByVal mesic, ByVal nadrzid, ByVal objem, ByVal stalenadrzeni)
-        Dim obj1 = 0
-        Dim kotaobj1 = 0
-        Dim obj2 = 0
-        Dim kotaobj2 = 0
-        Dim kotahl = 0
+        Dim obj1 As Double = 0
+        Dim kotaobj1 As Double = 0
+        Dim obj2 As Double = 0
+        Dim kotaobj2 As Double = 0
+        Dim kotahl As Double = 0
         Dim objemprumu = ClassMath.PrutokNaObjem(stalenadrzeni, 1000, mesic, krok) + ClassMath.PrutokNaObjem(objem, 1000, mesic, krok)
 
         For mj = 0 To UBound(nachar, 2)
@@ -81,11 +81,11 @@ Partial Public Class FrmMain
             Exit Function
         End If
 
-        Dim objem1 = 0
-        Dim kotaobjem1 = 0
-        Dim objem2 = 0
-        Dim kotaobjem2 = 0
-        Dim objemvystup = 0
+        Dim objem1 As Double = 0
+        Dim kotaobjem1 As Double = 0
+        Dim objem2 As Double = 0
+        Dim kotaobjem2 As Double = 0
+        Dim objemvystup As Double = 0
 
         For mj = 0 To UBound(nachar, 2)
             If nachar(0, mj) = nadrzid Then
@@ -119,11 +119,11 @@ Partial Public Class FrmMain
             Exit Function
         End If
 
-        Dim kota1 = -1
-        Dim objem1 = 0
-        Dim kota2 = 0
-        Dim objem2 = 0
-        Dim objemvystup = 0
+        Dim kota1 As Double = -1
+        Dim objem1 As Double = 0
+        Dim kota2 As Double = 0
+        Dim objem2 As Double = 0
+        Dim objemvystup As Double = 0
 
         ' The result stays -1 if the curve is missing or the level is above its highest point.
         objemvystup = -1
@@ -157,7 +157,7 @@ Partial Public Class FrmMain
         VypocetPrutokuZKonzumpcniKrivky = objemvystup
     End Function
     Public Function VypocetOmezeniZdrojeZOmezeniPoklesuHladin(ByVal nadrzid, ByVal objemaktualni, ByVal objemnazacatkukroku, ByVal mesic, ByVal stalenadrzeni)
-        Dim omezenizdroje = -1
+        Dim omezenizdroje As Double = -1
         Dim objemzacatkukroku = ClassMath.PrutokNaObjem(stalenadrzeni, 1000, mesic, krok)
         Dim kotahladinyzacatkukroku = VypocetKotyHladiny(mesic, nadrzid, objemnazacatkukroku, stalenadrzeni)
 
