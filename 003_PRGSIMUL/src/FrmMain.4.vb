@@ -308,6 +308,8 @@ lblspustitdialog:
         jevzdr = nacistSoubor(souborjevzdr(0), souborjevzdr(1), souborjevzdr(2), odd, -1, LblUkN)
         zdrpoz = nacistSoubor(souborzdrpoz(0), souborzdrpoz(1), souborzdrpoz(2), odd, -1, LblUkN)
 
+        radaqm = raditPole2d(radaqm, "0;1;2;3;4", "C;N;N;N;N", "A;A;A;A;A", LblUkN)
+
         'časový krok a období podle řady průtoků prvního profilu: mění-li se hodina, jde o krok H, den D, jinak M
         If radaqm(4, 0) <> radaqm(4, 1) Then
             krok = "H"
