@@ -5,19 +5,189 @@ Imports UI
 <Collection("UI")>
 Public Class UiTests
 
+    Private Shared Function Tagy(menu As ToolStripMenuItem) As String()
+        Return menu.DropDownItems.Cast(Of ToolStripItem).Select(Function(p) CStr(p.Tag)).ToArray()
+    End Function
+
+    Private Shared Function Polozky(lst As ListView) As String()
+        Return lst.Items.Cast(Of ListViewItem).Select(Function(p) p.Text).ToArray()
+    End Function
+
     <Fact>
     Public Sub Start_KonfiguraceDodanehoPrgCfgDavaMenuAPopisy()
-        Dim d = UiPripravit()
+        UiPripravit()
         Hlavni.Show()
         Try
             Assert.Equal("VS", sestaveni)
-            Assert.Equal({"SESTAVENI#VS"}, Hlavni.MenuSestaveni.DropDownItems.Cast(Of ToolStripItem).Select(Function(p) CStr(p.Tag)))
-            Assert.Equal({"HELP#prgsimul.pdf", "HELP#ZENRAFEN.pdf", "HELP#licence.pdf", Nothing}, Hlavni.MenuNap.DropDownItems.Cast(Of ToolStripItem).Select(Function(p) p.Tag))
+            Assert.Equal({"SESTAVENI#VS"}, Tagy(Hlavni.MenuSestaveni))
+            Assert.Equal({"HELP#prgsimul.pdf", "HELP#ZENRAFEN.pdf", "HELP#licence.pdf", Nothing}, Tagy(Hlavni.MenuNap))
             Assert.Equal("Nazev ulohy", Hlavni.LblUlohaT1.Text)
             Assert.Equal("Text 4", Hlavni.LblUlohaT4.Text)
-            Assert.False(Hlavni.MenuAdmin.Visible)
+            Assert.False(Hlavni.MenuAdmin.Available)
             Assert.Equal(adresardata, Hlavni.LstUloziste.SelectedItems(0).Text)
             Assert.Contains("UISTARTDLG#Y", File.ReadAllLines(souboruicfg))
+        Finally
+            UiZavrit()
+        End Try
+    End Sub
+
+    ' dvě úlohy sestavení VS; úloha jiného sestavení, složka bez info souboru a složka sdílených dat se nevypisují
+    <Fact>
+    Public Sub Ulohy_SeznamVyberInfoUlozeniAObnova()
+        UiPripravit()
+        Dim u1 = adresardata & "\U1", u2 = adresardata & "\U2"
+        UiUloha(u1, "ULOHA_ID#11", "SESTAVENI#VS", "DATUM#01.02.2026", "STAV#NOVAULOHA", "TEXT1#Prvni")
+        UiUloha(u2, "ULOHA_ID#22", "SESTAVENI#VS", "STAV#ERR", "TEXT1#Druha")
+        UiUloha(Path.Combine(adresardata, "JINA"), "SESTAVENI#XX")
+        UiUloha(Path.Combine(adresardata, fslozkashared), "SESTAVENI#VS")
+        Directory.CreateDirectory(Path.Combine(adresardata, "BEZINFO"))
+        Hlavni.Show()
+        Try
+            Assert.Equal({"U1", "U2"}, Polozky(Hlavni.LstVarianta))
+            Hlavni.LstVarianta.Items(0).Selected = True
+            Assert.Equal(u1, adresarvar)
+            Assert.Equal({"11", "VS", "01.02.2026", "Nova uloha", "NOVAULOHA", "Prvni", ""},
+                         {Hlavni.TxtUlohaID.Text, Hlavni.TxtUlohaTyp.Text, Hlavni.TxtUlohaDatum.Text, Hlavni.TxtUlohaStav.Text, Hlavni.TxtUlohaStav.Tag, Hlavni.TxtUlohaT1.Text, Hlavni.TxtUlohaT2.Text})
+            Assert.False(zmenyinfo)
+
+            ' uložení tlačítkem (se zprávou), "#" se nahradí mezerou; prázdné TEXTn zůstávají prázdné
+            Hlavni.TxtUlohaT2.Text = "Novak#Praha"
+            Dim zpravy As New List(Of String)
+            OdpovedetMsgBox("BtnYes", zpravy)
+            Hlavni.BtnUlohaSave.PerformClick()
+            Assert.Equal({"ULOHA_ID#11", "SESTAVENI#VS", "DATUM#01.02.2026", "STAV#NOVAULOHA", "TEXT1#Prvni", "TEXT2#Novak Praha", "TEXT3#", "TEXT4#", "TEXT5#", "TEXT6#"},
+                         File.ReadAllLines(Path.Combine(u1, "info.txt")))
+            Assert.Equal({"Informace o úloze byly uloženy."}, zpravy)
+            ' uložení z menu
+            Hlavni.TxtUlohaT3.Text = "menu"
+            OdpovedetMsgBox("BtnYes")
+            Hlavni.MenuUlohaSave.PerformClick()
+            Assert.Contains("TEXT3#menu", File.ReadAllLines(Path.Combine(u1, "info.txt")))
+            ' výběr jiné úlohy uloží změny předchozí bez dotazu
+            Hlavni.TxtUlohaT1.Text = "Zmena"
+            Hlavni.LstVarianta.Items(0).Selected = False
+            Hlavni.LstVarianta.Items(1).Selected = True
+            Assert.Contains("TEXT1#Zmena", File.ReadAllLines(Path.Combine(u1, "info.txt")))
+            Assert.Equal("Chyba", Hlavni.TxtUlohaStav.Text)
+
+            ' obnova seznamu najde novou úlohu a ponechá výběr
+            UiUloha(Path.Combine(adresardata, "U0"), "SESTAVENI#VS")
+            Hlavni.BtnUlohaRefresh.PerformClick()
+            Assert.Equal({"U0", "U1", "U2"}, Polozky(Hlavni.LstVarianta))
+            Assert.Equal(u2, adresarvar)
+            ' zavření uloží info a výběr
+            Hlavni.TxtUlohaT6.Text = "pri zavreni"
+        Finally
+            UiZavrit()
+        End Try
+        Assert.Contains("TEXT6#pri zavreni", File.ReadAllLines(Path.Combine(u2, "info.txt")))
+        Assert.Contains("ULOHAVYBER#U2", File.ReadAllLines(souboruiset))
+    End Sub
+
+    ' přidaná složka úloh se uloží a po startu se obnoví i s výběrem; zmizí-li, je šedá a bez úloh; výchozí složku nelze odebrat
+    <Fact>
+    Public Sub Uloziste_PridatObnovitChybejiciOdebrat()
+        UiPripravit()
+        Dim e = NovaSlozka()
+        UiUloha(Path.Combine(e, "A"), "SESTAVENI#VS")
+        Hlavni.Show()
+        Try
+            Hlavni.FolderBrowserDialog.SelectedPath = e
+            PriDialogu(Of Form)(Sub(f) f.AcceptButton.PerformClick())
+            Hlavni.BtnUlozisteAdd.PerformClick()
+            Assert.Equal({adresardata, e}, Polozky(Hlavni.LstUloziste))
+            Assert.Equal({"A"}, Polozky(Hlavni.LstVarianta))
+        Finally
+            UiZavrit()
+        End Try
+        Assert.Contains("ULOZISTE#" & e, File.ReadAllLines(souboruiset))
+        Hlavni.Show()
+        Try
+            Assert.Equal(e, Hlavni.LstUloziste.SelectedItems(0).Text)
+            Assert.Equal({"A"}, Polozky(Hlavni.LstVarianta))
+        Finally
+            UiZavrit()
+        End Try
+        Directory.Delete(e, True)
+        Hlavni.Show()
+        Try
+            Assert.Equal(Drawing.Color.Gray, Hlavni.LstUloziste.Items(1).ForeColor)
+            Assert.Empty(Polozky(Hlavni.LstVarianta))
+            Assert.Contains("neexistuje", Hlavni.LblVarianta.Text)
+            Hlavni.BtnUlozisteDel.PerformClick()
+            Assert.Equal({adresardata}, Polozky(Hlavni.LstUloziste))
+            Hlavni.BtnUlozisteDel.PerformClick()
+            Assert.Equal({adresardata}, Polozky(Hlavni.LstUloziste))
+        Finally
+            UiZavrit()
+        End Try
+        Assert.DoesNotContain("ULOZISTE#" & e, File.ReadAllLines(souboruiset))
+    End Sub
+
+    ' úvodní dialog: tři volby se zapíší do ui.cfg; vypnutý dialog se při dalším startu neotevře
+    <Fact>
+    Public Sub Uvod_TriNastaveniSeUlozi()
+        UiPripravit()
+        Hlavni.Show()
+        Try
+            Dim uvod = Application.OpenForms.OfType(Of FrmUvod).Single()
+            uvod.ChkDisable.Checked = True
+            uvod.ChkZvyraznitVSU.Checked = True
+            uvod.ChkCheckWM3.Checked = False
+            uvod.BtnOK.PerformClick()
+            Assert.False(uvod.Visible)
+            Assert.Equal(Drawing.Color.Blue, Hlavni.LstUloziste.Items(0).ForeColor)
+        Finally
+            UiZavrit()
+        End Try
+        Dim cfg = File.ReadAllLines(souboruicfg)
+        Assert.Contains("UISTARTDLG#N", cfg)
+        Assert.Contains("UICOLORVSU#Y", cfg)
+        Assert.Contains("UICHECKWM3#N", cfg)
+        Hlavni.Show()
+        Try
+            Assert.Empty(Application.OpenForms.OfType(Of FrmUvod).Where(Function(f) f.Visible))
+        Finally
+            UiZavrit()
+        End Try
+    End Sub
+
+    ' dvě sestavení: menu výpočtů/editace, tlačítka a úlohy dle sestavení, přepnutí z menu, klávesa A na úvodní obrazovce
+    <Fact>
+    Public Sub Sestaveni_PrepnutiZMenuAAdminKlavesouA()
+        UiPripravit("FILE#@INFO#info.txt", "UI#B#TEXT1#Popis B", "SESTAVENI#A#Sestaveni A", "SESTAVENI#B#Sestaveni B",
+                    "ULOHAMENU#B#MenuUlohaMail#N", "ULOHARUN#A#2#-", "ULOHARUN#A#1#Simulace#PRGSIMUL#OK##NOVAULOHA;ERR#popis#dotaz#konec#Y:Sim",
+                    "ULOHARUN#A#0#Vypocty A", "ULOHARUN#A#3#Spravce#X##Y", "ULOHARUN#B#1#Statistiky#PRGSTATG",
+                    "ULOHAEDIT#A#1#Editor#NOVAULOHA#editor.exe###otazka#hotovo")
+        UiUloha(Path.Combine(adresardata, "TA"), "SESTAVENI#A", "STAV#NOVAULOHA")
+        UiUloha(Path.Combine(adresardata, "TA2"), "SESTAVENI#A", "STAV#ERR")
+        UiUloha(Path.Combine(adresardata, "TB"), "SESTAVENI#B")
+        Hlavni.Show()
+        Try
+            Assert.Equal("Vypocty A", Hlavni.MenuSim.Text)
+            Assert.Equal({"RUN#PRGSIMUL#OK#NOVAULOHA;ERR#dotaz#konec", Nothing}, Tagy(Hlavni.MenuSim))
+            Assert.Equal("Sim", Hlavni.PanelL2B.Controls(0).Text)
+            Assert.Equal({"TA", "TA2"}, Polozky(Hlavni.LstVarianta))
+            Hlavni.LstVarianta.Items(0).Selected = True
+            Assert.Equal({"EDIT#editor.exe#NOVAULOHA#otazka#hotovo"}, Tagy(Hlavni.MenuEdit))
+            Hlavni.LstVarianta.Items(0).Selected = False
+            Hlavni.LstVarianta.Items(1).Selected = True
+            Assert.Equal({"EDIT##NOVAULOHA#otazka#hotovo"}, Tagy(Hlavni.MenuEdit))
+
+            Hlavni.MenuSestaveni.DropDownItems(1).PerformClick()
+            Assert.Equal("B", sestaveni)
+            Assert.Equal({"RUN#PRGSTATG####"}, Tagy(Hlavni.MenuSim))
+            Assert.Empty(Hlavni.PanelL2B.Controls)
+            Assert.Equal({"TB"}, Polozky(Hlavni.LstVarianta))
+            Assert.Equal("Popis B", Hlavni.LblUlohaT1.Text)
+            Assert.False(Hlavni.MenuUlohaMail.Available)
+
+            Hlavni.MenuSestaveni.DropDownItems(0).PerformClick()
+            Assert.True(Hlavni.MenuUlohaMail.Available)
+            GetType(Form).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(UI.My.MyProject.Forms.FrmSplash, {New KeyPressEventArgs("A"c)})
+            Assert.True(Hlavni.MenuAdmin.Available)
+            Assert.Equal(3, Hlavni.MenuSim.DropDownItems.Count)
+            Assert.Contains("UIADMIN#Y", File.ReadAllLines(souboruicfg))
         Finally
             UiZavrit()
         End Try
