@@ -281,6 +281,8 @@ lblspustitdialog:
 
         '*** načtení dat úlohy
         logtext = zpracProgress(startproc, 1, "načítání dat úlohy", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
+        rady.Clear()
+        objemy.Clear()
 
         prfjev = nacistSoubor(souborprfjev(0), souborprfjev(1), souborprfjev(2), odd, -1, LblUkN)
         If UBound(prfjev, 2) = -1 Then
