@@ -231,8 +231,9 @@ Partial Public Class FrmViewHtml
     End Sub
 
     Private Sub WBMenuDInfo_Click(sender As Object, e As EventArgs) Handles WBMenuDInfo.Click
-        Dim os As Object
+        Dim os As Object = WBMenuDFiltr.Text
         os = InputBox("Nastavit filtr dat (budou vybrány všechny záznamy obshující zadaný řetězec):", "Filtr", os)
+        WBMenuDFiltr.Text = os
         ' A non-empty filter turns the record info red, and an empty one turns it black.
         If os <> "" Then
             WBMenuDInfo.ForeColor = Color.Red

@@ -15,8 +15,186 @@ Partial Public Module ModulePublic
 	Public Sub napoveda(ByVal cil As Object)
 	End Sub
 
-	'Výpis datového modelu do FrmViewHtml
+	'Výpis datového modelu z prg.cfg (vmTYP: S přehled tabulek, T tabulky, C číselníky, STC vše, D data tabulky úlohy) do FrmViewHtml
 	Public Sub vypisDatovehoModelu()
+		Dim f As FrmViewHtml = FrmViewHtml
+		Dim radkycc = cfgRadky(souborprgcfg, "ULOHACOPYCOMPARE")
+		Dim html As New System.Text.StringBuilder("<html><head><meta charset=""utf-8""><style>body{font-family:Arial;font-size:10pt} table{border-collapse:collapse} td,th{border:1px solid #999;padding:2px 6px;text-align:left;vertical-align:top}")
+		If Not vmSKRYTPOZADI Then html.Append(" body{background:#EEF2F6} th{background:#C9D7E6} h2{background:#DDE6EF}")
+		html.Append("</style></head><body>")
+		f.Text = "Datový model"
+		f.WBMenuFS.Checked = vmFILTRSESTAVENI
+		f.WBMenuVT.Checked = vmVSECHNYTABULKY
+		f.WBMenuIO.Checked = vmTEXTIO
+		f.WBMenuCS.Checked = vmJENSLOUPCESESTAVENI
+		If vmTYP = "D" Then f.WBMenuD.Checked = True
+		f.SplitContainerMain.Panel1Collapsed = Not f.WBMenuD.Checked
+
+		'tabulky: systémové soubory jen se všemi tabulkami, filtr sestavení dle ULOHACOPYCOMPARE, sdílená (referenční) data dle WBMenuG
+		Dim tabulky As New List(Of String())
+		For Each r In cfgRadky(souborprgcfg, "FILE")
+			Dim cc = radkycc.Find(Function(x) x(1) = sestaveni And x(2) = r(1))
+			If Left(r(1), 1) = "@" Then
+				If vmVSECHNYTABULKY Then tabulky.Add(r)
+			ElseIf (cc IsNot Nothing Or Not vmFILTRSESTAVENI) And (f.WBMenuG.Checked Or cc Is Nothing OrElse cc(7) <> "Y") Then
+				tabulky.Add(r)
+			End If
+		Next
+
+		'přehled tabulek ve vmPOCETSLOUPCU sloupcích
+		If InStr(vmTYP, "S") > 0 Then
+			html.Append("<h2>Přehled tabulek</h2><table>")
+			For i = 0 To tabulky.Count - 1
+				If i Mod vmPOCETSLOUPCU = 0 Then html.Append("<tr>")
+				html.Append("<td>" & nazevTabulky(tabulky(i), f.WBMenuTCS.Checked) & If(f.WBMenuTF.Checked, "<br><i>" & textHtml(tabulky(i)(2)) & "</i>", "") & "</td>")
+				If i Mod vmPOCETSLOUPCU = vmPOCETSLOUPCU - 1 Or i = tabulky.Count - 1 Then html.Append("</tr>")
+			Next
+			html.Append("</table>")
+		End If
+
+		'tabulky se sloupci, typy, klíči, relacemi a číselníky
+		If InStr(vmTYP, "T") > 0 Then
+			html.Append("<h2>Tabulky</h2>")
+			For Each r In tabulky
+				Dim cc() As String = radkycc.Find(Function(x) x(1) = sestaveni And x(2) = r(1))
+				If cc Is Nothing Then cc = New String(12) {}
+				html.Append("<h3>" & nazevTabulky(r, f.WBMenuTCS.Checked) & "</h3>")
+				If f.WBMenuTF.Checked Then html.Append("<p>Soubor: " & textHtml(r(2)) & "</p>")
+				If f.WBMenuTS.Checked Then html.Append("<p>Sestavení: " & textHtml(String.Join(", ", radkycc.Where(Function(x) x(2) = r(1)).Select(Function(x) x(1)).Distinct())) & "</p>")
+				If f.WBMenuTP.Checked And cc(6) <> "" Then html.Append("<p>Poznámka: " & textHtml(cc(6)) & "</p>")
+				If r(3) = "" Then Continue For
+				Dim volby As New List(Of String()) From {New String() {"Sloupec", r(3)}, New String() {"Název", r(7)}}
+				If f.WBMenuCD.Checked Then volby.Add({"Typ", r(4)})
+				If f.WBMenuCK.Checked Then volby.Add({"Klíč", r(8)})
+				If f.WBMenuCR.Checked Then volby.Add({"Relace", r(9)})
+				If f.WBMenuCC.Checked Then volby.Add({"Číselník", r(10)})
+				If f.WBMenuCX.Checked Then volby.Add({"Povinná položka", cc(5)})
+				If vmTEXTIO Then volby.Add({"Vstup/výstup", cc(3)})
+				If f.WBMenuCP.Checked Then volby.Add({"Poznámka", r(11)})
+				Dim radky As New List(Of String())
+				For i = 0 To UBound(Split(r(3), ";"))
+					If vmJENSLOUPCESESTAVENI And cc(3) <> "" And prvekSeznamu(cc(3), i) = "" Then Continue For
+					radky.Add(volby.Select(Function(v) prvekSeznamu(v(1), i)).ToArray())
+				Next
+				html.Append(tabulkaHtml(volby.Select(Function(v) v(0)).ToArray(), radky))
+			Next
+		End If
+
+		'číselníky s hodnotami (s filtrem sestavení jen číselníky vypsaných tabulek)
+		If InStr(vmTYP, "C") > 0 Then
+			html.Append("<h2>Číselníky</h2>")
+			Dim kody = cfgRadky(souborprgcfg, "CODE")
+			Dim pouzite As String = ";" & String.Join(";", tabulky.Select(Function(x) x(10))) & ";"
+			For Each ciselnik In kody.Select(Function(x) x(1)).Distinct()
+				If vmFILTRSESTAVENI And InStr(pouzite, ";" & ciselnik & ";") = 0 Then Continue For
+				Dim def = cfgRadky(souborprgcfg, "CODEDEF").Find(Function(x) x(1) = ciselnik)
+				html.Append("<h3>" & If(def Is Nothing, textHtml(ciselnik), "<b>" & textHtml(def(2)) & "</b> " & textHtml(def(3)) & If(f.WBMenuTCS.Checked, " [" & textHtml(ciselnik) & "]", "")) & "</h3>")
+				html.Append(tabulkaHtml({"Položka", "Hodnota", "Popis"}, kody.Where(Function(x) x(1) = ciselnik).Select(Function(x) New String() {x(2), x(3), x(4)}).ToList()))
+			Next
+		End If
+
+		'seznam tabulek pro výpis dat
+		If f.WBMenuD.Checked And Not vmLISTOVANIDATY Then
+			f.ListViewData.Items.Clear()
+			For Each r In tabulky
+				If r(3) = "" Then Continue For
+				Dim polozka = f.ListViewData.Items.Add(If(r(6) <> "", r(6), r(1)))
+				polozka.SubItems.Add(r(5))
+				polozka.Tag = r(1)
+				polozka.ToolTipText = r(2)
+			Next
+		End If
+
+		'data tabulky vybrané úlohy po stránkách, s filtrem WBMenuDFiltr (FILTR, SLOUPEC:FILTR, SLOUPEC:NULL, SLOUPEC:NOTNULL)
+		If vmTYP = "D" Then
+			Dim r = cfgRadky(souborprgcfg, "FILE").Find(Function(x) x(1) = vmTABLE)
+			If r Is Nothing Then
+				html.Append("<p>Vyberte tabulku v seznamu vlevo.</p>")
+			ElseIf Not File.Exists(adresarvar & "\" & r(2)) Then
+				html.Append("<p>Soubor " & textHtml(adresarvar & "\" & r(2)) & " neexistuje (vyberte úlohu).</p>")
+			Else
+				Dim odd As String = cfgHodnota(souborprgcfg, "SEPARATOR")
+				If odd = "TAB" Then odd = vbTab
+				If odd = "" Then odd = ";"
+				Dim data = ClassIO.nacistSoubor(adresarvar & "\" & r(2), r(3), r(4), odd, -1)
+				Dim filtr As String = Trim(f.WBMenuDFiltr.Text)
+				Dim sloupec As Integer = -1
+				If InStr(filtr, ":") > 1 AndAlso IsNumeric(Split(filtr, ":")(0)) Then
+					sloupec = Val(Split(filtr, ":")(0)) - 1
+					filtr = Mid(filtr, InStr(filtr, ":") + 1)
+				End If
+				Dim radky As New List(Of String())
+				For j = 0 To UBound(data, 2)
+					Dim veta(UBound(data, 1)) As String
+					Dim vyhovuje As Boolean = (filtr = "")
+					For i = 0 To UBound(data, 1)
+						veta(i) = CStr(data(i, j))
+						If sloupec = -1 Or sloupec = i Then
+							If filtr = "NULL" And sloupec = i Then
+								vyhovuje = vyhovuje Or veta(i) = ""
+							ElseIf filtr = "NOTNULL" And sloupec = i Then
+								vyhovuje = vyhovuje Or veta(i) <> ""
+							ElseIf filtr <> "" Then
+								vyhovuje = vyhovuje Or InStr(veta(i), filtr, CompareMethod.Text) > 0
+							End If
+						End If
+					Next
+					If vyhovuje Then radky.Add(veta)
+				Next
+				Dim stran As Integer = Math.Max(1, Math.Ceiling(radky.Count / vmRADKUSTRANKY))
+				Dim strana As Integer = If(IsNumeric(f.WBMenuDNum.Tag), f.WBMenuDNum.Tag, 1)
+				strana = Math.Min(Math.Max(strana, 1), stran)
+				f.WBMenuDNum.Tag = strana
+				f.WBMenuDNum.Text = strana & " / " & stran
+				f.WBMenuDInfo.Tag = stran
+				f.WBMenuDInfo.Text = radky.Count & " záznamů"
+				f.WBMenuDInfo.ToolTipText = "Filtr: " & If(f.WBMenuDFiltr.Text = "", "všechny záznamy", f.WBMenuDFiltr.Text)
+				html.Append("<h2>" & nazevTabulky(r, True) & "</h2><p>Úloha: " & textHtml(adresarvar) & ", záznamy " & ((strana - 1) * vmRADKUSTRANKY + 1) & "–" & Math.Min(strana * vmRADKUSTRANKY, radky.Count) & " z " & radky.Count & "</p>")
+				html.Append(tabulkaHtml(Split(r(3), ";"), radky.Skip((strana - 1) * vmRADKUSTRANKY).Take(vmRADKUSTRANKY).ToList()))
+			End If
+		End If
+
+		'zobrazení (WebBrowser načte stránku z dočasné složky)
+		html.Append("</body></html>")
+		Dim soubor As String = adresartmp & "\datovymodel.html"
+		File.WriteAllText(soubor, html.ToString, System.Text.Encoding.UTF8)
+		f.Show()
+		f.WBrowser.Navigate(soubor)
 	End Sub
+
+	'Počet záznamů na stránce výpisu dat
+	Private Const vmRADKUSTRANKY As Integer = 100
+
+	'Akronym a název tabulky (se systémovým kódem)
+	Private Function nazevTabulky(ByVal r() As String, ByVal kod As Boolean) As String
+		Return "<b>" & textHtml(If(r(6) <> "", r(6), r(1))) & "</b> " & textHtml(r(5)) & If(kod, " [" & textHtml(r(1)) & "]", "")
+	End Function
+
+	'Položka i seznamu odděleného středníkem ("" mimo seznam)
+	Private Function prvekSeznamu(ByVal seznam As String, ByVal i As Integer) As String
+		Dim pole() As String = Split(seznam, ";")
+		Return If(i <= UBound(pole), pole(i), "")
+	End Function
+
+	'HTML tabulka se záhlavím
+	Private Function tabulkaHtml(ByVal hlavicka() As String, ByVal radky As List(Of String())) As String
+		Dim t As New System.Text.StringBuilder("<table><tr>")
+		For Each h In hlavicka
+			t.Append("<th>" & textHtml(h) & "</th>")
+		Next
+		t.Append("</tr>")
+		For Each radek In radky
+			t.Append("<tr>")
+			For Each h In radek
+				t.Append("<td>" & textHtml(h) & "</td>")
+			Next
+			t.Append("</tr>")
+		Next
+		Return t.Append("</table>").ToString
+	End Function
+
+	Private Function textHtml(ByVal text As String) As String
+		Return System.Net.WebUtility.HtmlEncode(text)
+	End Function
 
 End Module
