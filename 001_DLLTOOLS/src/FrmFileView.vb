@@ -103,8 +103,8 @@ Public Class FrmFileView
                     fw.Height = Screen.FromControl(parentform).WorkingArea.Height * 0.5
                     fw.StartPosition = FormStartPosition.CenterScreen
                     ' A multiline TextBox breaks lines only on CRLF, so bare LF endings are
-                    ' widened.
-                    fw.TextView.Text = Replace(My.Computer.FileSystem.ReadAllText(soubor, System.Text.Encoding.Default), vbLf, vbCrLf)
+                    ' widened; CRLF endings are first made LF so they do not become CR CR LF.
+                    fw.TextView.Text = Replace(Replace(My.Computer.FileSystem.ReadAllText(soubor, System.Text.Encoding.Default), vbCrLf, vbLf), vbLf, vbCrLf)
                     ' The caret goes to the end so that ScrollToCaret in Shown opens the text at
                     ' its last line.
                     fw.TextView.SelectionStart = fw.TextView.Text.Length
