@@ -83,7 +83,7 @@ Partial Public Class FrmMain
                     maxCi = CDbl(prfvscas(indexsloupce, indexm + pocdatav))
                 End If
 
-                If medianyn = "Y" And prvintervaldo = pocetintervalu Then
+                If medianyn = "Y" Then
                     ik += 1
                     ' Grows by 1000 slots so the array is not resized for every row.
                     If ik > UBound(radek2, 2) Then ReDim Preserve radek2(7, CInt(ik + 1000))

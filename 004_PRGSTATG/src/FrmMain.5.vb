@@ -16,7 +16,7 @@ Partial Public Class FrmMain
             ' The running index restarts at 1 for each new station number.
             If Not prfvscas(0, i) = oldcislo Then cas = 0 : oldcislo = prfvscas(0, i)
             cas = cas + 1
-            Dim casRadek = cas
+            Dim casRadek As Object = cas
             ' Without the "Y" flag the label is just the running index.
             If paramcrdt = "Y" Then
                 If krok = "M" Then

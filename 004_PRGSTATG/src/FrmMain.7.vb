@@ -19,6 +19,7 @@ Partial Public Class FrmMain
         prfvscas = raditPole2d(prfvscas, "0;2", "C;N", "A;A", LblUkN)
         najObj = Double.MaxValue
         ReDim vstup(7, -1)
+        jj = -1
         For ii = 0 To UBound(prfvscas, 2)
             ' Only records flagged "N" on row 33 count towards the volume minimum.
             If prfvscas(33, ii) = "N" Then

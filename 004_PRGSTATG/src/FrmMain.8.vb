@@ -10,7 +10,6 @@ Partial Public Class FrmMain
     Sub PodelneProfilyJakost(ByVal paramjppj, ByVal paramjvzo, ByVal pocetmesicu, ByVal ukazatel, ByVal postupzpracovani)
         prfcasj = ClassArrays.raditPole2d(prfcasj, "0", "C", "A", LblUkN)
         prfjev = ClassArrays.raditPole2d(prfjev, "14", "C", "A", LblUkN)
-        Dim poc As Object = 0
         Dim p As Object = -1
         Dim pref(8, -1)
         Dim i0, i00, i1, j, i7, i2
@@ -36,7 +35,7 @@ Partial Public Class FrmMain
                     toktext = prfjev(3, i0)
                 End If
 
-                For i1 = poc To UBound(prfcasj, 2)
+                For i1 = 0 To UBound(prfcasj, 2)
                     If prfjev(0, i0) = prfcasj(0, i1) Then
                         ' Takes pocetmesicu consecutive rows from the first match, so each
                         ' profile's rows must be contiguous; column 2 must be a month 1-12 to
@@ -64,8 +63,6 @@ Partial Public Class FrmMain
                             If prfcasj(2, j) >= typobdLod And prfcasj(2, j) <= typobdLdo Then
                                 pocty(13) += 1
                             End If
-                            ' Moves the next search past this profile's block.
-                            poc = j + 1
                         Next j
                         Exit For
                     End If

@@ -177,11 +177,11 @@ Partial Public Class FrmMain
         'nadrzid - id nádrže, která je nad daty vynesena
         'objem - objem nádrže
         'stalenadrzeni - počáteční stav hladina v nádrži (hlubinný odtok)
-        Dim qpredch = 0
-        Dim hpredch = 0
-        Dim qnad = 0
-        Dim hnad = 0
-        Dim kota = 0
+        Dim qpredch As Double = 0
+        Dim hpredch As Double = 0
+        Dim qnad As Double = 0
+        Dim hnad As Double = 0
+        Dim kota As Double = 0
         Dim akYzadany
         ' Above month 12 the target is volume times mesic. Otherwise PrutokNaObjem converts the
         ' volume for that month and step.
@@ -196,12 +196,10 @@ Partial Public Class FrmMain
         ' last row's level is returned. With no rows for nadrzid the result is 0.
         For i = 0 To UBound(nachar, 2)
             If nachar(0, i) = nadrzid Then
-                ' Levels are read after swapping "." for ",", so CDbl needs a decimal-comma
-                ' culture. Volumes in column 2 are parsed without that swap.
-                kota = CDbl(Replace(nachar(1, i), ".", ","))
+                kota = CDbl(nachar(1, i))
                 If CDbl(nachar(2, i)) >= akYzadany Then
                     qnad = CDbl(nachar(2, i))
-                    hnad = CDbl(Replace(nachar(1, i), ".", ","))
+                    hnad = CDbl(nachar(1, i))
                     ' Interpolates only when both level and volume differ from the lower row. If
                     ' the first row already meets the target, the lower point is still (0, 0).
                     If hpredch <> hnad And qpredch <> qnad Then
@@ -212,7 +210,7 @@ Partial Public Class FrmMain
                     Exit For
                 Else
                     qpredch = CDbl(nachar(2, i))
-                    hpredch = CDbl(Replace(nachar(1, i), ".", ","))
+                    hpredch = CDbl(nachar(1, i))
                     qnad = qpredch
                     hnad = hpredch
                 End If
