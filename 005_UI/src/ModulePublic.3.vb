@@ -194,7 +194,7 @@ Partial Public Module ModulePublic
 	End Function
 
 	Private Function textHtml(ByVal text As String) As String
-		Return System.Net.WebUtility.HtmlEncode(text)
+		Return Replace(Replace(Replace(text, "&", "&amp;"), "<", "&lt;"), ">", "&gt;")
 	End Function
 
 End Module
