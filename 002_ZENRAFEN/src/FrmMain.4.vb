@@ -39,9 +39,9 @@ Partial Public Class FrmMain
             If ulohasoubory(1, i) = tabulka Then req = Split(ulohasoubory(8, i), ";")
         Next
 
-        ' Sizes req so that req(i - 2) flags column i. Column 0 holds the task and column 1 is
-        ' never compared.
-        ReDim Preserve req(UBound(bloky) - 2)
+        ' Sizes req so that req(i - 3) flags column i. Columns 0 to 2 hold the task, the task type
+        ' and the difference type and are never compared.
+        ReDim Preserve req(UBound(bloky) - 3)
 
         'zápis záhlaví
         DLLTOOLS.ClassIO.zapsatHlavicku(soubor, odd, had)
@@ -66,8 +66,8 @@ Partial Public Class FrmMain
                 ElseIf bloky(0, j) = hlavniuloha Then
                     For k = 0 To UBound(bloky, 2)
                         If bloky(0, k) <> hlavniuloha And bloky(0, k) <> uloha Then
-                            For i = 2 To UBound(bloky)
-                                If req(i - 2) = "Y" Then
+                            For i = 3 To UBound(bloky)
+                                If req(i - 3) = "Y" Then
                                     If bloky(i, k) <> bloky(i, j) Then GoTo 100
                                 End If
                             Next
