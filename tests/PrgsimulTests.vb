@@ -24,7 +24,7 @@ Public Class PrgsimulTests
         Zapsat(Path.Combine(d, "radaqm.txt"), q.ToArray())
         Zapsat(Path.Combine(d, "radavypar.txt"), v.ToArray())
         Zapsat(Path.Combine(d, "radapoz.txt"), p.ToArray())
-        Zapsat(Path.Combine(d, "nadrz.txt"), "NADRZ_ID;NAZEV;PRF_ID;OBJ_STALE;OBJ_ZASOBNI", "N1;Nadrz;N1;0.5;5")
+        Zapsat(Path.Combine(d, "nadrz.txt"), "NADRZ_ID;NAZEV;PRF_ID;OBJ_STALE;OBJ_ZASOBNI;Q_TURB;KOTA_SPODNI;UCINNOST", "N1;Nadrz;N1;0.5;5;0.5;295;0.8")
         Zapsat(Path.Combine(d, "nachar.txt"), "NADRZ_ID;KOTA;OBJEM;PLOCHA;CHAR", "N1;300;0;0;", "N1;305;500;20;AS", "N1;310;2500;50;", "N1;315;5500;80;AZ", "N1;318;8000;100;")
         Zapsat(Path.Combine(d, "navypar.txt"), "NADRZ_ID;VYPAR_ID", "N1;V1")
         Zapsat(Path.Combine(d, "nakkvp.txt"), "NADRZ_ID;KRIVKA_ID", "N1;K1")
@@ -36,8 +36,8 @@ Public Class PrgsimulTests
     End Function
 
     ' spustí simulaci; vrací věty prfvscas (bez hlavičky) rozdělené na pole
-    Private Shared Function Simulovat(d As String, typ As String, kta As String, zaporne As String) As List(Of String())
-        Assert.Equal(0, Spustit("PRGSIMUL", d, d, "N", "N", typ, kta, "N", "N", zaporne))
+    Private Shared Function Simulovat(d As String, typ As String, kta As String, zaporne As String, Optional el As String = "N") As List(Of String())
+        Assert.Equal(0, Spustit("PRGSIMUL", d, d, "N", "N", typ, kta, "N", el, zaporne))
         Assert.False(File.Exists(Path.Combine(d, "err.txt")), "err.txt")
         Return Vety(Path.Combine(d, "prfvscas.txt"))
     End Function
@@ -130,6 +130,17 @@ Public Class PrgsimulTests
         r = Veta(Simulovat(d, "Z", "K", "Y"), "N1", 8)
         Assert.Equal(0, C(r(6)), 9)
         Assert.Equal(0.4, C(r(7)), 9)
+    End Sub
+
+    <Fact>
+    Public Sub VyrobaEnergie_ZUdajuTurbinNadrze()
+        Dim d = Uloha()
+        Assert.All(Simulovat(d, "Z", "K", "N"), Sub(x) Assert.Equal("", x(23)))
+        Dim v = Simulovat(d, "Z", "K", "N", "Y")
+        ' leden: turbínami teče MQ 0.3 (hltnost 0.5) se spádem od hladiny ke spodní vodě 295, účinnost 0.8, 31 dní
+        Dim r = Veta(v, "N1", 1)
+        Assert.Equal(9.81 * 0.8 * 0.3 * (C(r(25)) - 295) * 31 * 24 / 1000, C(r(23)), 6)
+        Assert.Equal("", Veta(v, "P1", 1)(23))
     End Sub
 
     <Fact>

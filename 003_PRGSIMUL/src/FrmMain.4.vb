@@ -524,6 +524,10 @@ lblspustitdialog:
 
                     prfvscas(24, k) = voda
                     prfvscas(25, k) = kota1
+                    ' Výroba energie (MWh za krok) z údajů turbín nádrže: hltnost (m3/s), kóta spodní vody (m), účinnost.
+                    If elektrina = "Y" And IsNumeric(nadrz(5, inadrz)) And IsNumeric(nadrz(6, inadrz)) And IsNumeric(nadrz(7, inadrz)) Then
+                        prfvscas(23, k) = 9.81 * nadrz(7, inadrz) * Math.Min(uvolneno, CDbl(nadrz(5, inadrz))) * Math.Max(0, kota1 - nadrz(6, inadrz)) * PrutokNaObjem(1, 1, mesic, krok) / 3600000
+                    End If
                     prfvscas(30, k) = stn : prfvscas(31, k) = kap
                     prfvscas(32, k) = (kota1 - kota0) * 100
                     prfvscas(33, k) = "N"
