@@ -56,7 +56,7 @@ Sub CaryPrekroceni(ovlivneni, obdobi, paramcpq)
 
     Dim maxN
     Dim vahaV0, vahaV1, N
-    Dim in3, oddObd, odbN, paramH0, paramH1, paramPQ, prolasep, zp
+    Dim in3, oddObd, odbN, paramH0, paramH1, paramPQ, prolasep, zp, predch
 
     Do While True
 
@@ -81,12 +81,15 @@ Sub CaryPrekroceni(ovlivneni, obdobi, paramcpq)
 
         'MAXIMÁLNÍ POÈET N PODLE RADKY Q A P
         maxN = 5
+        'percentily před polohou 1. pořadí nelze interpolovat, přeskočí se
+        Do While (maxN * (pocPrePQ + 0.4) / 100) + 0.3 <= 1 : maxN = maxN + 5 : Loop
+        odbN = 0
             For in3 = 0 To pocRadPQ - 1
 
                 'Radky Q P
-                If obdobi <> "L" Or (obdobi = "L" And prfvscas(2, in3) >= typobdLod And prfvscas(2, in3) <= typobdLdo) Then
+                If obdobi <> "L" Or (obdobi = "L" And prfvscas(2, j + in3) >= typobdLod And prfvscas(2, j + in3) <= typobdLdo) Then
 
-                odbN = in3 + 1
+                odbN = odbN + 1
 
                 'prekroceni PQ na urovni 50, 95, 97.5...
                 While True
@@ -101,7 +104,7 @@ Sub CaryPrekroceni(ovlivneni, obdobi, paramcpq)
                     vahaV1 = ((odbN - 1 - 0.3) / (pocPrePQ + 0.4)) * 100
                     vahaV0 = ((odbN - 0.3) / (pocPrePQ + 0.4)) * 100
 
-                    paramH0 = prfvscas(odbQ, j + in3 - 1)
+                    paramH0 = prfvscas(odbQ, predch)
                     paramH1 = prfvscas(odbQ, j + in3)
                     ' Linear interpolation between ranks odbN - 1 and odbN. For the example above,
                     ' vahaV1 = 8.7 / 19.4 * 100 = 44.85, vahaV0 = 50, so paramPQ equals the value
@@ -171,6 +174,7 @@ Sub CaryPrekroceni(ovlivneni, obdobi, paramcpq)
                         maxN = 999
                     End If
                 End While
+                predch = j + in3
 
                 End If
             Next
