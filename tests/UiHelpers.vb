@@ -12,12 +12,12 @@ Public Module UiHelpers
     End Property
 
     ''' <summary>
-    ''' Nová složka aplikace: prg.cfg (zadané řádky, jinak prg.cfg repozitáře), uživatelská složka, výchozí složka úloh data\.
+    ''' Nová složka aplikace: prg.cfg (zadané řádky bez BOM, který LineInput pod Mono nepřeskočí, jinak prg.cfg repozitáře), uživatelská složka, výchozí složka úloh data\.
     ''' Nastaví cesty ModulePublic na ni; vrací ji.
     ''' </summary>
     Public Function UiPripravit(ParamArray prgcfg() As String) As String
         Dim d = NovaSlozka()
-        If prgcfg.Length = 0 Then File.Copy(Path.Combine(Koren, "prg.cfg"), Path.Combine(d, "prg.cfg")) Else Zapsat(Path.Combine(d, "prg.cfg"), prgcfg)
+        If prgcfg.Length = 0 Then File.Copy(Path.Combine(Koren, "prg.cfg"), Path.Combine(d, "prg.cfg")) Else File.WriteAllLines(Path.Combine(d, "prg.cfg"), prgcfg)
         Directory.CreateDirectory(Path.Combine(d, "usr"))
         Directory.CreateDirectory(Path.Combine(d, "data"))
         adresarexe = d
@@ -72,5 +72,13 @@ Public Module UiHelpers
                                                If zprava IsNot Nothing Then zprava.Add(f.Controls.Find("LblMsg", True)(0).Text)
                                                CType(f.Controls.Find(tlacitko, True)(0), Button).PerformClick()
                                            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Vyvolá událost prvku jeho chráněnou metodou On… (např. "OnClick" u Label, "OnKeyPress" u formuláře,
+    ''' "OnCellDoubleClick" u DataGridView), tedy i obslužné procedury připojené Handles/AddHandler.
+    ''' </summary>
+    Public Sub Udalost(prvek As Object, metoda As String, e As EventArgs)
+        prvek.GetType().GetMethod(metoda, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(prvek, {e})
     End Sub
 End Module

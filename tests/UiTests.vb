@@ -184,12 +184,80 @@ Public Class UiTests
 
             Hlavni.MenuSestaveni.DropDownItems(0).PerformClick()
             Assert.True(Hlavni.MenuUlohaMail.Available)
-            GetType(Form).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(UI.My.MyProject.Forms.FrmSplash, {New KeyPressEventArgs("A"c)})
+            Udalost(UI.My.MyProject.Forms.FrmSplash, "OnKeyPress", New KeyPressEventArgs("A"c))
             Assert.True(Hlavni.MenuAdmin.Available)
             Assert.Equal(3, Hlavni.MenuSim.DropDownItems.Count)
             Assert.Contains("UIADMIN#Y", File.ReadAllLines(souboruicfg))
         Finally
             UiZavrit()
         End Try
+    End Sub
+
+    ' Konfigurace (FrmConfig z menu Admin) ----------------------------------------------------------------------
+
+    Private Shared ReadOnly Klice() As String = Split("SEPARATOR;UI;SESTAVENI;FILE;CODEDEF;CODE;GRAF;GRAFCODE;STAT;STATCODE;ULOHA;ULOHAMENU;ULOHARUN;ULOHAEDIT;ULOHAHELP;ULOHACOPYCOMPARE;PROJEKTWEBMAP", ";")
+
+    ' řádky seskupené v pořadí klíčů, v němž je FrmConfig zapisuje, bez prázdných polí na konci
+    Private Shared Function Radky(soubor As String) As String()
+        Return File.ReadAllLines(soubor).Where(Function(r) r <> "").Select(Function(r) r.TrimEnd("#"c)).OrderBy(Function(r) Array.IndexOf(Klice, Split(r, "#")(0))).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub Konfigurace_DodanyPrgCfgUlozenyBezZmenDavaStejneRadky()
+        UiPripravit()
+        File.WriteAllLines(souboruicfg, {"UIMODE#VS", "UIADMIN#Y", "UILOCKS#A", "UISTARTDLG#N", "UICOLORVSU#Y", "UICHECKWM3#N"})
+        Dim puvodni = Radky(souborprgcfg)
+        Hlavni.Show()
+        Try
+            Dim zpravy As New List(Of String)
+            PriDialogu(Of FrmConfig)(Sub(c)
+                                         OdpovedetMsgBox("BtnYes", zpravy)
+                                         c.BtnSaveCfg.PerformClick()
+                                         c.Close()
+                                     End Sub)
+            Hlavni.MenuAdminCfg.PerformClick()
+            Assert.Equal({"Změny v konfiguraci byly uloženy."}, zpravy)
+        Finally
+            UiZavrit()
+        End Try
+        Assert.Equal(puvodni, Radky(souborprgcfg))
+        Assert.Equal({"UIMODE#VS", "UIADMIN#Y", "UILOCKS#A", "UISTARTDLG#N", "UICOLORVSU#Y", "UICHECKWM3#N"}, File.ReadAllLines(souboruicfg))
+    End Sub
+
+    ' seřazení záložky dvojklikem, úprava řádku (FrmConfigRow) a hodnoty pole (FrmConfigRowA), uložení při zavření a nové menu
+    <Fact>
+    Public Sub Konfigurace_RazeniUpravaRadkuAPoleUlozeniAObnovaMenu()
+        UiPripravit("FILE#@INFO#info.txt", "SESTAVENI#A#Sestaveni A",
+                    "ULOHAHELP#A#10#Desata#d.pdf", "ULOHAHELP#A#2#Druha#b.pdf", "ULOHARUN#A#1#Vypocet#PRGSIMUL#OK##NOVAULOHA;ERR")
+        Hlavni.Show()
+        Try
+            PriDialogu(Of FrmConfig)(Sub(c)
+                                         c.TabsConfig.SelectedTab = c.TabUlohaHelp
+                                         Udalost(c.TabsConfig, "OnDoubleClick", EventArgs.Empty)
+                                         Assert.Equal({"2", "10"}, c.DGUlohaHelp.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(1).Value)))
+                                         PriDialogu(Of FrmConfigRow)(Sub(r)
+                                                                         Assert.Equal({"NOVAULOHA;ERR", "2"}, {r.DGRow.Rows(9).Cells(1).Value, r.DGRow.Rows(9).Cells(2).Value.ToString()})
+                                                                         PriDialogu(Of FrmConfigRowA)(Sub(a)
+                                                                                                          a.DGRowA.Rows(1).Cells(1).Value = "OK"
+                                                                                                          Udalost(a.LblCloseOk, "OnClick", EventArgs.Empty)
+                                                                                                      End Sub)
+                                                                         r.DGRow.CurrentCell = r.DGRow.Rows(9).Cells(1)
+                                                                         Udalost(r.DGRow, "OnCellDoubleClick", New DataGridViewCellEventArgs(1, 9))
+                                                                         r.DGRow.Rows(2).Cells(1).Value = "Prepocet"
+                                                                         Udalost(r.LblCloseOk, "OnClick", EventArgs.Empty)
+                                                                     End Sub)
+                                         Udalost(c.DGUlohaRun, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, 0))
+                                         OdpovedetMsgBox("BtnYes")
+                                         c.Close()
+                                     End Sub)
+            Hlavni.MenuAdminCfg.PerformClick()
+            Assert.Equal({"Druha", "Desata", "Úvodní dialog"}, Hlavni.MenuNap.DropDownItems.Cast(Of ToolStripItem).Select(Function(p) p.Text))
+            Assert.Equal("Prepocet", Hlavni.MenuSim.DropDownItems(0).Text)
+            Assert.Equal("RUN#PRGSIMUL#OK#NOVAULOHA;OK##", Hlavni.MenuSim.DropDownItems(0).Tag)
+        Finally
+            UiZavrit()
+        End Try
+        Assert.Equal({"ULOHARUN#A#1#Prepocet#PRGSIMUL#OK##NOVAULOHA;OK####", "ULOHAHELP#A#2#Druha#b.pdf##", "ULOHAHELP#A#10#Desata#d.pdf##"},
+                     File.ReadAllLines(souborprgcfg).Skip(3))
     End Sub
 End Class

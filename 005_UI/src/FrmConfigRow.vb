@@ -58,7 +58,7 @@ Public Class FrmConfigRow
     End Sub
 
     Private Sub DGRow_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DGRow.CellValueChanged
-        If DGRow.SelectedCells.Count > 0 Then
+        If DGRow.SelectedCells.Count > 0 And e.ColumnIndex = 1 Then
             ' Entry count is the upper bound plus one: "a;b;c" gives 3 and an empty value gives 1.
             ' The count is written to the current row, not necessarily to e.RowIndex.
             DGRow.CurrentRow.Cells(2).Value = UBound(Split(DGRow.CurrentCell.Value, ";", , 0)) + 1

@@ -221,7 +221,7 @@ Partial Public Module ModulePublic
 			If .LstVarianta.SelectedItems.Count > 0 Then radky.Add("ULOHAVYBER#" & .LstVarianta.SelectedItems(0).Text)
 		End With
 		radky.Add("SESTAVENI#" & sestaveni)
-		File.WriteAllLines(souboruiset, radky)
+		File.WriteAllLines(souboruiset, radky, System.Text.Encoding.Default)
 		konfiguraceUiCfgModifikovat("UIADMIN", uiadmin)
 	End Sub
 
@@ -324,10 +324,12 @@ Partial Public Module ModulePublic
 		End If
 		Dim klice() As String = Split("ULOHA_ID;SESTAVENI;DATUM;STAV;TEXT1;TEXT2;TEXT3;TEXT4;TEXT5;TEXT6", ";")
 		Dim hodnoty() As String = {id, s1, s2, s3, s4, s5, s6, s7, s8, s9}
+		Dim cislo As Integer = FreeFile()
+		FileOpen(cislo, soubor, OpenMode.Output)
 		For i = 0 To 9
-			klice(i) &= "#" & Replace(Replace(Replace(hodnoty(i), "#", " "), vbCr, " "), vbLf, " ")
+			PrintLine(cislo, klice(i) & "#" & Replace(Replace(Replace(hodnoty(i), "#", " "), vbCr, " "), vbLf, " "))
 		Next
-		File.WriteAllLines(soubor, klice, System.Text.Encoding.Default)
+		FileClose(cislo)
 		If zformulare Then zmenyinfo = False
 		If Not tichy Then FrmMsgBox.zprava(FrmMain.Text, "Informace o úloze byly uloženy.", False, False, "OK")
 	End Sub
@@ -354,12 +356,47 @@ Partial Public Module ModulePublic
 		setUlozit()
 	End Sub
 
-	'Editace řádku konfigurace (FrmConfig)
+	'Editace řádku konfigurace (FrmConfig): položka, hodnota (původní v Tag pro ESC), počet hodnot pole
 	Public Sub editConfigRow(ByVal dg As DataGridView, ByVal row As Integer)
+		If row < 0 Then Exit Sub
+		With FrmConfigRow
+			.DGRow.Rows.Clear()
+			For i = 0 To dg.ColumnCount - 1
+				Dim hodnota As Object = dg.Rows(row).Cells(i).Value
+				.DGRow.Rows.Add(dg.Columns(i).HeaderText, hodnota, UBound(Split(hodnota, ";", , 0)) + 1)
+				.DGRow.Rows(i).Cells(1).Tag = hodnota
+			Next
+			.Text = dg.Parent.Text
+			.Tag = ""
+			.ShowDialog()
+			If .Tag <> "OK" Then Exit Sub
+			If dg.Rows(row).IsNewRow Then row = dg.Rows.Add()
+			For i = 0 To dg.ColumnCount - 1
+				dg.Rows(row).Cells(i).Value = .DGRow.Rows(i).Cells(1).Value
+			Next
+		End With
 	End Sub
 
-	'Editace hodnot pole položky řádku konfigurace (FrmConfigRow)
+	'Editace hodnot pole (oddělených ";") položky řádku konfigurace (FrmConfigRow)
 	Public Sub editConfigRowA(ByVal row As Integer)
+		If row < 0 Then Exit Sub
+		Dim bunka As DataGridViewCell = FrmConfigRow.DGRow.Rows(row).Cells(1)
+		With FrmConfigRowA
+			.DGRowA.Rows.Clear()
+			Dim hodnoty() As String = Split(bunka.Value, ";")
+			For i = 0 To UBound(hodnoty)
+				.DGRowA.Rows.Add(Format(i, "00"), hodnoty(i))
+			Next
+			.Text = FrmConfigRow.DGRow.Rows(row).Cells(0).Value
+			.Tag = ""
+			.ShowDialog()
+			If .Tag <> "OK" Then Exit Sub
+			Dim pole As New List(Of String)
+			For Each radek As DataGridViewRow In .DGRowA.Rows
+				If Not radek.IsNewRow Then pole.Add(radek.Cells(1).Value)
+			Next
+			bunka.Value = String.Join(";", pole)
+		End With
 	End Sub
 
 End Module

@@ -45,10 +45,10 @@ Partial Public Class FrmConfig
     Private Sub LblResize_MouseUp(sender As Object, e As MouseEventArgs) Handles LblResize.MouseUp
         rs = False
     End Sub
-    Private Sub FrmMain_TextChanged(sender As Object, e As EventArgs)
+    Private Sub FrmMain_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
         LblHead.Text = Me.Text
     End Sub
-    Private Sub FrmConfig_Load(sender As Object, e As EventArgs)
+    Private Sub FrmConfig_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         On Error GoTo chyba
         ' A 40 px margin is left on each side. Example: a working width of 1920 gives a width of
         ' 1840. Height is 70% and Top is 15% of the working height; for 1040 these are 728 and
@@ -199,7 +199,7 @@ chyba:
         cfgsaved = "X"
         zprava(FrmMain.Text, "Chyba při načítání konfigurace!", False, False, "CRITICAL")
     End Sub
-    Private Sub FrmConfig_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub FrmConfig_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         On Error GoTo chyba
         If cfgsaved = "N" Then
             Dim res As String = zprava(FrmMain.Text, "V konfiguraci byly provedeny změny. Uložit?", True, False, "QUESTION")
