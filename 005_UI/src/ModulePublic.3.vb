@@ -68,12 +68,14 @@ Partial Public Module ModulePublic
 				If f.WBMenuCK.Checked Then volby.Add({"Klíč", r(8)})
 				If f.WBMenuCR.Checked Then volby.Add({"Relace", r(9)})
 				If f.WBMenuCC.Checked Then volby.Add({"Číselník", r(10)})
-				If f.WBMenuCX.Checked Then volby.Add({"Povinná položka", cc(5)})
-				If vmTEXTIO Then volby.Add({"Vstup/výstup", cc(3)})
+				'povinnost a vstup/výstup: seznam po sloupcích, jediná hodnota platí pro celou tabulku
+				Dim pocet As Integer = UBound(Split(r(3), ";")) + 1
+				If f.WBMenuCX.Checked Then volby.Add({"Povinná položka", If(InStr(cc(5), ";") > 0, cc(5), String.Join(";", Enumerable.Repeat(cc(5), pocet)))})
+				If vmTEXTIO Then volby.Add({"Vstup/výstup", If(InStr(cc(3), ";") > 0, cc(3), String.Join(";", Enumerable.Repeat(cc(3), pocet)))})
 				If f.WBMenuCP.Checked Then volby.Add({"Poznámka", r(11)})
 				Dim radky As New List(Of String())
-				For i = 0 To UBound(Split(r(3), ";"))
-					If vmJENSLOUPCESESTAVENI And cc(3) <> "" And prvekSeznamu(cc(3), i) = "" Then Continue For
+				For i = 0 To pocet - 1
+					If vmJENSLOUPCESESTAVENI And InStr(cc(5), ";") > 0 And prvekSeznamu(cc(5), i) = "" Then Continue For
 					radky.Add(volby.Select(Function(v) prvekSeznamu(v(1), i)).ToArray())
 				Next
 				html.Append(tabulkaHtml(volby.Select(Function(v) v(0)).ToArray(), radky))
