@@ -298,6 +298,7 @@ Partial Public Module ModulePublic
 			.LblUkN.Text = .LstVarianta.SelectedItems.Count
 			nacitani = False
 		End With
+		ulohaAktivaceStav()
 		infoUloha()
 		zmenyinfo = False
 	End Sub
