@@ -89,6 +89,24 @@ Public Class PrgstatgTests
     End Sub
 
     <Fact>
+    Public Sub PravdepodobnostniPoleHladin_InterpolaceMeziSousednimiVetami()
+        ' nádrž N1, leden sedmi let: objem 7 až 1, kóta 307 až 301; věta k leží na k/7 (14.3 %, 28.6 % …)
+        Dim d = NovaSlozka()
+        Dim v As New List(Of String) From {File.ReadAllLines(Path.Combine(BinDir, "prg.cfg")).Single(Function(r) r.StartsWith("FILE#PRFVSCAS#")).Split("#"c)(3)}
+        For k = 1 To 7
+            Dim r = Enumerable.Repeat("-1", 44).ToArray()
+            r(0) = "N1" : r(1) = CStr(2000 + k) : r(2) = "1" : r(24) = CStr(8 - k) : r(25) = CStr(308 - k) : r(33) = "N"
+            v.Add(String.Join(";", r))
+        Next
+        Zapsat(Path.Combine(d, "prfvscas.txt"), v.ToArray())
+        Assert.Equal(0, Spustit("PRGSTATG", d, d, "N", "N", "N", "YN", "N", "N", "N", "N", "N", "N", "N", "N", "N", "N", "N", "N", "N", "X", "N"))
+        Dim g = Vety(Path.Combine(d, "grafprf.txt"))
+        Assert.Equal(305.2, Hodnota(g, 6, "PKOTA", "N1", "R", "P40"), 6)
+        ' 60 % leží mezi větami 4 (57.1 %, 304) a 5 (71.4 %, 303)
+        Assert.Equal(303.8, Hodnota(g, 6, "PKOTA", "N1", "R", "P60"), 6)
+    End Sub
+
+    <Fact>
     Public Sub ChybejiciTabulkaAChybnyParametr_ZpravaVErr()
         Dim d = Uloha()
         Dim err = Path.Combine(d, "err.txt")

@@ -180,8 +180,8 @@ ZmenaPravdep:
                     ' rows, 25 % passes both 10 and 20.
                     If procenta >= iprc Then GoTo ZmenaPravdep
 
-                    vPOMmer = procenta
                 End If
+                vPOMmer = procenta
                 pp = pp + 1
                 char01 = prfvscas(0, icas)
                 NACHPOM = prfvscas(2, icas)
