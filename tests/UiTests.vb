@@ -20,7 +20,8 @@ Public Class UiTests
         Try
             Assert.Equal("VS", sestaveni)
             Assert.Equal({"SESTAVENI#VS"}, Tagy(Hlavni.MenuSestaveni))
-            Assert.Equal({"HELP#prgsimul.pdf", "HELP#ZENRAFEN.pdf", "HELP#licence.pdf", Nothing}, Tagy(Hlavni.MenuNap))
+            Assert.Equal({"HELP#prgsimul.pdf", "HELP#ZENRAFEN.pdf", "HELP#licence.pdf"}, Tagy(Hlavni.MenuNap).Take(3))
+            Assert.Equal("Úvodní dialog", Hlavni.MenuNap.DropDownItems.Cast(Of ToolStripItem).Last().Text)
             Assert.Equal("Nazev ulohy", Hlavni.LblUlohaT1.Text)
             Assert.Equal("Text 4", Hlavni.LblUlohaT4.Text)
             Assert.False(Hlavni.MenuAdmin.Available)
@@ -228,7 +229,7 @@ Public Class UiTests
     <Fact>
     Public Sub Konfigurace_RazeniUpravaRadkuAPoleUlozeniAObnovaMenu()
         UiPripravit("FILE#@INFO#info.txt", "SESTAVENI#A#Sestaveni A",
-                    "ULOHAHELP#A#10#Desata#d.pdf", "ULOHAHELP#A#2#Druha#b.pdf", "ULOHARUN#A#1#Vypocet#PRGSIMUL#OK##NOVAULOHA;ERR")
+                    "ULOHAHELP#A#10#Desata#d.pdf", "ULOHAHELP#A#2#Druha#b.pdf", "ULOHARUN#A#1#Vypocet#PRGSIMUL#OK##NOVAULOHA;ERR", "ULOHAMENU#A#MenuUlohaMail#N")
         Hlavni.Show()
         Try
             PriDialogu(Of FrmConfig)(Sub(c)
@@ -257,7 +258,7 @@ Public Class UiTests
         Finally
             UiZavrit()
         End Try
-        Assert.Equal({"ULOHARUN#A#1#Prepocet#PRGSIMUL#OK##NOVAULOHA;OK####", "ULOHAHELP#A#2#Druha#b.pdf##", "ULOHAHELP#A#10#Desata#d.pdf##"},
+        Assert.Equal({"ULOHAMENU#A#MenuUlohaMail#N##", "ULOHARUN#A#1#Prepocet#PRGSIMUL#OK##NOVAULOHA;OK####", "ULOHAHELP#A#2#Druha#b.pdf##", "ULOHAHELP#A#10#Desata#d.pdf##"},
                      File.ReadAllLines(souborprgcfg).Skip(3))
     End Sub
 End Class
