@@ -2,17 +2,74 @@ Imports System.IO
 Imports DLLTOOLS
 Partial Public Module ModulePublic
 
-	'Provedení výpočtu úlohy (spuštění programů dle ULOHARUN)
+	'Začátek zpracování vybraných úloh (uplynulý čas pro programy)
+	Private vypocetzacatek As Date
+
+	'Provedení výpočtu vybrané úlohy: programy ULOHARUN (seznam "PROGRAM parametry;..." ze složky aplikace) spouštěné
+	's parametry složka úlohy, UI N, zámek Y, parametry programu, krok, uplynulé sekundy, střed okna; vrací ERR/OKMSG/OK
 	Public Function provedeniVypoctu(ByVal programy As Object, ByVal stavvystup As Object, ByVal poradi As Object, ByVal pocet As Object, ByVal stredx As Object, ByVal stredy As Object, ByVal obrazovka As Object) As Object
+		On Error GoTo chyba
+		If poradi = 0 Then vypocetzacatek = Now
+		Dim souborerr As String = "", soubormsg As String = ""
+		For Each r In cfgRadky(souborprgcfg, "FILE")
+			If r(1) = "@ERR" Then souborerr = adresarvar & "\" & r(2)
+			If r(1) = "@MSG" Then soubormsg = adresarvar & "\" & r(2)
+		Next
 		provedeniVypoctu = "OK"
+		For Each program As String In Split(programy, ";")
+			Dim p() As String = Split(Trim(program), " ", 2)
+			If File.Exists(soubormsg) Then File.Delete(soubormsg)
+			Dim argumenty As String = Chr(34) & adresarvar & Chr(34) & " N Y " & If(UBound(p) > 0, p(1) & " ", "")
+			argumenty &= Chr(34) & (poradi + 1) & "/" & pocet & Chr(34) & " " & Int((Now - vypocetzacatek).TotalSeconds) & " " & Chr(34) & stredx & Chr(34) & " " & Chr(34) & stredy & Chr(34)
+			Process.Start(adresarexe & "\" & p(0) & ".exe", argumenty).WaitForExit()
+			If File.Exists(souborerr) Then GoTo chyba
+			If File.Exists(soubormsg) Then provedeniVypoctu = "OKMSG"
+		Next
+		If stavvystup <> "" Then ulohaStav(stavvystup)
+		Exit Function
+chyba:
+		provedeniVypoctu = "ERR"
+		ulohaStav("ERR")
 	End Function
 
-	'Spuštění editoru dat úlohy (dle ULOHAEDIT)
-	Public Sub editor(ByVal editorprg As Object, ByVal stavvystup As Object, ByVal zprava As Object)
+	'Zápis stavu a data úlohy po výpočtu do info souboru
+	Private Sub ulohaStav(ByVal stav As String)
+		FrmMain.TxtUlohaStav.Tag = stav
+		FrmMain.TxtUlohaDatum.Text = Format(Now, "dd.MM.yyyy HH:mm:ss")
+		zmenyinfo = True
+		infoUlozit(True, adresarvar & "\" & fsouborinfo, True, True, "", "", "", "", "", "", "", "", "")
+		infoNacist(False)
 	End Sub
 
-	'Nápověda (dle ULOHAHELP)
+	'Spuštění editoru dat úlohy (ULOHAEDIT: "PROGRAM soubor", program ze složky aplikace, soubor ze složky úlohy) a čekání na jeho ukončení;
+	'u souboru WM3 (UICHECKWM3, sestavení s WM3) nabídka aktualizace z novější verze ve složce aplikace
+	Public Sub editor(ByVal editorprg As Object, ByVal stavy As Object, ByVal zprava As Object)
+		Dim p() As String = Split(Trim(editorprg), " ", 2)
+		Dim soubor As String = adresarvar & "\" & p(1)
+		Dim vzor As String = adresarexe & "\" & p(1)
+		Dim wm3 As Boolean = cfgRadky(souborprgcfg, "SESTAVENI").Exists(Function(r) r(1) = sestaveni And r(6) = "Y")
+		If uicheckwm3 = "Y" And wm3 And LCase(Path.GetExtension(soubor)) = ".wm3" AndAlso File.Exists(vzor) AndAlso File.GetLastWriteTime(vzor) > File.GetLastWriteTime(soubor) Then
+			If FrmMsgBox.zprava(FrmMain.Text, "Je dostupná novější verze souboru projektu WebMap." & vbCrLf & "Aktualizovat soubor úlohy?", True, False, "QUESTION") = "YES" Then File.Copy(vzor, soubor, True)
+		End If
+		Process.Start(adresarexe & "\" & p(0) & ".exe", Chr(34) & soubor & Chr(34)).WaitForExit()
+		If zprava <> "" Then FrmMsgBox.zprava(FrmMain.Text, zprava, False, False, "OK")
+	End Sub
+
+	'Nápověda (ULOHAHELP): soubor ve složce aplikace, výpis datového modelu (DMS/DMT/DMC/DMSTC, DAT [AKRONYM]), adresa http:// nebo mailto:
 	Public Sub napoveda(ByVal cil As Object)
+		If Left(cil, 2) = "DM" Or Left(cil, 3) = "DAT" Then
+			vmTYP = If(Left(cil, 3) = "DAT", "D", Mid(cil, 3))
+			vmFILTRSESTAVENI = True
+			vmVSECHNYTABULKY = True
+			vmSKRYTPOZADI = False
+			Dim r = cfgRadky(souborprgcfg, "FILE").Find(Function(x) x(6) = Trim(Mid(cil, 4)))
+			If vmTYP = "D" And Trim(Mid(cil, 4)) <> "" And r IsNot Nothing Then vmTABLE = r(1)
+			vypisDatovehoModelu()
+		ElseIf InStr(cil, "://") > 0 Or LCase(Left(cil, 7)) = "mailto:" Then
+			Process.Start(cil)
+		Else
+			FrmFileView.fileView(FrmMain.Text, adresarexe & "\" & cil, False, FrmMain)
+		End If
 	End Sub
 
 	'Výpis datového modelu z prg.cfg (vmTYP: S přehled tabulek, T tabulky, C číselníky, STC vše, D data tabulky úlohy) do FrmViewHtml
