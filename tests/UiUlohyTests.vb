@@ -298,4 +298,25 @@ Public Class UiUlohyTests
             UiZavrit()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Admin_ExportPrgCfgAImportUiCfg()
+        Dim d = UiPripravit()
+        Dim cil = Path.Combine(d, "export_prg.cfg")
+        Dim zdroj = Path.Combine(d, "import_ui.cfg")
+        Zapsat(zdroj, "UIMODE#", "UIADMIN#Y", "UILOCKS#Y")
+        Hlavni.Show()
+        Try
+            Soubor(cil)
+            OdpovedetMsgBox("BtnYes")
+            Hlavni.MenuAdminCfgFilesPrgExp.PerformClick()
+            Assert.Equal(File.ReadAllText(souborprgcfg), File.ReadAllText(cil))
+            Soubor(zdroj)
+            OdpovedetMsgBox("BtnYes")
+            Hlavni.MenuAdminCfgFilesUiImp.PerformClick()
+            Assert.Equal(File.ReadAllText(zdroj), File.ReadAllText(souboruicfg))
+        Finally
+            UiZavrit()
+        End Try
+    End Sub
 End Class

@@ -193,13 +193,13 @@ Partial Public Class FrmMain
         SaveFileDialog.FileName = Environment.MachineName & "_prg.cfg"
         SaveFileDialog.DefaultExt = "cfg"
         ' The dialog result is not read. On Cancel, FileName keeps the preset machine-based name,
-        ' which has no backslash, so the InStr test below stops the copy.
+        ' which has no path separator, so the InStr test below stops the copy.
         SaveFileDialog.ShowDialog()
 
         souborcil = SaveFileDialog.FileName
-        ' Requires a full path. Only a name picked in the dialog contains "\", the preset name
+        ' Requires a full path. Only a name picked in the dialog contains a separator, the preset name
         ' does not.
-        If souborcil <> "" And InStr(souborcil, "\") > 0 Then
+        If souborcil <> "" And InStr(souborcil, IO.Path.DirectorySeparatorChar) > 0 Then
             ' Overwrite is True, so an existing target file is replaced without asking.
             IO.File.Copy(souborprgcfg, souborcil, True)
             'provedení zprávy
@@ -263,7 +263,7 @@ Nastala_chyba:
         SaveFileDialog.ShowDialog()
 
         souborcil = SaveFileDialog.FileName
-        If souborcil <> "" And InStr(souborcil, "\") > 0 Then
+        If souborcil <> "" And InStr(souborcil, IO.Path.DirectorySeparatorChar) > 0 Then
             IO.File.Copy(souboruicfg, souborcil, True)
             'provedení zprávy
             Call FrmMsgBox.zprava(Me.Text, "Soubor s lokálními konfiguračními parametry byl exportován.", False, False, "INFORMATION")
@@ -335,7 +335,7 @@ Nastala_chyba:
         SaveFileDialog.ShowDialog()
 
         cil = SaveFileDialog.FileName
-        If cil <> "" And InStr(cil, "\") > 0 Then
+        If cil <> "" And InStr(cil, IO.Path.DirectorySeparatorChar) > 0 Then
             ' The source is fsouborlog in adresarvar. The selected row only supplies the prefix of
             ' the target name.
             IO.File.Copy(adresarvar & "\" & fsouborlog, cil, True)

@@ -62,7 +62,7 @@ Nastala_chyba:
 
 			Case "STD"
 				'poslední standardní porovnání úloh (ZENRAFEN)
-				Process.Start(adresarexe & "\ZENRAFEN.exe", "SHOW")
+				Process.Start(Path.Combine(adresarexe, "ZENRAFEN.exe"), "SHOW")
 
 			Case "SESTAV"
 				If ulohaZamcena(adresarvar) Then Exit Sub
