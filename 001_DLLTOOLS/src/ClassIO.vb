@@ -7,6 +7,9 @@ Imports System.Text
 ''' </summary>
 Public Class ClassIO
 
+    ''' <summary>kódování datových souborů: ANSI (Encoding.Default); kde je jím UTF-8 (Mono), bez značky BOM, kterou LineInput nepřeskočí</summary>
+    Friend Shared ReadOnly kodovani As Encoding = If(TypeOf Encoding.Default Is UTF8Encoding, New UTF8Encoding(False), Encoding.Default)
+
     ''' <summary>první řádek souboru, "" když soubor chybí nebo je prázdný</summary>
     Public Shared Function nacistHlavicku(ByVal soubor As String) As String
         Try
@@ -73,7 +76,7 @@ Public Class ClassIO
     ''' <summary>založí (nebo přepíše) soubor jen s řádkem hlavičky</summary>
     Public Shared Function zapsatHlavicku(ByVal soubor As String, ByVal oddelovac As String, ByVal hlavicka As String) As Integer
         Try
-            File.WriteAllText(soubor, Replace(hlavicka, ";", oddelovac) & vbCrLf, Encoding.Default)
+            File.WriteAllText(soubor, Replace(hlavicka, ";", oddelovac) & vbCrLf, kodovani)
             Return 0
         Catch
             Return -1
@@ -84,7 +87,7 @@ Public Class ClassIO
     Public Shared Function zapsatSoubor(ByVal pole As System.Array, ByVal soubor As String, ByVal pridat As Boolean, ByVal oddelovac As String, ByVal sloupce As String, ByVal hlavicka As String, ByVal typy As String, Optional ByRef ukazatel As Object = Nothing) As Integer
         Try
             Dim novy = Not pridat Or Not File.Exists(soubor)
-            Using sw As New StreamWriter(soubor, Not novy, Encoding.Default)
+            Using sw As New StreamWriter(soubor, Not novy, kodovani)
                 If novy Then sw.Write(Replace(hlavicka, ";", oddelovac) & vbCrLf)
                 Dim sl As New List(Of Integer)
                 If sloupce = "ALL" Or sloupce = "" Then

@@ -28,7 +28,7 @@ Public Class ClassProgress
         End Try
         If logsoubor <> "" Then
             Try
-                File.AppendAllText(logsoubor, Format(Now, "yyyy-MM-dd HH:mm:ss") & " " & prgname & " " & zprava & vbCrLf, Encoding.Default)
+                File.AppendAllText(logsoubor, Format(Now, "yyyy-MM-dd HH:mm:ss") & " " & prgname & " " & zprava & vbCrLf, ClassIO.kodovani)
             Catch
             End Try
         End If
