@@ -212,10 +212,10 @@ Public Class UiTests
         Try
             Dim zpravy As New List(Of String)
             PriDialogu(Of FrmConfig)(Sub(c)
-                                         OdpovedetMsgBox("BtnYes", zpravy)
-                                         c.BtnSaveCfg.PerformClick()
-                                         c.Close()
-                                     End Sub)
+                OdpovedetMsgBox("BtnYes", zpravy)
+                c.BtnSaveCfg.PerformClick()
+                c.Close()
+            End Sub)
             Hlavni.MenuAdminCfg.PerformClick()
             Assert.Equal({"Změny v konfiguraci byly uloženy."}, zpravy)
         Finally
@@ -233,24 +233,24 @@ Public Class UiTests
         Hlavni.Show()
         Try
             PriDialogu(Of FrmConfig)(Sub(c)
-                                         c.TabsConfig.SelectedTab = c.TabUlohaHelp
-                                         Udalost(c.TabsConfig, "OnDoubleClick", EventArgs.Empty)
-                                         Assert.Equal({"2", "10"}, c.DGUlohaHelp.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(1).Value)))
-                                         PriDialogu(Of FrmConfigRow)(Sub(r)
-                                                                         Assert.Equal({"NOVAULOHA;ERR", "2"}, {r.DGRow.Rows(9).Cells(1).Value, r.DGRow.Rows(9).Cells(2).Value.ToString()})
-                                                                         PriDialogu(Of FrmConfigRowA)(Sub(a)
-                                                                                                          a.DGRowA.Rows(1).Cells(1).Value = "OK"
-                                                                                                          Udalost(a.LblCloseOk, "OnClick", EventArgs.Empty)
-                                                                                                      End Sub)
-                                                                         r.DGRow.CurrentCell = r.DGRow.Rows(9).Cells(1)
-                                                                         Udalost(r.DGRow, "OnCellDoubleClick", New DataGridViewCellEventArgs(1, 9))
-                                                                         r.DGRow.Rows(2).Cells(1).Value = "Prepocet"
-                                                                         Udalost(r.LblCloseOk, "OnClick", EventArgs.Empty)
-                                                                     End Sub)
-                                         Udalost(c.DGUlohaRun, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, 0))
-                                         OdpovedetMsgBox("BtnYes")
-                                         c.Close()
-                                     End Sub)
+                c.TabsConfig.SelectedTab = c.TabUlohaHelp
+                Udalost(c.TabsConfig, "OnDoubleClick", EventArgs.Empty)
+                Assert.Equal({"2", "10"}, c.DGUlohaHelp.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(1).Value)))
+                PriDialogu(Of FrmConfigRow)(Sub(r)
+                    Assert.Equal({"NOVAULOHA;ERR", "2"}, {r.DGRow.Rows(9).Cells(1).Value, r.DGRow.Rows(9).Cells(2).Value.ToString()})
+                    PriDialogu(Of FrmConfigRowA)(Sub(a)
+                        a.DGRowA.Rows(1).Cells(1).Value = "OK"
+                        Udalost(a.LblCloseOk, "OnClick", EventArgs.Empty)
+                    End Sub)
+                    r.DGRow.CurrentCell = r.DGRow.Rows(9).Cells(1)
+                    Udalost(r.DGRow, "OnCellDoubleClick", New DataGridViewCellEventArgs(1, 9))
+                    r.DGRow.Rows(2).Cells(1).Value = "Prepocet"
+                    Udalost(r.LblCloseOk, "OnClick", EventArgs.Empty)
+                End Sub)
+                Udalost(c.DGUlohaRun, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, 0))
+                OdpovedetMsgBox("BtnYes")
+                c.Close()
+            End Sub)
             Hlavni.MenuAdminCfg.PerformClick()
             Assert.Equal({"Druha", "Desata", "Úvodní dialog"}, Hlavni.MenuNap.DropDownItems.Cast(Of ToolStripItem).Select(Function(p) p.Text))
             Assert.Equal("Prepocet", Hlavni.MenuSim.DropDownItems(0).Text)
