@@ -319,4 +319,42 @@ Public Class UiUlohyTests
             UiZavrit()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Posta_ArchivUlohyPredanPostovnimuKlientovi()
+        UiPripravit()
+        Uloha("U1", "NOVAULOHA", "prfjev.txt=P1")
+        Hlavni.Show()
+        Try
+            Vybrat("U1")
+            Hlavni.MenuUlohaMail.PerformClick()
+            Dim zip = Path.Combine(adresartmp, "U1.zip")
+            Using archiv = Compression.ZipFile.OpenRead(zip)
+                Assert.Equal({"info.txt", "prfjev.txt"}, archiv.Entries.Select(Function(z) z.Name).OrderBy(Function(z) z))
+            End Using
+            Assert.Contains("ATTACHMENT#" & adresartmp & "\U1.zip", File.ReadAllLines(zip & ".mail.txt"))
+        Finally
+            UiZavrit()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Sestaveni_ZmenaVInfuAUlohaMimoSeznam()
+        UiPripravit()
+        File.AppendAllLines(souborprgcfg, {"SESTAVENI#B#Jine sestaveni##1.0#N#N#N#N#"})
+        Dim u1 = Uloha("U1", "NOVAULOHA")
+        Hlavni.Show()
+        Try
+            Vybrat("U1")
+            PriDialogu(Of DLLTOOLS.FrmMsgBox)(Sub(f)
+                                                  CType(f.Controls.Find("CmbMsg", True)(0), ComboBox).SelectedItem = "B"
+                                                  CType(f.Controls.Find("BtnYes", True)(0), Button).PerformClick()
+                                              End Sub)
+            Hlavni.MenuUlohaSestaveni.PerformClick()
+            Assert.Contains("SESTAVENI#B", File.ReadAllLines(Path.Combine(u1, "info.txt")))
+            Assert.Equal(0, Hlavni.LstVarianta.Items.Count)
+        Finally
+            UiZavrit()
+        End Try
+    End Sub
 End Class
