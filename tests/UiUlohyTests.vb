@@ -285,8 +285,8 @@ Public Class UiUlohyTests
     End Sub
 
     <Fact>
-    Public Sub Protokol_ZobrazenVProhlizeci()
-        UiPripravit()
+    Public Sub Protokol_ZobrazeniAExport()
+        Dim d = UiPripravit()
         Uloha("U1", "NOVAULOHA", "log.txt=radek protokolu")
         Hlavni.Show()
         Try
@@ -294,6 +294,10 @@ Public Class UiUlohyTests
             Hlavni.BtnUlohaLog.PerformClick()
             Dim okno = Application.OpenForms.OfType(Of DLLTOOLS.FrmFileView).Single()
             Assert.Contains("radek protokolu", okno.Controls.Find("TextView", True)(0).Text)
+            Soubor(Path.Combine(d, "U1_log.txt"))
+            OdpovedetMsgBox("BtnYes")
+            Hlavni.MenuUlohaExpimpLog.PerformClick()
+            Assert.Equal("radek protokolu", File.ReadAllText(Path.Combine(d, "U1_log.txt")).Trim())
         Finally
             UiZavrit()
         End Try
