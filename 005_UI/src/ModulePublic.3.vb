@@ -21,7 +21,7 @@ Partial Public Module ModulePublic
 			If File.Exists(soubormsg) Then File.Delete(soubormsg)
 			Dim argumenty As String = Chr(34) & adresarvar & Chr(34) & " N Y " & If(UBound(p) > 0, p(1) & " ", "")
 			argumenty &= Chr(34) & (poradi + 1) & "/" & pocet & Chr(34) & " " & Int((Now - vypocetzacatek).TotalSeconds) & " " & Chr(34) & stredx & Chr(34) & " " & Chr(34) & stredy & Chr(34)
-			Process.Start(adresarexe & "\" & p(0) & ".exe", argumenty).WaitForExit()
+			Process.Start(Path.Combine(adresarexe, p(0) & ".exe"), argumenty).WaitForExit()
 			If File.Exists(souborerr) Then GoTo chyba
 			If File.Exists(soubormsg) Then provedeniVypoctu = "OKMSG"
 		Next
@@ -51,7 +51,7 @@ chyba:
 		If uicheckwm3 = "Y" And wm3 And LCase(Path.GetExtension(soubor)) = ".wm3" AndAlso File.Exists(vzor) AndAlso File.GetLastWriteTime(vzor) > File.GetLastWriteTime(soubor) Then
 			If FrmMsgBox.zprava(FrmMain.Text, "Je dostupná novější verze souboru projektu WebMap." & vbCrLf & "Aktualizovat soubor úlohy?", True, False, "QUESTION") = "YES" Then File.Copy(vzor, soubor, True)
 		End If
-		Process.Start(adresarexe & "\" & p(0) & ".exe", Chr(34) & soubor & Chr(34)).WaitForExit()
+		Process.Start(Path.Combine(adresarexe, p(0) & ".exe"), Chr(34) & soubor & Chr(34)).WaitForExit()
 		If zprava <> "" Then FrmMsgBox.zprava(FrmMain.Text, zprava, False, False, "OK")
 	End Sub
 
