@@ -51,9 +51,9 @@ Public Module Helpers
         End Using
     End Function
 
-    ''' <summary>zapíše textový soubor (řádky CRLF) a vytvoří jeho složku</summary>
+    ''' <summary>zapíše textový soubor (řádky CRLF, bez značky BOM) a vytvoří jeho složku</summary>
     Public Sub Zapsat(soubor As String, ParamArray radky() As String)
         Directory.CreateDirectory(Path.GetDirectoryName(soubor))
-        File.WriteAllText(soubor, String.Join(vbCrLf, radky) & vbCrLf, Text.Encoding.Default)
+        File.WriteAllText(soubor, String.Join(vbCrLf, radky) & vbCrLf)
     End Sub
 End Module
