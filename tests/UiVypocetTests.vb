@@ -31,7 +31,7 @@ Public Class UiVypocetTests
         Return File.ReadAllLines(Path.Combine(u, "info.txt")).First(Function(r) r.StartsWith(klic & "#")).Substring(klic.Length + 1)
     End Function
 
-    ' Simulace > Simulace, pak Simulace > Statistiky: výsledky obou programů v úloze, stav a datum úlohy se změní
+    ' Simulace > Simulace, Statistiky, registr porovnání: výsledky programů v úloze, stav a datum úlohy dle řádku ULOHARUN
     <Fact>
     Public Sub Simulace_PakStatistiky_VysledkyAStavUlohy()
         UiPripravit()
@@ -53,6 +53,11 @@ Public Class UiVypocetTests
             Assert.EndsWith("PRGSTATG [1/1] konec zpracování", File.ReadAllLines(Path.Combine(u, "log.txt")).Last())
             Assert.Equal("STATISTIKY", Info(u, "STAV"))
             Assert.Equal("U1", Hlavni.LstVarianta.SelectedItems(0).Text)
+
+            ' ZENRAFEN: registr porovnání úlohy; řádek bez výstupního stavu stav úlohy nemění
+            Polozka(Hlavni.MenuSim, "Zalozit registr porovnani").PerformClick()
+            Assert.StartsWith("U1;0;", File.ReadAllLines(Path.Combine(u, "rz_ulo.txt"))(1))
+            Assert.Equal("STATISTIKY", Info(u, "STAV"))
         Finally
             UiZavrit()
         End Try
