@@ -90,10 +90,15 @@ Public Class UiModelTests
             Assert.Contains("<td>P1</td><td>1</td><td>jedna</td>", html)
             Assert.DoesNotContain("CB", html)
 
-            ' přehled ve dvou sloupcích (bez filtru): @LOG, TAA | TBB
+            ' přehled ve dvou sloupcích (volba se uloží do ui.cfg; bez filtru): @LOG, TAA | TBB
             f.WBMenuFS.PerformClick()
             f.WBMenuVT.PerformClick()
-            vmPOCETSLOUPCU = 2
+            PriDialogu(Of DLLTOOLS.FrmMsgBox)(Sub(m)
+                                                  m.Controls.Find("CmbMsg", True)(0).Text = "2"
+                                                  CType(m.Controls.Find("BtnYes", True)(0), Button).PerformClick()
+                                              End Sub)
+            f.WBMenuSC.PerformClick()
+            Assert.Contains("VMPOCETSLOUPCU#2", File.ReadAllLines(souboruicfg))
             f.WBMenuS.PerformClick()
             html = Stranka()
             Assert.Contains("<i>ta.txt</i></td></tr><tr><td><b>TBB</b>", html)
