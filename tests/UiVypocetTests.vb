@@ -37,11 +37,15 @@ Public Class UiVypocetTests
         UiPripravit()
         adresarexe = BinDir
         Dim u = Uloha("U1", "NOVAULOHA")
+        ' řada průtoků ve složce pro sdílená data (po optimalizaci) slouží výpočtu a v úloze nezůstane
+        Directory.CreateDirectory(Path.Combine(adresardata, "SHARED"))
+        File.Move(Path.Combine(u, "radaqm.txt"), Path.Combine(adresardata, "SHARED", "radaqm.txt"))
         Hlavni.Show()
         Try
             Vybrat("U1")
             Polozka(Hlavni.MenuSim, "Simulace").PerformClick()
             Assert.True(File.Exists(Path.Combine(u, "prfvscas.txt")))
+            Assert.False(File.Exists(Path.Combine(u, "radaqm.txt")))
             Assert.False(File.Exists(Path.Combine(u, "err.txt")))
             Assert.Equal("SIMULACE", Info(u, "STAV"))
             Assert.NotEqual("01.01.2026 00:00:00", Info(u, "DATUM"))

@@ -8,6 +8,7 @@ Partial Public Module ModulePublic
 	'Provedení výpočtu vybrané úlohy: programy ULOHARUN (seznam "PROGRAM parametry;..." ze složky aplikace) spouštěné
 	's parametry složka úlohy, UI N, zámek Y, parametry programu, krok, uplynulé sekundy, střed okna; vrací ERR/OKMSG/OK
 	Public Function provedeniVypoctu(ByVal programy As Object, ByVal stavvystup As Object, ByVal poradi As Object, ByVal pocet As Object, ByVal stredx As Object, ByVal stredy As Object, ByVal obrazovka As Object) As Object
+		Dim sdilene As New List(Of String)
 		On Error GoTo chyba
 		If poradi = 0 Then vypocetzacatek = Now
 		Dim souborerr As String = "", soubormsg As String = ""
@@ -15,6 +16,13 @@ Partial Public Module ModulePublic
 			If r(1) = "@ERR" Then souborerr = adresarvar & "\" & r(2)
 			If r(1) = "@MSG" Then soubormsg = adresarvar & "\" & r(2)
 		Next
+		'sdílená data složky úloh, která v úloze chybí, jsou v úloze po dobu výpočtu
+		Dim sdilena As String = FrmMain.LstUloziste.SelectedItems(0).Text & "\" & fslozkashared
+		If Directory.Exists(sdilena) Then
+			For Each f In Directory.GetFiles(sdilena)
+				If Not File.Exists(adresarvar & "\" & Path.GetFileName(f)) Then File.Copy(f, adresarvar & "\" & Path.GetFileName(f)) : sdilene.Add(adresarvar & "\" & Path.GetFileName(f))
+			Next
+		End If
 		provedeniVypoctu = "OK"
 		For Each program As String In Split(programy, ";")
 			Dim p() As String = Split(Trim(program), " ", 2)
@@ -25,9 +33,11 @@ Partial Public Module ModulePublic
 			If File.Exists(souborerr) Then GoTo chyba
 			If File.Exists(soubormsg) Then provedeniVypoctu = "OKMSG"
 		Next
+		sdilene.ForEach(Sub(f) File.Delete(f))
 		If stavvystup <> "" Then ulohaStav(stavvystup)
 		Exit Function
 chyba:
+		sdilene.ForEach(Sub(f) File.Delete(f))
 		provedeniVypoctu = "ERR"
 		ulohaStav("ERR")
 	End Function
