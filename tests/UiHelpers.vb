@@ -1,4 +1,3 @@
-Imports System.Windows.Forms
 Imports UI
 
 ' Pomocné funkce testů UI: UI běží v procesu testů (výchozí instance formulářů), soubory v dočasné složce.

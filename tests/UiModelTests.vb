@@ -1,4 +1,3 @@
-Imports System.Windows.Forms
 Imports UI
 
 ' UI: výpis datového modelu (vypisDatovehoModelu) do FrmViewHtml; stránka se čte ze souboru, který WebBrowser zobrazuje.

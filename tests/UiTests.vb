@@ -1,4 +1,3 @@
-Imports System.Windows.Forms
 Imports UI
 
 ' UI: hlavní okno v procesu testů (pod Xvfb), jeho obslužné procedury a soubory, které zapisuje.

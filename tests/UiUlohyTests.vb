@@ -1,4 +1,3 @@
-Imports System.Windows.Forms
 Imports UI
 
 ' UI: operace s úlohami z nabídky Úloha a tlačítek u seznamu úloh (hlavní okno v procesu testů, pod Xvfb).

@@ -1,4 +1,3 @@
-Imports System.Windows.Forms
 Imports UI
 
 ' UI: výpočty (provedeniVypoctu spouští PRGSIMUL, PRGSTATG, ZENRAFEN z bin/), editor dat (stand-in EDITOR.exe) a nápověda,
