@@ -31,7 +31,7 @@ Public Module Helpers
 
     ''' <summary>
     ''' Spustí bin/&lt;program&gt;.exe pod mono s argumenty; uživatelská data (ApplicationData) jdou do slozkaUzivatele.
-    ''' Vrací návratový kód; po 120 s proces ukončí a vrací -999.
+    ''' Vrací návratový kód; po 120 s proces ukončí a vrací -999. Chybový výstup neúspěšného běhu připíše do vstools-stderr.log v dočasné složce.
     ''' </summary>
     Public Function Spustit(program As String, slozkaUzivatele As String, ParamArray args() As String) As Integer
         Dim psi As New ProcessStartInfo("mono")
@@ -42,11 +42,14 @@ Public Module Helpers
         psi.UseShellExecute = False
         psi.EnvironmentVariables("MONO_IOMAP") = "all"
         psi.EnvironmentVariables("XDG_CONFIG_HOME") = slozkaUzivatele
+        psi.RedirectStandardError = True
         Using p = Process.Start(psi)
+            Dim chyby = p.StandardError.ReadToEndAsync()
             If Not p.WaitForExit(120000) Then
                 p.Kill()
                 Return -999
             End If
+            If p.ExitCode <> 0 Then File.AppendAllText(Path.Combine(Path.GetTempPath(), "vstools-stderr.log"), psi.Arguments & vbLf & chyby.Result & vbLf)
             Return p.ExitCode
         End Using
     End Function
