@@ -31,7 +31,8 @@ Public Module Helpers
 
     ''' <summary>
     ''' Spustí bin/&lt;program&gt;.exe pod mono s argumenty; uživatelská data (ApplicationData) jdou do slozkaUzivatele.
-    ''' Vrací návratový kód; po 120 s proces ukončí a vrací -999. Chybový výstup neúspěšného běhu připíše do vstools-stderr.log v dočasné složce.
+    ''' Vrací návratový kód; po 120 s proces ukončí a vrací -999. Chybový výstup neúspěšného běhu připíše do vstools-stderr.log
+    ''' v dočasné složce. Pád samotného mono (kód 1, zřídka pod Xvfb) se zkusí ještě jednou.
     ''' </summary>
     Public Function Spustit(program As String, slozkaUzivatele As String, ParamArray args() As String) As Integer
         Dim psi As New ProcessStartInfo("mono")
@@ -43,15 +44,18 @@ Public Module Helpers
         psi.EnvironmentVariables("MONO_IOMAP") = "all"
         psi.EnvironmentVariables("XDG_CONFIG_HOME") = slozkaUzivatele
         psi.RedirectStandardError = True
-        Using p = Process.Start(psi)
-            Dim chyby = p.StandardError.ReadToEndAsync()
-            If Not p.WaitForExit(120000) Then
-                p.Kill()
-                Return -999
-            End If
-            If p.ExitCode <> 0 Then File.AppendAllText(Path.Combine(Path.GetTempPath(), "vstools-stderr.log"), psi.Arguments & vbLf & chyby.Result & vbLf)
-            Return p.ExitCode
-        End Using
+        For pokus = 1 To 2
+            Using p = Process.Start(psi)
+                Dim chyby = p.StandardError.ReadToEndAsync()
+                If Not p.WaitForExit(120000) Then
+                    p.Kill()
+                    Return -999
+                End If
+                If p.ExitCode <> 0 Then File.AppendAllText(Path.Combine(Path.GetTempPath(), "vstools-stderr.log"), psi.Arguments & vbLf & chyby.Result & vbLf)
+                If p.ExitCode <> 1 Or pokus = 2 Then Return p.ExitCode
+            End Using
+        Next
+        Return -1
     End Function
 
     ''' <summary>zapíše textový soubor (řádky CRLF, bez značky BOM) a vytvoří jeho složku</summary>
