@@ -83,7 +83,7 @@ Nastala_chyba:
 				If File.Exists(soubor) Then File.Delete(soubor)
 				Using zip As ZipArchive = ZipFile.Open(soubor, ZipArchiveMode.Create)
 					For Each f In Directory.GetFiles(adresarvar)
-						If Path.GetFileName(f) <> souborZamku() Then zip.CreateEntryFromFile(f, Path.GetFileName(f))
+						If Path.GetFileName(f) <> fsouborlock Then zip.CreateEntryFromFile(f, Path.GetFileName(f))
 					Next
 					For Each t In tabulky
 						If Not File.Exists(adresarvar & "\" & t(1)) And File.Exists(souborUlohy(t(1))) Then zip.CreateEntryFromFile(souborUlohy(t(1)), t(1))
@@ -111,7 +111,7 @@ Nastala_chyba:
 					.ChkLstBoxFiles.Tag = adresarvar
 					.ChkLstBoxFiles.Items.Clear()
 					For Each f In Directory.GetFiles(adresarvar)
-						If Path.GetFileName(f) <> fsouborinfo And Path.GetFileName(f) <> souborZamku() Then .ChkLstBoxFiles.Items.Add(Path.GetFileName(f))
+						If Path.GetFileName(f) <> fsouborinfo And Path.GetFileName(f) <> fsouborlock Then .ChkLstBoxFiles.Items.Add(Path.GetFileName(f))
 					Next
 					.LstBoxText.Items.Clear()
 					For n = 1 To 6
@@ -199,7 +199,7 @@ Nastala_chyba:
 		Dim cil As String = ulohaCil(FrmMain.LstVarianta.SelectedItems(0).Text)
 		If cil = "" Then Exit Sub
 		Call infoUlozit(True, zdroj & "\" & fsouborinfo, True, True, "", "", "", "", "", "", "", "", "")
-		If zamky.Remove(zdroj) Then File.Delete(zdroj & "\" & souborZamku())
+		If zamky.Remove(zdroj) Then File.Delete(zdroj & "\" & fsouborlock)
 		Directory.Move(zdroj, cil)
 		Call ulohaVybrat()
 		Exit Sub
@@ -252,10 +252,10 @@ Nastala_chyba:
 		For Each slozka In slozky
 			Dim vlastnik As String = zamekUlohy(slozka)
 			If stav = "A" And (vlastnik = "" Or vlastnik = uzivatel) Then
-				File.WriteAllText(slozka & "\" & souborZamku(), uzivatel)
+				File.WriteAllText(slozka & "\" & fsouborlock, uzivatel)
 				If Not zamky.Contains(slozka) Then zamky.Add(slozka)
 			ElseIf stav = "D" And vlastnik = uzivatel Then
-				File.Delete(slozka & "\" & souborZamku())
+				File.Delete(slozka & "\" & fsouborlock)
 				zamky.Remove(slozka)
 			End If
 		Next
@@ -392,18 +392,10 @@ Nastala_chyba:
 		Return Directory.GetDirectories(uloziste).Where(Function(s) Path.GetFileName(s) <> fslozkashared And File.Exists(s & "\" & fsouborinfo)).ToList()
 	End Function
 
-	'Název souboru zámku úlohy (FILE#@LOCK#)
-	Private Function souborZamku() As String
-		souborZamku = ""
-		For Each r In cfgRadky(souborprgcfg, "FILE")
-			If r(1) = "@LOCK" Then souborZamku = r(2)
-		Next
-	End Function
-
 	'Uživatel, který úlohu uzamkl ("" = úloha není uzamčena)
 	Private Function zamekUlohy(ByVal slozka As String) As String
 		zamekUlohy = ""
-		If File.Exists(slozka & "\" & souborZamku()) Then zamekUlohy = Trim(File.ReadAllText(slozka & "\" & souborZamku()))
+		If File.Exists(slozka & "\" & fsouborlock) Then zamekUlohy = Trim(File.ReadAllText(slozka & "\" & fsouborlock))
 	End Function
 
 	'Úloha uzamčená jiným uživatelem (se zprávou)

@@ -13,6 +13,7 @@ Partial Public Module ModulePublic
 	Public souboruiset As String = adresarusr & "\uiset.cfg"        'složky úloh a výběr uživatele
 	Public fsouborinfo As String = ""                               'FILE#@INFO#
 	Public fsouborlog As String = ""                                'FILE#@LOG#
+	Public fsouborlock As String = ""                               'FILE#@LOCK#
 	Public fslozkashared As String = "SHARED"
 
 	'Nastavení (ui.cfg) ================================================================================================
@@ -73,9 +74,11 @@ Partial Public Module ModulePublic
 		If cfgHodnota(souboruicfg, "VMPOCETSLOUPCU") <> "" Then vmPOCETSLOUPCU = cfgHodnota(souboruicfg, "VMPOCETSLOUPCU")
 		fsouborinfo = ""
 		fsouborlog = ""
+		fsouborlock = ""
 		For Each r In cfgRadky(souborprgcfg, "FILE")
 			If r(1) = "@INFO" Then fsouborinfo = r(2)
 			If r(1) = "@LOG" Then fsouborlog = r(2)
+			If r(1) = "@LOCK" Then fsouborlock = r(2)
 		Next
 
 		'sestavení: zadané, jinak aktuální/uložené, není-li v UIMODE, pak první z UIMODE
