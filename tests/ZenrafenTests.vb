@@ -13,10 +13,13 @@ Public Class ZenrafenTests
         Return File.ReadAllLines(soubor, Text.Encoding.Default)
     End Function
 
-    ' N1 stejný, N2 změněný, N3 jen v hlavní úloze, N4 jen v porovnávané (je poslední ve svém souboru)
+    ' N1 stejný, N2 změněný, N3 jen v hlavní úloze, N4 jen v porovnávané (je poslední ve svém souboru);
+    ' charakteristika N1/101 jen v hlavní úloze, za posledním nalezeným záznamem porovnávané
     Private Shared Sub DveUlohy(koren As String, ByRef u1 As String, ByRef u2 As String, Optional sestaveni2 As String = "VS")
         u1 = Uloha(Path.Combine(koren, "hlavni"), "VS", "N1;Alfa;P1;1.5;10", "N2;Beta;P2;2;20", "N3;Gama;P3;3;30")
         u2 = Uloha(Path.Combine(koren, "varianta"), sestaveni2, "N1;Alfa;P1;1.5;10", "N2;Beta;P2;2.5;20", "N4;Delta;P4;4;40")
+        Zapsat(Path.Combine(u1, "nachar.txt"), "NADRZ_ID;KOTA;OBJEM;PLOCHA;CHAR", "N1;100;1;1;A", "N1;101;2;2;A")
+        Zapsat(Path.Combine(u2, "nachar.txt"), "NADRZ_ID;KOTA;OBJEM;PLOCHA;CHAR", "N1;100;1;1;A")
     End Sub
 
     <Fact>
@@ -34,8 +37,10 @@ Public Class ZenrafenTests
         Assert.EndsWith("nenalezen", r(i + 1))
         i = Array.FindIndex(r, Function(x) x.Contains(";N4;Delta;P4;4;40"))
         Assert.EndsWith("nenalezen", r(i - 1))
-        Assert.DoesNotContain(r, Function(x) x.Contains(";N1;"))
-        Assert.Contains(r, Function(x) x.EndsWith(": 3 (v 1 tabulkách)"))
+        Assert.DoesNotContain(r, Function(x) x.Contains(";N1;Alfa"))
+        i = Array.FindIndex(r, Function(x) x.Contains(";N1;101;2;2;A"))
+        Assert.EndsWith("nenalezen", r(i + 1))
+        Assert.Contains(r, Function(x) x.EndsWith(": 4 (v 2 tabulkách)"))
         ' úspěšný konec: chybový soubor je smazán, log končí
         Assert.False(File.Exists(Path.Combine(u1, "err.txt")))
         Assert.EndsWith("konec zpracování", Radky(Path.Combine(u1, "log.txt")).Last())
@@ -55,7 +60,7 @@ Public Class ZenrafenTests
         ' řádek úlohy: ULOHA;ULOHA_TYP;DTM_POROV;ROZDIL_EX;ROZDILR;ROZDILXP;ROZDILXM;...
         Dim ulo = Radky(Path.Combine(u1, "rz_ulo.txt"))(2).Split(";"c)
         Assert.Equal({"varianta", "1"}, ulo.Take(2))
-        Assert.Equal({"1", "1", "1", "1"}, ulo.Skip(3).Take(4))
+        Assert.Equal({"1", "1", "1", "2"}, ulo.Skip(3).Take(4))
         Assert.StartsWith("varianta;varianta;VS;", Radky(Path.Combine(u1, "rz_inf.txt"))(2))
         ' data: hlavní úloha (ROZDIL_TYP 0), změněný (1), chybějící jen s klíčem (2), přidaný (3)
         Dim dat = Radky(Path.Combine(u1, "rz_datnadrz.txt"))
@@ -64,6 +69,7 @@ Public Class ZenrafenTests
         Assert.Contains(dat, Function(x) x.StartsWith("varianta;1;2;N3;;"))
         Assert.Contains(dat, Function(x) x.StartsWith("varianta;1;3;N4;Delta;P4;4;40"))
         Assert.DoesNotContain(dat, Function(x) x.Contains(";N1;"))
+        Assert.Contains(Radky(Path.Combine(u1, "rz_datnachar.txt")), Function(x) x.StartsWith("varianta;1;2;N1;101;;"))
 
         Assert.Equal(0, Spustit("ZENRAFEN", usr, u1, "N", "N", "X", "RZ", "DELETE", "ALL"))
         Assert.Empty(Directory.GetFiles(u1, "rz_*"))

@@ -252,6 +252,7 @@ Partial Public Class FrmMain
             oddelovat1 = Split(primkl1, ";")
 
             For a = 0 To UBound(sloupcek1, 2)
+                stejny = False
                 For b = zacatek To UBound(sloupceksoub1, 2)
                     stejny = True
                     For e = 0 To UBound(oddelovat1) 'projiti cely prkl cely zaznam
@@ -357,9 +358,12 @@ Partial Public Class FrmMain
 
                         End If
                         Exit For
-                    Else
-                        ' Reached only at the last file-2 record when nothing matched, so the
-                        ' file-1 record counts as missing in task 2.
+                    End If
+dalsibs:
+                Next b
+                If stejny = False Then
+                        ' Reached when no file-2 record from zacatek on matched, also when every
+                        ' file-2 record was matched before, so the file-1 record counts as missing in task 2.
                         pocet0 = pocet0 + 1
                         pocetnenal2 = pocetnenal2 + 1
 
@@ -404,10 +408,7 @@ Partial Public Class FrmMain
 
                             End If
                         End If
-                        Exit For
-                    End If
-dalsibs:
-                Next b
+                End If
 dalsia:
                 If a / 1000 = System.Math.Round(a / 1000) Then LblUkN.Text = "[2/2] " & a
             Next a
