@@ -143,6 +143,9 @@ Public Class UiVypocetTests
             Dim html = File.ReadAllText(Path.Combine(adresartmp, "datovymodel.html"))
             Assert.Contains("<h2><b>NADRZ</b> Nadrze [NADRZ]</h2>", html)
             Assert.Contains("<td>N1</td>", html)
+            ' hledání v seznamu tabulek bere vybranou tabulku z nápovědy
+            UI.My.MyProject.Forms.FrmViewHtml.WBMenuDDo.PerformClick()
+            Assert.Contains("<td>N1</td>", File.ReadAllText(Path.Combine(adresartmp, "datovymodel.html")))
         Finally
             UiZavrit()
         End Try

@@ -171,6 +171,7 @@ chyba:
 				polozka.SubItems.Add(r(5))
 				polozka.Tag = r(1)
 				polozka.ToolTipText = r(2)
+				polozka.Selected = (r(1) = vmTABLE)
 			Next
 		End If
 
