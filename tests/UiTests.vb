@@ -246,7 +246,12 @@ Public Class UiTests
                     r.DGRow.Rows(2).Cells(1).Value = "Prepocet"
                     Udalost(r.LblCloseOk, "OnClick", EventArgs.Empty)
                 End Sub)
-                Udalost(c.DGUlohaRun, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, 0))
+                ' dvojklik uvede buňku do editace; hodnota z okna řádku ji přepíše
+                c.DGUlohaRun.CurrentCell = c.DGUlohaRun.Rows(0).Cells(2)
+                c.DGUlohaRun.BeginEdit(False)
+                Assert.True(c.DGUlohaRun.IsCurrentCellInEditMode)
+                Udalost(c.DGUlohaRun, "OnCellDoubleClick", New DataGridViewCellEventArgs(2, 0))
+                c.DGUlohaRun.EndEdit()
                 OdpovedetMsgBox("BtnYes")
                 c.Close()
             End Sub)

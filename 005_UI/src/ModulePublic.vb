@@ -374,6 +374,7 @@ Partial Public Module ModulePublic
 			.Tag = ""
 			.ShowDialog()
 			If .Tag <> "OK" Then Exit Sub
+			dg.EndEdit()
 			If dg.Rows(row).IsNewRow Then row = dg.Rows.Add()
 			For i = 0 To dg.ColumnCount - 1
 				dg.Rows(row).Cells(i).Value = .DGRow.Rows(i).Cells(1).Value
