@@ -151,5 +151,10 @@ Public Class PrgsimulTests
         Assert.Contains("Chyba v datech časové řady - chybějící nebo nenumerické hodnoty (RADAQM)", err)
         Assert.Contains("objekt N1, rok 2001, měsíc 8", err)
         Assert.False(File.Exists(Path.Combine(d, "prfvscas.txt")))
+        ' chyba během výpočtu: krok a její popis
+        d = Uloha()
+        Zapsat(Path.Combine(d, "nadrz.txt"), "NADRZ_ID;NAZEV;PRF_ID;OBJ_STALE;OBJ_ZASOBNI;Q_TURB;KOTA_SPODNI;UCINNOST", "N1;Nadrz;N1;x;5;0.5;295;0.8")
+        Assert.Equal(0, Spustit("PRGSIMUL", d, d, "N", "N", "Z", "K", "N", "N", "N"))
+        Assert.Contains("""x""", File.ReadAllText(Path.Combine(d, "err.txt")))
     End Sub
 End Class

@@ -605,6 +605,8 @@ ukonceni:
 
 chyba:
 
+        If Err.Number <> 0 Then logtext = logtext & " (" & Err.Description & ")"
+
         On Error Resume Next
 
         FileClose()
