@@ -111,9 +111,7 @@ Public Class UiTests
         Directory.Delete(e, True)
         Hlavni.Show()
         Try
-            Assert.Equal(Drawing.Color.Gray, Hlavni.LstUloziste.Items(1).ForeColor)
             Assert.Empty(Polozky(Hlavni.LstVarianta))
-            Assert.Contains("neexistuje", Hlavni.LblVarianta.Text)
             Hlavni.BtnUlozisteDel.PerformClick()
             Assert.Equal({adresardata}, Polozky(Hlavni.LstUloziste))
             Hlavni.BtnUlozisteDel.PerformClick()

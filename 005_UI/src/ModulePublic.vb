@@ -249,11 +249,10 @@ Partial Public Module ModulePublic
 		Next
 	End Sub
 
-	'Zvýraznění výchozí složky úloh (UICOLORVSU), neexistující složky šedě
+	'Zvýraznění výchozí složky úloh (UICOLORVSU)
 	Public Sub resetForm()
 		For Each polozka As ListViewItem In FrmMain.LstUloziste.Items
 			polozka.ForeColor = If(uicolorvsu = "Y" And polozka.Text = adresardata, Color.Blue, Color.Black)
-			If Not Directory.Exists(polozka.Text) Then polozka.ForeColor = Color.Gray
 		Next
 	End Sub
 
@@ -261,7 +260,6 @@ Partial Public Module ModulePublic
 	Public Sub ulohyRefresh(ByVal vyber As String)
 		With FrmMain
 			.LstVarianta.Items.Clear()
-			.LblVarianta.Text = "Úlohy"
 			If .LstUloziste.SelectedItems.Count > 0 Then
 				Dim uloziste As String = .LstUloziste.SelectedItems(0).Text
 				If Directory.Exists(uloziste) Then
@@ -269,8 +267,6 @@ Partial Public Module ModulePublic
 						Dim nazev As String = Path.GetFileName(slozka)
 						If nazev <> fslozkashared And cfgHodnota(slozka & "\" & fsouborinfo, "SESTAVENI") = sestaveni Then .LstVarianta.Items.Add(nazev, nazev, -1)
 					Next
-				Else
-					.LblVarianta.Text = "Úlohy (složka úloh neexistuje)"
 				End If
 			End If
 			If vyber <> "" AndAlso .LstVarianta.Items.ContainsKey(vyber) Then .LstVarianta.Items(vyber).Selected = True
