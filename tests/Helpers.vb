@@ -63,4 +63,14 @@ Public Module Helpers
         Directory.CreateDirectory(Path.GetDirectoryName(soubor))
         File.WriteAllText(soubor, String.Join(vbCrLf, radky) & vbCrLf)
     End Sub
+
+    ''' <summary>věty tabulky (bez hlavičky) rozdělené na pole</summary>
+    Public Function Vety(soubor As String) As List(Of String())
+        Return File.ReadAllLines(soubor).Skip(1).Select(Function(r) r.Split(";"c)).ToList()
+    End Function
+
+    ''' <summary>číslo zapsané s desetinnou tečkou</summary>
+    Public Function C(x As String) As Double
+        Return Double.Parse(x, Globalization.CultureInfo.InvariantCulture)
+    End Function
 End Module

@@ -42,14 +42,6 @@ Public Class PrgsimulTests
         Return Vety(Path.Combine(d, "prfvscas.txt"))
     End Function
 
-    Private Shared Function Vety(soubor As String) As List(Of String())
-        Return File.ReadAllLines(soubor).Skip(1).Select(Function(r) r.Split(";"c)).ToList()
-    End Function
-
-    Private Shared Function C(x As String) As Double
-        Return Double.Parse(x, CultureInfo.InvariantCulture)
-    End Function
-
     ' věta profilu v měsíci
     Private Shared Function Veta(v As List(Of String()), prf As String, mesic As Integer) As String()
         Return v.Single(Function(r) r(0) = prf And r(2) = CStr(mesic))

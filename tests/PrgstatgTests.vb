@@ -29,14 +29,6 @@ Public Class PrgstatgTests
         Return d
     End Function
 
-    Private Shared Function Vety(soubor As String) As List(Of String())
-        Return File.ReadAllLines(soubor).Skip(1).Select(Function(r) r.Split(";"c)).ToList()
-    End Function
-
-    Private Shared Function C(x As String) As Double
-        Return Double.Parse(x, CultureInfo.InvariantCulture)
-    End Function
-
     ' hodnota (sloupec 6, u jakosti 7) jediné věty výstupu, která začíná danými poli
     Private Shared Function Hodnota(v As List(Of String()), sloupec As Integer, ParamArray pole() As String) As Double
         Return C(v.Single(Function(r) r.Take(pole.Length).SequenceEqual(pole))(sloupec))

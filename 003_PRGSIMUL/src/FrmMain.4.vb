@@ -13,7 +13,7 @@ Partial Public Class FrmMain
 
 
     Public Sub Simulace()
-        Dim hodnota As Object, i As Object, j As Object, t As Object, ip As Object, iu As Object, k As Object, logtext As Object
+        Dim hodnota As Object, i As Object, j As Object, t As Object, ip As Object, iu As Object, k As Object, logtext As Object, soubor As Object
         Dim paramui As Object, separator As Object, povzobrazeni As Object, klic As Object, datum As Object
         Dim typvypoctu, poradikta, poradiprf, elektrina, zapornepritoky As Object
         Dim p, inadrz, krivka, radavyparid, mesic, typpoz As Object
@@ -150,6 +150,7 @@ lblspustitdialog:
 
                 ' FILE# lines: field 2 file name in the task folder, 3 header, 4 column types, 6 table name.
                 separator = Split(hodnota, "#")
+                ReDim Preserve separator(6)
 
                 If InStr(hodnota, "SEPARATOR#", CompareMethod.Text) = 1 Then
                     odd = separator(1)
@@ -164,38 +165,26 @@ lblspustitdialog:
                 ElseIf InStr(hodnota, "FILE#@MSG#", CompareMethod.Text) = 1 Then
                     soubormsg = adresarvar & "\" & separator(2)
 
-                ElseIf InStr(hodnota, "FILE#PRFJEV#", CompareMethod.Text) = 1 Then
-                    souborprfjev = New Object() {adresarvar & "\" & separator(2), separator(3), separator(4), separator(6)}
-                ElseIf InStr(hodnota, "FILE#RADAQM#", CompareMethod.Text) = 1 Then
-                    souborradaqm = New Object() {adresarvar & "\" & separator(2), separator(3), separator(4), separator(6)}
-                ElseIf InStr(hodnota, "FILE#NADRZ#", CompareMethod.Text) = 1 Then
-                    soubornadrz = New Object() {adresarvar & "\" & separator(2), separator(3), separator(4), separator(6)}
-                ElseIf InStr(hodnota, "FILE#NACHAR#", CompareMethod.Text) = 1 Then
-                    soubornachar = New Object() {adresarvar & "\" & separator(2), separator(3), separator(4), separator(6)}
-                ElseIf InStr(hodnota, "FILE#NAVYPAR#", CompareMethod.Text) = 1 Then
-                    soubornavypar = New Object() {adresarvar & "\" & separator(2), separator(3), separator(4), separator(6)}
-                ElseIf InStr(hodnota, "FILE#RADAVYPAR#", CompareMethod.Text) = 1 Then
-                    souborradavypar = New Object() {adresarvar & "\" & separator(2), separator(3), separator(4), separator(6)}
-                ElseIf InStr(hodnota, "FILE#NAKKVP#", CompareMethod.Text) = 1 Then
-                    soubornakkvp = New Object() {adresarvar & "\" & separator(2), separator(3), separator(4), separator(6)}
-                ElseIf InStr(hodnota, "FILE#KKVPDAT#", CompareMethod.Text) = 1 Then
-                    souborkkvpdat = New Object() {adresarvar & "\" & separator(2), separator(3), separator(4), separator(6)}
-                ElseIf InStr(hodnota, "FILE#NAOSHL#", CompareMethod.Text) = 1 Then
-                    soubornaoshl = New Object() {adresarvar & "\" & separator(2), separator(3), separator(4), separator(6)}
-                ElseIf InStr(hodnota, "FILE#POZDAT#", CompareMethod.Text) = 1 Then
-                    souborpozdat = New Object() {adresarvar & "\" & separator(2), separator(3), separator(4), separator(6)}
-                ElseIf InStr(hodnota, "FILE#JEVPOZ#", CompareMethod.Text) = 1 Then
-                    souborjevpoz = New Object() {adresarvar & "\" & separator(2), separator(3), separator(4), separator(6)}
-                ElseIf InStr(hodnota, "FILE#RADAPOZ#", CompareMethod.Text) = 1 Then
-                    souborradapoz = New Object() {adresarvar & "\" & separator(2), separator(3), separator(4), separator(6)}
-                ElseIf InStr(hodnota, "FILE#JEVZDR#", CompareMethod.Text) = 1 Then
-                    souborjevzdr = New Object() {adresarvar & "\" & separator(2), separator(3), separator(4), separator(6)}
-                ElseIf InStr(hodnota, "FILE#ZDRPOZ#", CompareMethod.Text) = 1 Then
-                    souborzdrpoz = New Object() {adresarvar & "\" & separator(2), separator(3), separator(4), separator(6)}
-                ElseIf InStr(hodnota, "FILE#PRFVSCAS#", CompareMethod.Text) = 1 Then
-                    souborprfvscas = New Object() {adresarvar & "\" & separator(2), separator(3), separator(4), separator(6)}
-                ElseIf InStr(hodnota, "FILE#POZCAS#", CompareMethod.Text) = 1 Then
-                    souborpozcas = New Object() {adresarvar & "\" & separator(2), separator(3), separator(4), separator(6)}
+                ElseIf InStr(hodnota, "FILE#", CompareMethod.Text) = 1 Then
+                    soubor = New Object() {adresarvar & "\" & separator(2), separator(3), separator(4), separator(6)}
+                    Select Case UCase(separator(1))
+                        Case "PRFJEV" : souborprfjev = soubor
+                        Case "RADAQM" : souborradaqm = soubor
+                        Case "NADRZ" : soubornadrz = soubor
+                        Case "NACHAR" : soubornachar = soubor
+                        Case "NAVYPAR" : soubornavypar = soubor
+                        Case "RADAVYPAR" : souborradavypar = soubor
+                        Case "NAKKVP" : soubornakkvp = soubor
+                        Case "KKVPDAT" : souborkkvpdat = soubor
+                        Case "NAOSHL" : soubornaoshl = soubor
+                        Case "POZDAT" : souborpozdat = soubor
+                        Case "JEVPOZ" : souborjevpoz = soubor
+                        Case "RADAPOZ" : souborradapoz = soubor
+                        Case "JEVZDR" : souborjevzdr = soubor
+                        Case "ZDRPOZ" : souborzdrpoz = soubor
+                        Case "PRFVSCAS" : souborprfvscas = soubor
+                        Case "POZCAS" : souborpozcas = soubor
+                    End Select
 
                 ElseIf InStr(hodnota, "CODE#ANONE#ANO#", CompareMethod.Text) = 1 Then
                     anoneAno = separator(3)

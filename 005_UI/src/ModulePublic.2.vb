@@ -66,7 +66,7 @@ Nastala_chyba:
 
 			Case "SESTAV"
 				If ulohaZamcena(adresarvar) Then Exit Sub
-				Dim odpoved As String = FrmMsgBox.zpravaInputList(FrmMain.Text, "Sestavení úlohy " & Chr(34) & nazev & Chr(34) & ":", String.Join(";", cfgRadky(souborprgcfg, "SESTAVENI").Select(Function(r) r(1))), False, True, "QUESTION")
+				Dim odpoved As String = FrmMsgBox.zpravaInputList(FrmMain.Text, "Sestavení úlohy " & Chr(34) & nazev & Chr(34) & ":", cfgSloupec(cfgRadky(souborprgcfg, "SESTAVENI"), 1), False, True, "QUESTION")
 				If Left(odpoved, 3) <> "YES" Then Exit Sub
 				FrmMain.TxtUlohaTyp.Text = Mid(odpoved, 4)
 				Call infoUlozit(True, adresarvar & "\" & fsouborinfo, True, True, "", "", "", "", "", "", "", "", "")
@@ -141,7 +141,7 @@ Nastala_chyba:
 
 			Case "IMPUPD"
 				If ulohaZamcena(adresarvar) Then Exit Sub
-				If Not cfgRadky(souborprgcfg, "ULOHA").Any(Function(r) r(1) = FrmMain.TxtUlohaStav.Tag And r(4) = "Y") Then
+				If cfgRadek(cfgRadky(souborprgcfg, "ULOHA"), 1, FrmMain.TxtUlohaStav.Tag, 4, "Y") Is Nothing Then
 					FrmMsgBox.zprava(FrmMain.Text, "Pro stav řešení úlohy " & Chr(34) & FrmMain.TxtUlohaStav.Text & Chr(34) & " nelze aktualizační sadu načíst!", False, False, "CRITICAL")
 					Exit Sub
 				End If
@@ -327,10 +327,15 @@ Nastala_chyba:
 		Dim ulohy As List(Of String) = ulohySlozky(uloziste)
 		Dim pocet As Integer = 0
 		For Each t In tabulkyUlohy("")
-			Dim soubory = ulohy.Select(Function(u) u & "\" & t(1)).ToList()
-			If t(3) = "Y" And soubory.Count > 0 AndAlso soubory.All(Function(s) File.Exists(s) AndAlso File.ReadAllBytes(s).SequenceEqual(File.ReadAllBytes(soubory(0)))) Then
-				File.Copy(soubory(0), sdilena & "\" & t(1), True)
-				soubory.ForEach(Sub(s) File.Delete(s))
+			Dim stejne As Boolean = (t(3) = "Y" And ulohy.Count > 0)
+			For Each u In ulohy
+				If stejne Then stejne = File.Exists(u & "\" & t(1)) AndAlso stejneSoubory(u & "\" & t(1), ulohy(0) & "\" & t(1))
+			Next
+			If stejne Then
+				File.Copy(ulohy(0) & "\" & t(1), sdilena & "\" & t(1), True)
+				For Each u In ulohy
+					File.Delete(u & "\" & t(1))
+				Next
 				pocet += 1
 			End If
 		Next
@@ -389,7 +394,21 @@ Nastala_chyba:
 
 	'Úlohy složky úloh (podsložky s info souborem)
 	Private Function ulohySlozky(ByVal uloziste As String) As List(Of String)
-		Return Directory.GetDirectories(uloziste).Where(Function(s) Path.GetFileName(s) <> fslozkashared And File.Exists(s & "\" & fsouborinfo)).ToList()
+		ulohySlozky = New List(Of String)
+		For Each s In Directory.GetDirectories(uloziste)
+			If Path.GetFileName(s) <> fslozkashared And File.Exists(s & "\" & fsouborinfo) Then ulohySlozky.Add(s)
+		Next
+	End Function
+
+	'Soubory se stejným obsahem (bajt po bajtu)
+	Private Function stejneSoubory(ByVal soubor1 As String, ByVal soubor2 As String) As Boolean
+		Dim b1() As Byte = File.ReadAllBytes(soubor1)
+		Dim b2() As Byte = File.ReadAllBytes(soubor2)
+		If UBound(b1) <> UBound(b2) Then Return False
+		For i = 0 To UBound(b1)
+			If b1(i) <> b2(i) Then Return False
+		Next
+		Return True
 	End Function
 
 	'Uživatel, který úlohu uzamkl ("" = úloha není uzamčena)

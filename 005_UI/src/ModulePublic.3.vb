@@ -33,11 +33,11 @@ Partial Public Module ModulePublic
 			If File.Exists(souborerr) Then GoTo chyba
 			If File.Exists(soubormsg) Then provedeniVypoctu = "OKMSG"
 		Next
-		sdilene.ForEach(Sub(f) File.Delete(f))
+		For Each f In sdilene : File.Delete(f) : Next
 		If stavvystup <> "" Then ulohaStav(stavvystup)
 		Exit Function
 chyba:
-		sdilene.ForEach(Sub(f) File.Delete(f))
+		For Each f In sdilene : File.Delete(f) : Next
 		provedeniVypoctu = "ERR"
 		ulohaStav("ERR")
 	End Function
@@ -57,7 +57,7 @@ chyba:
 		Dim p() As String = Split(Trim(editorprg), " ", 2)
 		Dim soubor As String = adresarvar & "\" & p(1)
 		Dim vzor As String = adresarexe & "\" & p(1)
-		Dim wm3 As Boolean = cfgRadky(souborprgcfg, "SESTAVENI").Exists(Function(r) r(1) = sestaveni And r(6) = "Y")
+		Dim wm3 As Boolean = cfgRadek(cfgRadky(souborprgcfg, "SESTAVENI"), 1, sestaveni, 6, "Y") IsNot Nothing
 		If uicheckwm3 = "Y" And wm3 And LCase(Path.GetExtension(soubor)) = ".wm3" AndAlso File.Exists(vzor) AndAlso File.GetLastWriteTime(vzor) > File.GetLastWriteTime(soubor) Then
 			If FrmMsgBox.zprava(FrmMain.Text, "Je dostupná novější verze souboru projektu WebMap." & vbCrLf & "Aktualizovat soubor úlohy?", True, False, "QUESTION") = "YES" Then File.Copy(vzor, soubor, True)
 		End If
@@ -72,7 +72,7 @@ chyba:
 			vmFILTRSESTAVENI = True
 			vmVSECHNYTABULKY = True
 			vmSKRYTPOZADI = False
-			Dim r = cfgRadky(souborprgcfg, "FILE").Find(Function(x) x(6) = Trim(Mid(cil, 4)))
+			Dim r = cfgRadek(cfgRadky(souborprgcfg, "FILE"), 6, Trim(Mid(cil, 4)))
 			If vmTYP = "D" And Trim(Mid(cil, 4)) <> "" And r IsNot Nothing Then vmTABLE = r(1)
 			vypisDatovehoModelu()
 		ElseIf InStr(cil, "://") > 0 Or LCase(Left(cil, 7)) = "mailto:" Then
@@ -100,7 +100,7 @@ chyba:
 		'tabulky: systémové soubory jen se všemi tabulkami, filtr sestavení dle ULOHACOPYCOMPARE, sdílená (referenční) data dle WBMenuG
 		Dim tabulky As New List(Of String())
 		For Each r In cfgRadky(souborprgcfg, "FILE")
-			Dim cc = radkycc.Find(Function(x) x(1) = sestaveni And x(2) = r(1))
+			Dim cc = cfgRadek(radkycc, 1, sestaveni, 2, r(1))
 			If Left(r(1), 1) = "@" Then
 				If vmVSECHNYTABULKY Then tabulky.Add(r)
 			ElseIf (cc IsNot Nothing Or Not vmFILTRSESTAVENI) And (f.WBMenuG.Checked Or cc Is Nothing OrElse cc(7) <> "Y") Then
@@ -123,11 +123,11 @@ chyba:
 		If InStr(vmTYP, "T") > 0 Then
 			html.Append("<h2>Tabulky</h2>")
 			For Each r In tabulky
-				Dim cc() As String = radkycc.Find(Function(x) x(1) = sestaveni And x(2) = r(1))
+				Dim cc() As String = cfgRadek(radkycc, 1, sestaveni, 2, r(1))
 				If cc Is Nothing Then cc = New String(12) {}
 				html.Append("<h3>" & nazevTabulky(r, f.WBMenuTCS.Checked) & "</h3>")
 				If f.WBMenuTF.Checked Then html.Append("<p>Soubor: " & textHtml(r(2)) & "</p>")
-				If f.WBMenuTS.Checked Then html.Append("<p>Sestavení: " & textHtml(String.Join(", ", radkycc.Where(Function(x) x(2) = r(1)).Select(Function(x) x(1)).Distinct())) & "</p>")
+				If f.WBMenuTS.Checked Then html.Append("<p>Sestavení: " & textHtml(Replace(cfgSloupec(radkycc, 1, True, 2, r(1)), ";", ", ")) & "</p>")
 				If f.WBMenuTP.Checked And cc(6) <> "" Then html.Append("<p>Poznámka: " & textHtml(cc(6)) & "</p>")
 				If r(3) = "" Then Continue For
 				Dim volby As New List(Of String()) From {New String() {"Sloupec", r(3)}, New String() {"Název", r(7)}}
@@ -137,15 +137,19 @@ chyba:
 				If f.WBMenuCC.Checked Then volby.Add({"Číselník", r(10)})
 				'povinnost a vstup/výstup: seznam po sloupcích, jediná hodnota platí pro celou tabulku
 				Dim pocet As Integer = UBound(Split(r(3), ";")) + 1
-				If f.WBMenuCX.Checked Then volby.Add({"Povinná položka", If(InStr(cc(5), ";") > 0, cc(5), String.Join(";", Enumerable.Repeat(cc(5), pocet)))})
-				If vmTEXTIO Then volby.Add({"Vstup/výstup", If(InStr(cc(3), ";") > 0, cc(3), String.Join(";", Enumerable.Repeat(cc(3), pocet)))})
+				If f.WBMenuCX.Checked Then volby.Add({"Povinná položka", If(InStr(cc(5), ";") > 0, cc(5), cc(5) & Replace(Space(pocet - 1), " ", ";" & cc(5)))})
+				If vmTEXTIO Then volby.Add({"Vstup/výstup", If(InStr(cc(3), ";") > 0, cc(3), cc(3) & Replace(Space(pocet - 1), " ", ";" & cc(3)))})
 				If f.WBMenuCP.Checked Then volby.Add({"Poznámka", r(11)})
 				Dim radky As New List(Of String())
+				Dim hlavicka(volby.Count - 1) As String
+				For k = 0 To volby.Count - 1 : hlavicka(k) = volby(k)(0) : Next
 				For i = 0 To pocet - 1
 					If vmJENSLOUPCESESTAVENI And InStr(cc(5), ";") > 0 And prvekSeznamu(cc(5), i) = "" Then Continue For
-					radky.Add(volby.Select(Function(v) prvekSeznamu(v(1), i)).ToArray())
+					Dim veta(volby.Count - 1) As String
+					For k = 0 To volby.Count - 1 : veta(k) = prvekSeznamu(volby(k)(1), i) : Next
+					radky.Add(veta)
 				Next
-				html.Append(tabulkaHtml(volby.Select(Function(v) v(0)).ToArray(), radky))
+				html.Append(tabulkaHtml(hlavicka, radky))
 			Next
 		End If
 
@@ -153,12 +157,20 @@ chyba:
 		If InStr(vmTYP, "C") > 0 Then
 			html.Append("<h2>Číselníky</h2>")
 			Dim kody = cfgRadky(souborprgcfg, "CODE")
-			Dim pouzite As String = ";" & String.Join(";", tabulky.Select(Function(x) x(10))) & ";"
-			For Each ciselnik In kody.Select(Function(x) x(1)).Distinct()
+			Dim pouzite As String = ";" & cfgSloupec(tabulky, 10) & ";"
+			Dim vypsane As String = ";"
+			For Each k In kody
+				Dim ciselnik As String = k(1)
+				If InStr(vypsane, ";" & ciselnik & ";") > 0 Then Continue For
+				vypsane = vypsane & ciselnik & ";"
 				If vmFILTRSESTAVENI And InStr(pouzite, ";" & ciselnik & ";") = 0 Then Continue For
-				Dim def = cfgRadky(souborprgcfg, "CODEDEF").Find(Function(x) x(1) = ciselnik)
+				Dim def = cfgRadek(cfgRadky(souborprgcfg, "CODEDEF"), 1, ciselnik)
 				html.Append("<h3>" & If(def Is Nothing, textHtml(ciselnik), "<b>" & textHtml(def(2)) & "</b> " & textHtml(def(3)) & If(f.WBMenuTCS.Checked, " [" & textHtml(ciselnik) & "]", "")) & "</h3>")
-				html.Append(tabulkaHtml({"Položka", "Hodnota", "Popis"}, kody.Where(Function(x) x(1) = ciselnik).Select(Function(x) New String() {x(2), x(3), x(4)}).ToList()))
+				Dim polozky As New List(Of String())
+				For Each x In kody
+					If x(1) = ciselnik Then polozky.Add({x(2), x(3), x(4)})
+				Next
+				html.Append(tabulkaHtml({"Položka", "Hodnota", "Popis"}, polozky))
 			Next
 		End If
 
@@ -177,7 +189,7 @@ chyba:
 
 		'data tabulky vybrané úlohy po stránkách, s filtrem WBMenuDFiltr (FILTR, SLOUPEC:FILTR, SLOUPEC:NULL, SLOUPEC:NOTNULL)
 		If vmTYP = "D" Then
-			Dim r = cfgRadky(souborprgcfg, "FILE").Find(Function(x) x(1) = vmTABLE)
+			Dim r = cfgRadek(cfgRadky(souborprgcfg, "FILE"), 1, vmTABLE)
 			If r Is Nothing Then
 				html.Append("<p>Vyberte tabulku v seznamu vlevo.</p>")
 			ElseIf Not File.Exists(adresarvar & "\" & r(2)) Then
@@ -220,7 +232,7 @@ chyba:
 				f.WBMenuDInfo.Text = radky.Count & " záznamů"
 				f.WBMenuDInfo.ToolTipText = "Filtr: " & If(f.WBMenuDFiltr.Text = "", "všechny záznamy", f.WBMenuDFiltr.Text)
 				html.Append("<h2>" & nazevTabulky(r, True) & "</h2><p>Úloha: " & textHtml(adresarvar) & ", záznamy " & ((strana - 1) * vmRADKUSTRANKY + 1) & "–" & Math.Min(strana * vmRADKUSTRANKY, radky.Count) & " z " & radky.Count & "</p>")
-				html.Append(tabulkaHtml(Split(r(3), ";"), radky.Skip((strana - 1) * vmRADKUSTRANKY).Take(vmRADKUSTRANKY).ToList()))
+				html.Append(tabulkaHtml(Split(r(3), ";"), radky.GetRange((strana - 1) * vmRADKUSTRANKY, Math.Min(vmRADKUSTRANKY, radky.Count - (strana - 1) * vmRADKUSTRANKY))))
 			End If
 		End If
 

@@ -54,6 +54,27 @@ Partial Public Module ModulePublic
 		Next
 	End Function
 
+	'První řádek konfigurace s hodnotou v sloupci (a hodnotou2 v sloupci2), jinak Nothing
+	Public Function cfgRadek(ByVal radky As List(Of String()), ByVal sloupec As Integer, ByVal hodnota As String, Optional ByVal sloupec2 As Integer = 0, Optional ByVal hodnota2 As String = Nothing) As String()
+		For Each r In radky
+			If r(sloupec) = hodnota And (hodnota2 Is Nothing OrElse r(sloupec2) = hodnota2) Then Return r
+		Next
+		Return Nothing
+	End Function
+
+	'Hodnoty sloupce řádků konfigurace oddělené ";" (ruzne: každá jednou; sloupecfiltru: jen řádky s hodnotou filtr)
+	Public Function cfgSloupec(ByVal radky As List(Of String()), ByVal sloupec As Integer, Optional ByVal ruzne As Boolean = False, Optional ByVal sloupecfiltru As Integer = -1, Optional ByVal filtr As String = "") As String
+		Dim seznam As String = ""
+		Dim pocet As Integer = 0
+		For Each r In radky
+			If sloupecfiltru >= 0 AndAlso r(sloupecfiltru) <> filtr Then Continue For
+			If ruzne And pocet > 0 AndAlso InStr(";" & seznam & ";", ";" & r(sloupec) & ";") > 0 Then Continue For
+			seznam = seznam & If(pocet > 0, ";", "") & r(sloupec)
+			pocet += 1
+		Next
+		Return seznam
+	End Function
+
 	'První hodnota klíče (ui.cfg, uiset.cfg, info soubor úlohy)
 	Public Function cfgHodnota(ByVal soubor As String, ByVal klic As String) As String
 		For Each pole In cfgRadky(soubor, klic)
@@ -84,7 +105,7 @@ Partial Public Module ModulePublic
 		'sestavení: zadané, jinak aktuální/uložené, není-li v UIMODE, pak první z UIMODE
 		Dim sestavenirady = cfgRadky(souborprgcfg, "SESTAVENI")
 		Dim seznam As String = ";" & uimode & ";"
-		If uimode = "" Then seznam = ";" & String.Join(";", sestavenirady.Select(Function(r) r(1))) & ";"
+		If uimode = "" Then seznam = ";" & cfgSloupec(sestavenirady, 1) & ";"
 		If ses = "" Then ses = If(obnovit, sestaveni, cfgHodnota(souboruiset, "SESTAVENI"))
 		If InStr(seznam, ";" & ses & ";") = 0 Or ses = "" Then ses = Split(seznam, ";")(1)
 		sestaveni = ses
@@ -119,7 +140,7 @@ Partial Public Module ModulePublic
 			menuNaplnit(.MenuEdit, "ULOHAEDIT", 6, 7, 10)
 			menuNaplnit(.MenuNap, "ULOHAHELP", 5, 6, 0)
 			Dim uvod As New ToolStripMenuItem("Úvodní dialog")
-			AddHandler uvod.Click, Sub() FrmUvod.Show()
+			AddHandler uvod.Click, AddressOf uvodClick
 			.MenuNap.DropDownItems.Add(uvod)
 
 			'položky menu Úloha a tlačítka dle ULOHAMENU (S standard, N skrýt, A admin, Y vždy)
@@ -173,7 +194,17 @@ Partial Public Module ModulePublic
 	'Položky menu (a tlačítka) z řádků ULOHARUN/ULOHAEDIT/ULOHAHELP aktuálního sestavení, řazené dle pořadí
 	Private Sub menuNaplnit(ByVal menu As ToolStripMenuItem, ByVal klic As String, ByVal coladmin As Integer, ByVal colpopis As Integer, ByVal coltlacitko As Integer)
 		menu.DropDownItems.Clear()
-		For Each r In cfgRadky(souborprgcfg, klic).Where(Function(x) x(1) = sestaveni And (x(coladmin) <> "Y" Or uiadmin = "Y")).OrderBy(Function(x) Val(x(2)))
+		Dim radky As New List(Of String())
+		For Each x In cfgRadky(souborprgcfg, klic)
+			If x(1) = sestaveni And (x(coladmin) <> "Y" Or uiadmin = "Y") Then
+				Dim j As Integer = radky.Count
+				While j > 0 AndAlso Val(radky(j - 1)(2)) > Val(x(2))
+					j -= 1
+				End While
+				radky.Insert(j, x)
+			End If
+		Next
+		For Each r In radky
 			If Val(r(2)) = 0 Then
 				menu.Text = r(3)
 			ElseIf r(3) = "-" Then
@@ -195,6 +226,11 @@ Partial Public Module ModulePublic
 		Next
 	End Sub
 
+	'Nápověda - Úvodní dialog
+	Private Sub uvodClick(ByVal sender As Object, ByVal e As EventArgs)
+		FrmUvod.Show()
+	End Sub
+
 	'Tag položky pro FrmMain.menuClick (EDIT bez editoru, není-li stav úlohy mezi povolenými)
 	Private Function tagPolozky(ByVal klic As String, ByVal r() As String) As String
 		If klic = "ULOHARUN" Then Return "RUN#" & r(4) & "#" & r(5) & "#" & r(7) & "#" & r(9) & "#" & r(10)
@@ -208,7 +244,10 @@ Partial Public Module ModulePublic
 		If File.Exists(souboruicfg) AndAlso New FileInfo(souboruicfg).IsReadOnly Then Exit Sub
 		Dim radky As New List(Of String)
 		If File.Exists(souboruicfg) Then radky.AddRange(File.ReadAllLines(souboruicfg))
-		Dim i As Integer = radky.FindIndex(Function(r) Split(r, "#")(0) = klic)
+		Dim i As Integer = -1
+		For j = radky.Count - 1 To 0 Step -1
+			If Split(radky(j), "#")(0) = klic Then i = j
+		Next
 		If i < 0 Then radky.Add(klic & "#" & hodnota) Else radky(i) = klic & "#" & hodnota
 		File.WriteAllLines(souboruicfg, radky)
 	End Sub
@@ -263,7 +302,9 @@ Partial Public Module ModulePublic
 			If .LstUloziste.SelectedItems.Count > 0 Then
 				Dim uloziste As String = .LstUloziste.SelectedItems(0).Text
 				If Directory.Exists(uloziste) Then
-					For Each slozka In Directory.GetDirectories(uloziste).OrderBy(Function(s) s)
+					Dim slozky() As String = Directory.GetDirectories(uloziste)
+					Array.Sort(slozky)
+					For Each slozka In slozky
 						Dim nazev As String = Path.GetFileName(slozka)
 						If nazev <> fslozkashared And cfgHodnota(slozka & "\" & fsouborinfo, "SESTAVENI") = sestaveni Then .LstVarianta.Items.Add(nazev, nazev, -1)
 					Next
