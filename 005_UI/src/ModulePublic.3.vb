@@ -157,6 +157,7 @@ chyba:
 		If InStr(vmTYP, "C") > 0 Then
 			html.Append("<h2>Číselníky</h2>")
 			Dim kody = cfgRadky(souborprgcfg, "CODE")
+			Dim definice = cfgRadky(souborprgcfg, "CODEDEF")
 			Dim pouzite As String = ";" & cfgSloupec(tabulky, 10) & ";"
 			Dim vypsane As String = ";"
 			For Each k In kody
@@ -164,7 +165,7 @@ chyba:
 				If InStr(vypsane, ";" & ciselnik & ";") > 0 Then Continue For
 				vypsane = vypsane & ciselnik & ";"
 				If vmFILTRSESTAVENI And InStr(pouzite, ";" & ciselnik & ";") = 0 Then Continue For
-				Dim def = cfgRadek(cfgRadky(souborprgcfg, "CODEDEF"), 1, ciselnik)
+				Dim def = cfgRadek(definice, 1, ciselnik)
 				html.Append("<h3>" & If(def Is Nothing, textHtml(ciselnik), "<b>" & textHtml(def(2)) & "</b> " & textHtml(def(3)) & If(f.WBMenuTCS.Checked, " [" & textHtml(ciselnik) & "]", "")) & "</h3>")
 				Dim polozky As New List(Of String())
 				For Each x In kody
