@@ -28,6 +28,10 @@ Public Class DllToolsTests
         v = ClassArrays.raditPole2d(p, "2", "D", "A", Nothing)
         Assert.Equal("a,a,b,b", Sloupec(v, 0))
         Assert.Equal("9,11,x,10", Sloupec(v, 1))
+        ' D s prázdnou buňkou, pak N: buňka, která není datum, je nejmenší
+        p(2, 2) = ""
+        v = ClassArrays.raditPole2d(p, "2;1", "D;N", "A;A", Nothing)
+        Assert.Equal("x,9,11,10", Sloupec(v, 1))
     End Sub
 
     <Fact>

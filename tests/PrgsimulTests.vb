@@ -25,7 +25,7 @@ Public Class PrgsimulTests
         Zapsat(Path.Combine(d, "radavypar.txt"), v.ToArray())
         Zapsat(Path.Combine(d, "radapoz.txt"), p.ToArray())
         Zapsat(Path.Combine(d, "nadrz.txt"), "NADRZ_ID;NAZEV;PRF_ID;OBJ_STALE;OBJ_ZASOBNI;Q_TURB;KOTA_SPODNI;UCINNOST", "N1;Nadrz;N1;0.5;5;0.5;295;0.8")
-        Zapsat(Path.Combine(d, "nachar.txt"), "NADRZ_ID;KOTA;OBJEM;PLOCHA;CHAR", "N1;300;0;0;", "N1;305;500;20;AS", "N1;310;2500;50;", "N1;315;5500;80;AZ", "N1;318;8000;100;")
+        Zapsat(Path.Combine(d, "nachar.txt"), "NADRZ_ID;KOTA;OBJEM;PLOCHA;CHAR", "N1;300;0;0;", "N1;305;500;20;AS", "N1;310;2500;50;", "N1;315;5500;80.4;AZ", "N1;318;8000;100;")
         Zapsat(Path.Combine(d, "navypar.txt"), "NADRZ_ID;VYPAR_ID", "N1;V1")
         Zapsat(Path.Combine(d, "nakkvp.txt"), "NADRZ_ID;KRIVKA_ID", "N1;K1")
         Zapsat(Path.Combine(d, "kkvpdat.txt"), "KRIVKA_ID;KOTA;Q", "K1;300;0", "K1;305;0.2", "K1;315;1", "K1;320;3")
@@ -70,6 +70,8 @@ Public Class PrgsimulTests
             Assert.True(C(r(11)) > 0)
             zasoba = konec
         Next
+        ' výpar v lednu z plné nádrže (plocha 80.4 ha, 10 mm za 31 dní)
+        Assert.Equal(10 / 1000 * 80.4 * 10000 / (31 * 86400), C(Veta(v, "N1", 1)(11)), 9)
         ' odtok pod plnou nádrží je MQ a přeliv nad zásobním objemem, v létě jen MQ
         Assert.Equal(0.3 + C(Veta(v, "N1", 1)(12)), C(Veta(v, "N1", 1)(8)), 9)
         Assert.Equal(0.3, C(Veta(v, "N1", 8)(8)), 9)

@@ -51,6 +51,8 @@ Public Class ClassArrays
                         Dim hod2 = pole(sloup(p2), sloupek(zac))
                         If typ(p2) = "N" And Not IsNumeric(hod1) Then hod1 = System.Double.MinValue
                         If typ(p2) = "N" And Not IsNumeric(hod2) Then hod2 = System.Double.MinValue
+                        If typ(p2) = "D" And Not IsDate(hod1) Then hod1 = System.DateTime.MinValue
+                        If typ(p2) = "D" And Not IsDate(hod2) Then hod2 = System.DateTime.MinValue
                         ' Rows belong to the same group only while every earlier sort column
                         ' equals the group's first row. The first column has no earlier columns,
                         ' so its group is every row.

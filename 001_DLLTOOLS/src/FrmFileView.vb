@@ -77,8 +77,8 @@ Public Class FrmFileView
                 If fileviewstripeimage IsNot Nothing Then fw.LblHead.Image = fileviewstripeimage
                 fw.Text = nadpis
 
-                ' Matches ".pdf" anywhere in the path, ignoring case.
-                If InStr(soubor, ".pdf", CompareMethod.Text) > 0 Then
+                ' Matches the extension ".pdf", ignoring case.
+                If LCase(IO.Path.GetExtension(soubor)) = ".pdf" Then
 
                     fw.TextView.Visible = False
                     fw.PdfView.Visible = True
@@ -116,6 +116,7 @@ Public Class FrmFileView
                 If cekat Then
                     fw.ShowInTaskbar = False
                     fw.ShowDialog()
+                    fw.Dispose()
                 Else
                     fw.ShowInTaskbar = True
                     fw.Show()
@@ -126,7 +127,7 @@ Public Class FrmFileView
                 ' Any failure while building or showing the viewer opens the file in its default
                 ' application instead.
                 Dim prc = System.Diagnostics.Process.Start(soubor, 1)
-                If cekat Then prc.WaitForExit()
+                If cekat AndAlso prc IsNot Nothing Then prc.WaitForExit()
 
             End Try
 

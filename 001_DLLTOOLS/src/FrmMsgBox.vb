@@ -149,6 +149,7 @@ Public Class FrmMsgBox
         msgbox.ShowDialog()
         ' Tag is never set by the designer, so closing the form without a button click returns
         ' Nothing rather than an answer.
-        Return msgbox.Tag
+        zpravaDialog = msgbox.Tag
+        msgbox.Dispose()
     End Function
 End Class

@@ -69,6 +69,7 @@ Public Class FrmParams
         End If
 
         FileOpen(1, cfg, OpenMode.Input)
+        If Err.Number <> 0 Then Call FrmMsgBox.zprava(Me.Text, "Konfigurační soubor aplikace cfg nelze otevřít !", False, False, "CRITICAL") : Exit Sub
 
         Do While Not EOF(1)
             line = LineInput(1)
@@ -112,6 +113,7 @@ Public Class FrmParams
         End If
 
         FileOpen(1, cfg, OpenMode.Input)
+        If Err.Number <> 0 Then Call FrmMsgBox.zprava(Me.Text, "Konfigurační soubor aplikace cfg nelze otevřít !", False, False, "CRITICAL") : Exit Sub
 
         Do While Not EOF(1)
 

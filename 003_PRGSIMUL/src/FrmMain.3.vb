@@ -18,7 +18,7 @@ Partial Public Class FrmMain
             ElseIf krok = "D" And (Not IsNumeric(pole(srok, i)) Or Not IsNumeric(pole(smesic, i)) Or Not IsNumeric(pole(sden, i))) Then
                 KontrolaCasoveRady = "Chyba v datech časové řady - nesprávný časový údaj záznamu nebo časový údaj záznamu neodpovídá časovému kroku výpočtu " & krok & " (" & nazevtabulky & ") !" & Chr(10) & "Chyba: objekt " & pole(0, i) & ", rok " & pole(srok, i) & ", měsíc " & pole(smesic, i) & ", den " & pole(sden, i) & ", den " & pole(sden, i)
             ElseIf krok = "H" And (Not IsNumeric(pole(srok, i)) Or Not IsNumeric(pole(smesic, i)) Or Not IsNumeric(pole(sden, i)) Or Not IsNumeric(pole(shodina, i))) Then
-                KontrolaCasoveRady = "Chyba v datech časové řady - nesprávný časový údaj záznamu nebo časový údaj záznamu neodpovídá časovému kroku výpočtu " & krok & " (" & nazevtabulky & ") !" & Chr(10) & "Chyba: objekt " & pole(0, i) & ", rok " & pole(srok, i) & ", měsíc " & pole(smesic, i) & ", den " & pole(sden, i) & ", den " & pole(sden, i)
+                KontrolaCasoveRady = "Chyba v datech časové řady - nesprávný časový údaj záznamu nebo časový údaj záznamu neodpovídá časovému kroku výpočtu " & krok & " (" & nazevtabulky & ") !" & Chr(10) & "Chyba: objekt " & pole(0, i) & ", rok " & pole(srok, i) & ", měsíc " & pole(smesic, i) & ", den " & pole(sden, i) & ", hodina " & pole(shodina, i)
             ElseIf krok = "M" And Not IsNumeric(pole(shodnota, i)) Then
                 KontrolaCasoveRady = "Chyba v datech časové řady - chybějící nebo nenumerické hodnoty (" & nazevtabulky & ") !" & Chr(10) & "Chyba: objekt " & pole(0, i) & ", rok " & pole(srok, i) & ", měsíc " & pole(smesic, i)
             ElseIf krok = "D" And Not IsNumeric(pole(shodnota, i)) Then

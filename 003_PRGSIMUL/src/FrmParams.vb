@@ -61,6 +61,7 @@ Public Class FrmParams
             Exit Sub
         End If
         FileOpen(1, souborcfg, OpenMode.Input)
+        If Err.Number <> 0 Then FrmMsgBox.zprava(Me.Text, "Konfigurační soubor aplikace cfg nelze otevřít !", False, False, "CRITICAL") : Exit Sub
         Do While Not EOF(1)
             b = LineInput(1)
             a = Split(b, "#")
