@@ -53,6 +53,7 @@ Public Class PrgstatgTests
 
         ' nevyužité objemy: nejmenší objem nádrže v každém měsíci (12 vět); výroba energie: průměr, minimum, maximum
         Assert.Equal(12, g.Where(Function(r) r(0) = "MZANA").Count)
+        Assert.DoesNotContain(g, Function(r) r(0) = "")
         Assert.Equal(12, g.Where(Function(r) r(0) = "MVEL").Count \ 3)
         For m = 1 To 12
             Dim mesic = sim.Where(Function(r) r(2) = CStr(m)).ToList()
@@ -81,18 +82,24 @@ Public Class PrgstatgTests
     End Sub
 
     <Fact>
-    Public Sub PravdepodobnostniPoleHladin_InterpolaceMeziSousednimiVetami()
+    Public Sub PravdepodobnostniPoleHladinSezonaANevyuziteObjemy_ZadanaData()
         ' nádrž N1, leden sedmi let: objem 7 až 1, kóta 307 až 301; věta k leží na k/7 (14.3 %, 28.6 % …)
+        ' únor N1: objem 5 (N) a 4 ve vyřazené (Y) poslední větě; profil P1 (ne nádrž) roku 2001: QN = měsíc
         Dim d = NovaSlozka()
         Dim v As New List(Of String) From {File.ReadAllLines(Path.Combine(BinDir, "prg.cfg")).Single(Function(r) r.StartsWith("FILE#PRFVSCAS#")).Split("#"c)(3)}
-        For k = 1 To 7
+        For k = 1 To 21
             Dim r = Enumerable.Repeat("-1", 44).ToArray()
             r(0) = "N1" : r(1) = CStr(2000 + k) : r(2) = "1" : r(24) = CStr(8 - k) : r(25) = CStr(308 - k) : r(33) = "N"
+            If k > 7 Then r(2) = "2" : r(24) = CStr(13 - k) : r(33) = If(k = 8, "N", "Y")
+            If k > 9 Then r(0) = "P1" : r(1) = "2001" : r(2) = CStr(k - 9) : r(5) = CStr(k - 9)
             v.Add(String.Join(";", r))
         Next
         Zapsat(Path.Combine(d, "prfvscas.txt"), v.ToArray())
-        Assert.Equal(0, Spustit("PRGSTATG", d, d, "N", "N", "N", "YN", "N", "N", "N", "N", "N", "N", "N", "N", "N", "N", "N", "N", "N", "X", "N"))
+        Assert.Equal(0, Spustit("PRGSTATG", d, d, "N", "N", "Y", "YN", "N", "N", "N", "N", "N", "N", "Y", "N", "N", "N", "N", "N", "N", "X", "N"))
         Dim g = Vety(Path.Combine(d, "grafprf.txt"))
+        ' sezóna (duben až září) profilu P1, který nezačíná větou 0: medián mezi 7 a 6
+        Assert.Equal(6.5, Hodnota(g, 6, "PQ", "P1", "L", "QN", "50.000"), 6)
+        Assert.Equal(5.0, Hodnota(g, 6, "MZANA", "N1", "R", "MINOBJEM", "2"), 6)
         Assert.Equal(305.2, Hodnota(g, 6, "PKOTA", "N1", "R", "P40"), 6)
         ' 60 % leží mezi větami 4 (57.1 %, 304) a 5 (71.4 %, 303)
         Assert.Equal(303.8, Hodnota(g, 6, "PKOTA", "N1", "R", "P60"), 6)

@@ -21,9 +21,10 @@ Partial Public Class FrmMain
         ReDim vstup(7, -1)
         jj = -1
         For ii = 0 To UBound(prfvscas, 2)
-            ' Only records flagged "N" on row 33 count towards the volume minimum.
-            If prfvscas(33, ii) = "N" Then
-                If prfvscas(24, ii) < najObj Then najObj = prfvscas(24, ii)
+            ' Only records flagged "N" on row 33 count towards the volume minimum. Once one has, the
+            ' group end is also seen on a record flagged otherwise.
+            If prfvscas(33, ii) = "N" OrElse najObj < Double.MaxValue Then
+                If prfvscas(33, ii) = "N" AndAlso prfvscas(24, ii) < najObj Then najObj = prfvscas(24, ii)
                 If ii = UBound(prfvscas, 2) OrElse prfvscas(0, ii + 1) <> prfvscas(0, ii) OrElse
                                                prfvscas(2, ii + 1) <> prfvscas(2, ii) Then
                     ' Capacity grows 1000 columns at a time so ReDim Preserve does not copy the

@@ -182,6 +182,7 @@ Partial Public Class FrmMain
         Dim qnad As Double = 0
         Dim hnad As Double = 0
         Dim kota As Double = 0
+        Dim dolniradek As Boolean = False
         Dim akYzadany
         ' Above month 12 the target is volume times mesic. Otherwise PrutokNaObjem converts the
         ' volume for that month and step.
@@ -200,9 +201,9 @@ Partial Public Class FrmMain
                 If CDbl(nachar(2, i)) >= akYzadany Then
                     qnad = CDbl(nachar(2, i))
                     hnad = CDbl(nachar(1, i))
-                    ' Interpolates only when both level and volume differ from the lower row. If
-                    ' the first row already meets the target, the lower point is still (0, 0).
-                    If hpredch <> hnad And qpredch <> qnad Then
+                    ' Interpolates only when a lower row has been read and both level and volume
+                    ' differ from it. If the first row already meets the target, its level is taken.
+                    If dolniradek And hpredch <> hnad And qpredch <> qnad Then
                         kota = interpolovat(qpredch, qnad, hpredch, hnad, akYzadany, False, False)
                     Else
                         kota = hnad
@@ -211,6 +212,7 @@ Partial Public Class FrmMain
                 Else
                     qpredch = CDbl(nachar(2, i))
                     hpredch = CDbl(nachar(1, i))
+                    dolniradek = True
                     qnad = qpredch
                     hnad = hpredch
                 End If
