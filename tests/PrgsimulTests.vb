@@ -81,6 +81,10 @@ Public Class PrgsimulTests
             Assert.Equal(C(r(6)) + C(Veta(v, "N1", m)(8)), C(r(7)), 9)
             Assert.Equal(C(r(7)) + 0.1, C(r(8)), 9)
         Next
+        ' čára objemů začíná nad objemem nádrže: kóta její první věty, ne interpolace od nuly
+        Zapsat(Path.Combine(d, "nadrz.txt"), "NADRZ_ID;NAZEV;PRF_ID;OBJ_STALE;OBJ_ZASOBNI", "N1;Nadrz;N1;0;0.3")
+        Zapsat(Path.Combine(d, "nachar.txt"), "NADRZ_ID;KOTA;OBJEM;PLOCHA;CHAR", "N1;305;500;20;AS", "N1;318;8000;100;AZ")
+        Assert.All(Simulovat(d, "Z", "K", "N").Where(Function(r) r(0) = "N1"), Sub(r) Assert.Equal(305, C(r(25)), 9))
     End Sub
 
     <Fact>

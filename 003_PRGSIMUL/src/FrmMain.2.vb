@@ -43,6 +43,7 @@ Partial Public Class FrmMain
         Dim obj2 As Double = 0
         Dim kotaobj2 As Double = 0
         Dim kotahl As Double = 0
+        Dim dolniradek As Boolean = False
         Dim objemprumu = ClassMath.PrutokNaObjem(stalenadrzeni, 1000, mesic, krok) + ClassMath.PrutokNaObjem(objem, 1000, mesic, krok)
 
         For mj = 0 To UBound(nachar, 2)
@@ -54,9 +55,9 @@ Partial Public Class FrmMain
                     obj2 = nachar(2, mj)
                     kotaobj2 = nachar(1, mj)
 
-                    ' The row's own level is taken when it matches the lower point in level or
-                    ' volume, such as the first row.
-                    If kotaobj1 <> kotaobj2 And obj1 <> obj2 Then
+                    ' The row's own level is taken when no lower row has been read, as at the first
+                    ' row, or when it matches the lower point in level or volume.
+                    If dolniradek And kotaobj1 <> kotaobj2 And obj1 <> obj2 Then
                         kotahl = ClassMath.interpolovat(obj1, obj2, kotaobj1, kotaobj2, objemprumu, 0, 0)
                     Else
                         kotahl = kotaobj2
@@ -65,6 +66,7 @@ Partial Public Class FrmMain
                 Else
                     obj1 = nachar(2, mj)
                     kotaobj1 = nachar(1, mj)
+                    dolniradek = True
                     obj2 = obj1
                     kotaobj2 = kotaobj1
                 End If
@@ -86,6 +88,7 @@ Partial Public Class FrmMain
         Dim objem2 As Double = 0
         Dim kotaobjem2 As Double = 0
         Dim objemvystup As Double = 0
+        Dim dolniradek As Boolean = False
 
         For mj = 0 To UBound(nachar, 2)
             If nachar(0, mj) = nadrzid Then
@@ -96,7 +99,7 @@ Partial Public Class FrmMain
                     objem2 = nachar(2, mj)
                     kotaobjem2 = nachar(1, mj)
 
-                    If kotaobjem1 <> kotaobjem2 And objem1 <> objem2 Then
+                    If dolniradek And kotaobjem1 <> kotaobjem2 And objem1 <> objem2 Then
                         objemvystup = ClassMath.interpolovat(kotaobjem1, kotaobjem2, objem1, objem2, kota, 0, 0)
                     Else
                         objemvystup = objem2
@@ -105,6 +108,7 @@ Partial Public Class FrmMain
                 Else
                     objem1 = nachar(2, mj)
                     kotaobjem1 = nachar(1, mj)
+                    dolniradek = True
                     objem2 = objem1
                     kotaobjem2 = kotaobjem1
                 End If
