@@ -27,6 +27,9 @@ Public Class ZenrafenTests
         Dim koren = NovaSlozka(), u1 As String = Nothing, u2 As String = Nothing
         DveUlohy(koren, u1, u2)
         Dim usr = Path.Combine(koren, "usr")
+        ' klíčem úseků toku je USEK_ID (sloupec 2): úsek U1 je jen v hlavní úloze
+        Zapsat(Path.Combine(u1, "utok.txt"), "TOK_ID;NAZEV;USEK_ID", "T1;A;U1", "T1;B;U2")
+        Zapsat(Path.Combine(u2, "utok.txt"), "TOK_ID;NAZEV;USEK_ID", "T1;B;U2", "T1;C;U3")
 
         Assert.Equal(0, Spustit("ZENRAFEN", usr, u1, "N", "N", u2, "STD", "COMPARE", "ALL"))
 
@@ -40,10 +43,17 @@ Public Class ZenrafenTests
         Assert.DoesNotContain(r, Function(x) x.Contains(";N1;Alfa"))
         i = Array.FindIndex(r, Function(x) x.Contains(";N1;101;2;2;A"))
         Assert.EndsWith("nenalezen", r(i + 1))
-        Assert.Contains(r, Function(x) x.EndsWith(": 4 (v 2 tabulkách)"))
+        i = Array.FindIndex(r, Function(x) x.EndsWith(";T1;A;U1"))
+        Assert.EndsWith("nenalezen", r(i + 1))
+        Assert.Contains(r, Function(x) x.EndsWith(": 6 (v 3 tabulkách)"))
         ' úspěšný konec: chybový soubor je smazán, log končí
         Assert.False(File.Exists(Path.Combine(u1, "err.txt")))
         Assert.EndsWith("konec zpracování", Radky(Path.Combine(u1, "log.txt")).Last())
+
+        ' prázdný soubor nádrží porovnávané úlohy: další tabulky se porovnají
+        File.WriteAllText(Path.Combine(u2, "nadrz.txt"), "")
+        Assert.Equal(0, Spustit("ZENRAFEN", usr, u1, "N", "N", u2, "STD", "COMPARE", "ALL"))
+        Assert.Contains(Radky(Path.Combine(usr, "VSTOOLS", "compare.tmp")), Function(x) x.Contains(";N1;101;2;2;A"))
     End Sub
 
     <Fact>
@@ -73,6 +83,17 @@ Public Class ZenrafenTests
 
         Assert.Equal(0, Spustit("ZENRAFEN", usr, u1, "N", "N", "X", "RZ", "DELETE", "ALL"))
         Assert.Empty(Directory.GetFiles(u1, "rz_*"))
+        Assert.False(File.Exists(Path.Combine(u1, "err.txt")))
+
+        ' zkratka tabulky (sloupec 6 v prg.cfg) jiná než její název (sloupec 1): kopie programu s vlastním prg.cfg (Spustit bere i celou cestu)
+        Dim prg = Path.Combine(koren, "prg")
+        Directory.CreateDirectory(prg)
+        For Each f In Directory.GetFiles(BinDir, "*.dll").Append(Path.Combine(BinDir, "ZENRAFEN.exe"))
+            File.Copy(f, Path.Combine(prg, Path.GetFileName(f)))
+        Next
+        File.WriteAllText(Path.Combine(prg, "prg.cfg"), File.ReadAllText(Path.Combine(BinDir, "prg.cfg")).Replace("FILE#NADRZ#", "FILE#NADRZE#"))
+        Assert.Equal(0, Spustit(Path.Combine(prg, "ZENRAFEN"), usr, u1, "N", "N", "X", "RZ", "CREATE", "ALL"))
+        Assert.StartsWith("ULOHA;ULOHA_TYP;ROZDIL_TYP;NADRZ_ID;", Radky(Path.Combine(u1, "rz_datnadrz.txt"))(0))
         Assert.False(File.Exists(Path.Combine(u1, "err.txt")))
     End Sub
 

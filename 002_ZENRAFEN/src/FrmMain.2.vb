@@ -810,7 +810,7 @@ lblspustitdialog:
 
                     For i = 0 To UBound(temparr)
                         pb2 = 5 + (i + 1) / (UBound(temparr) + 1) * 90
-                        logtext = zpracProgress(startproc, 0.5, "odstranění dat z tabulky " & tabulky(i), ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
+                        logtext = zpracProgress(startproc, pb2, "odstranění dat z tabulky " & tabulky(i), ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
                         ' Table data files also get the table name, unlike the three summary files
                         ' above.
                         ulohaRemove(temparr(i), vrcena, ulohahlavni, tabulky(i), rpm)
@@ -895,10 +895,10 @@ lblspustitdialog:
 
                 '1. vytvoření hlavičky souboru dat pro novou úlohu pokud zatím neexistuje
                 'viz. ulohasoubory - obsah získán z CFG
-                '0=FILE,1=tabulka,2=soubor,3=hlavicka,4=primakey,5=datatyp,6-délka
+                '0=FILE,1=tabulka,2=soubor,3=hlavicka,4=datatyp,5=popis,6=zkratka tabulky,8=primakey
 
                 For ii = 0 To UBound(ulohasoubory, 2)
-                    If ulohasoubory(1, ii) = tabulky(i) Then
+                    If ulohasoubory(6, ii) = tabulky(i) Then
                         If File.Exists(temparr(i)) = False Then
                             zapsatHlavicku(temparr(i), odd, "ULOHA" & odd & "ULOHA_TYP" & odd & "ROZDIL_TYP" & odd & ulohasoubory(3, ii))
                         End If
@@ -1103,6 +1103,9 @@ chyba:
             ' request.
             ukoncit = False
             Me.Enabled = True
+            ' Ends the handling of this error and arms the handler again for the next run.
+            On Error GoTo -1
+            On Error GoTo chyba
             GoTo lblspustitdialog
         End If
 

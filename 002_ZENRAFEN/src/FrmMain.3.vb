@@ -73,8 +73,8 @@ Partial Public Class FrmMain
                 'seznam sloupcu primarniho klice
                 Dim aktsloccsv1(-1) As Object
                 ' Row 8 marks key columns with "Y", and their indices form primkl1, e.g. "Y;N;Y"
-                ' gives "0;2". With no "Y", primkl1 stays empty and the keyed comparison is
-                ' skipped.
+                ' gives "0;2". With no "Y", primkl1 stays empty, and differing files (or RZA) end
+                ' in tabnendefvpriklic.
                 soub1 = Split(ulohasoubory(8, a), ";")
                 For b = 0 To UBound(soub1)
                     If soub1(b) = "Y" Then
@@ -235,7 +235,7 @@ Partial Public Class FrmMain
         FileClose(12)
 
         'precteni a projiteni celych souboru
-        If (pocet0 > 0 Or typporovnani = "RZA") And primkl1 <> "" Then
+        If pocet0 > 0 Or typporovnani = "RZA" Then
             pocet0 = 0
 
             'samotne porovnani radku
@@ -256,7 +256,7 @@ Partial Public Class FrmMain
                 For b = zacatek To UBound(sloupceksoub1, 2)
                     stejny = True
                     For e = 0 To UBound(oddelovat1) 'projiti cely prkl cely zaznam
-                        If sloupcek1(e, a) <> sloupceksoub1(e, b) Then
+                        If sloupcek1(oddelovat1(e), a) <> sloupceksoub1(oddelovat1(e), b) Then
                             stejny = False
                             ' On a mismatch the scan moves to the next file-2 record. At the last
                             ' record it falls through instead, with stejny False, so the file-1
@@ -447,12 +447,13 @@ dalsia:
         tabarr(6, tabarridx) = pocetnenal2
 
         If typporovnani = "STD" Then
-            ' Adds the record count difference. For example, pocet0 = 3 with 10 and 12 records
-            ' prints 5. Chr(41) is the closing parenthesis.
-            PrintLine(1, "Rozdíly: počet záznamů " & pocet0 + Math.Abs(pocet1 - pocet2) & " (z toho rozdílné existující záznamy: " & pocet0 & Chr(41))
+            ' Changed records and records missing in either task. For example, 3 changed records
+            ' with 1 and 2 missing print 6 (3). Chr(41) is the closing parenthesis.
+            PrintLine(1, "Rozdíly: počet záznamů " & pocetrozdil + pocetnenal1 + pocetnenal2 & " (z toho rozdílné existující záznamy: " & pocetrozdil & Chr(41))
         End If
         Return "OK"
 errproc:
+        FileClose(11, 12)
         LblUkN.Text = ""
         If typporovnani = "STD" Then
             PrintLine(1, "Rozdíly: nebylo možné vyhledat (chyba během výpočtu)")

@@ -36,7 +36,7 @@ Partial Public Class FrmMain
         ' If several rows of ulohasoubory match, the last one wins. Its row 8 holds the
         ' ;-separated Y flags.
         For i = 0 To UBound(ulohasoubory, 2)
-            If ulohasoubory(1, i) = tabulka Then req = Split(ulohasoubory(8, i), ";")
+            If ulohasoubory(6, i) = tabulka Then req = Split(ulohasoubory(8, i), ";")
         Next
 
         ' Sizes req so that req(i - 3) flags column i. Columns 0 to 2 hold the task, the task type
