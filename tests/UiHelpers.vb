@@ -47,9 +47,9 @@ Public Module UiHelpers
     End Sub
 
     ''' <summary>
-    ''' Až se otevře modální dialog typu T, provede s ním akci (časovač běží ve smyčce zpráv dialogu).
+    ''' Až se otevře modální dialog typu T, provede s ním akci (časovač běží ve smyčce zpráv dialogu); vrací časovač.
     ''' </summary>
-    Public Sub PriDialogu(Of T As Form)(akce As Action(Of T))
+    Public Function PriDialogu(Of T As Form)(akce As Action(Of T)) As Timer
         Dim casovac As New Timer With {.Interval = 50}
         AddHandler casovac.Tick, Sub()
                                      For Each f In Application.OpenForms.OfType(Of T)()
@@ -61,7 +61,8 @@ Public Module UiHelpers
                                      Next
                                  End Sub
         casovac.Start()
-    End Sub
+        Return casovac
+    End Function
 
     ''' <summary>
     ''' Odpoví na příští FrmMsgBox tlačítkem (BtnYes, BtnNe, BtnStorno); do zpravy zapíše její text.

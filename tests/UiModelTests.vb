@@ -123,6 +123,9 @@ Public Class UiModelTests
             Hlavni.MenuAdminDAT.PerformClick()
             Dim f = Pohled()
             Assert.False(f.SplitContainerMain.Panel1Collapsed)
+            ' hledání bez vybrané tabulky v seznamu
+            f.ListViewData.SelectedItems.Clear()
+            f.WBMenuDDo.PerformClick()
             Dim nadrz = f.ListViewData.Items.Cast(Of ListViewItem).First(Function(p) p.Text = "NADRZ")
             nadrz.Selected = True
             f.WBMenuDDo.PerformClick()

@@ -229,10 +229,30 @@ Public Class UiTests
                     "ULOHAHELP#A#10#Desata#d.pdf", "ULOHAHELP#A#2#Druha#b.pdf", "ULOHARUN#A#1#Vypocet#PRGSIMUL#OK##NOVAULOHA;ERR", "ULOHAMENU#A#MenuUlohaMail#N")
         Hlavni.Show()
         Try
+            ' záporný počet hodnot pole se nepřijme (jinak by se otevřel i dialog předvyplnění)
+            Dim pole As New FrmConfigRowA
+            pole.Show()
+            Dim zaporny As Action(Of Form) = Sub(d)
+                                                 d.Controls.OfType(Of TextBox).First().Text = "-5"
+                                                 d.AcceptButton.PerformClick()
+                                             End Sub
+            Dim predvyplneni As Timer = Nothing
+            PriDialogu(Of Form)(Sub(d)
+                                    zaporny(d)
+                                    predvyplneni = PriDialogu(zaporny)
+                                End Sub)
+            Udalost(pole.DGRowA, "OnCellDoubleClick", New DataGridViewCellEventArgs(1, 0))
+            predvyplneni.Stop()
+            Assert.Equal(1, pole.DGRowA.RowCount)
+            pole.Dispose()
+
             PriDialogu(Of FrmConfig)(Sub(c)
+                ' vybraný poslední řádek: pohled zůstane nahoře (počet viditelných řádků z řazené mřížky)
                 c.TabsConfig.SelectedTab = c.TabUlohaHelp
+                c.DGUlohaHelp.CurrentCell = c.DGUlohaHelp.Rows(2).Cells(1)
                 Udalost(c.TabsConfig, "OnDoubleClick", EventArgs.Empty)
                 Assert.Equal({"2", "10"}, c.DGUlohaHelp.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(1).Value)))
+                Assert.Equal(0, c.DGUlohaHelp.FirstDisplayedScrollingRowIndex)
                 PriDialogu(Of FrmConfigRow)(Sub(r)
                     Assert.Equal({"NOVAULOHA;ERR", "2"}, {r.DGRow.Rows(9).Cells(1).Value, r.DGRow.Rows(9).Cells(2).Value.ToString()})
                     PriDialogu(Of FrmConfigRowA)(Sub(a)

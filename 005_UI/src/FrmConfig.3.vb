@@ -8,12 +8,12 @@ Partial Public Class FrmConfig
 
         If sender.SelectedCells.Count > 0 Then
             ' Scrolls so the selected row sits near the middle of the view. The visible row count
-            ' is taken from DGFile for every grid. With 20 visible rows and row 25 selected, 25 -
+            ' is taken from the sorted grid. With 20 visible rows and row 25 selected, 25 -
             ' 10 + 1 = 16 becomes the first displayed row.
-            Dim delkamezi = sender.SelectedCells(0).RowIndex() - Math.Round(DGFile.DisplayedRowCount(False) / 2) + 1
+            Dim delkamezi = sender.SelectedCells(0).RowIndex() - Math.Round(sender.DisplayedRowCount(False) / 2) + 1
             ' Rows close to the top scroll fully up instead. With 20 visible rows, row 15 gives 6,
             ' which is below 11, so the view starts at 0.
-            If delkamezi < (Math.Round(DGFile.DisplayedRowCount(False) / 2) + 1) Then
+            If delkamezi < (Math.Round(sender.DisplayedRowCount(False) / 2) + 1) Then
                 delkamezi = 0
             End If
             sender.FirstDisplayedScrollingRowIndex = delkamezi

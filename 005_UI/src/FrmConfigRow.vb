@@ -69,7 +69,7 @@ Public Class FrmConfigRow
         On Error Resume Next
         ' The original value is read from the cell's Tag, so Escape reverts only cells whose Tag
         ' holds it.
-        If Not DGRow.CurrentCell.ReadOnly And e.KeyCode = Keys.Escape Then 'jestliže byla stisknuta ESC vyvolá naplnění původní hodnoty
+        If DGRow.CurrentCell IsNot Nothing AndAlso Not DGRow.CurrentCell.ReadOnly And e.KeyCode = Keys.Escape Then 'jestliže byla stisknuta ESC vyvolá naplnění původní hodnoty
             Dim RIndx = DGRow.CurrentRow.Cells(0).Value
             If DGRow.CurrentCell.Value = DGRow.CurrentCell.Tag Then
                 MsgBox("Aktuální hodnota položky """ & RIndx & """ odpovídá původní hodnotě.", MsgBoxStyle.OkOnly, "Zrušit změny")

@@ -57,7 +57,7 @@ Public Class FrmConfigRowA
         Dim cnt = DGRowA.RowCount - 1
         Dim sCnt As Object = InputBox("Nový počet hodnot pole:" & vbNewLine & "(stávající počet hodnot je " & cnt & ")", "Změna rozměru pole", cnt)
 
-        If IsNumeric(sCnt) Then
+        If IsNumeric(sCnt) AndAlso sCnt >= 0 Then
             Dim val = InputBox("Předvyplnit prázdné hodnoty:", "Předvyplnění hodnot pole")
             ' Adds one row back so the empty new-row line stays after the values.
             DGRowA.RowCount = sCnt + 1

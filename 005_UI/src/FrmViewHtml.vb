@@ -292,8 +292,8 @@ Partial Public Class FrmViewHtml
 
     Private Sub WBMenuDDo_Click(sender As Object, e As EventArgs) Handles WBMenuDDo.Click
         vmTYP = "D"
-        ' Relies on an item being selected in ListViewData.
-        vmTABLE = ListViewData.SelectedItems(0).Tag
+        ' With no item selected in ListViewData, the table shown before stays.
+        If ListViewData.SelectedItems.Count > 0 Then vmTABLE = ListViewData.SelectedItems(0).Tag
         WBMenuDNum.Tag = ""
         WBMenuDInfo.Tag = ""
         vmLISTOVANIDATY = True

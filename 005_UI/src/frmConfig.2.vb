@@ -51,12 +51,12 @@ Partial Public Class FrmConfig
     Private Sub FrmConfig_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         On Error GoTo chyba
         ' A 40 px margin is left on each side. Example: a working width of 1920 gives a width of
-        ' 1840. Height is 70% and Top is 15% of the working height; for 1040 these are 728 and
-        ' 156.
+        ' 1840. Height is 70% of the working height and Top lies 15% of it below the working
+        ' area's top; for a height of 1040 starting at 0 these are 728 and 156.
         Me.Width = Screen.FromControl(FrmMain).WorkingArea.Width - 80
         Me.Left = Screen.FromControl(FrmMain).WorkingArea.Left + 40
         Me.Height = Screen.FromControl(FrmMain).WorkingArea.Height * 0.7
-        Me.Top = Screen.FromControl(FrmMain).WorkingArea.Height * 0.15
+        Me.Top = Screen.FromControl(FrmMain).WorkingArea.Top + Screen.FromControl(FrmMain).WorkingArea.Height * 0.15
         For Each polozka As TabPage In TabsConfig.TabPages
             For Each obj As Control In polozka.Controls
                 ' This is an exact type match, so derived control types are skipped. Only direct
