@@ -619,6 +619,9 @@ chyba:
         If spustitdialog Then
             ukoncit = False
             Me.Enabled = True
+            ' Ends the handling of this error and arms the handler again for the next run.
+            On Error GoTo -1
+            On Error GoTo chyba
             GoTo lblspustitdialog
         End If
 
