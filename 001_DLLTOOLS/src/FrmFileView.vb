@@ -50,7 +50,7 @@ Public Class FrmFileView
         rs = False
     End Sub
 
-    Private Sub FrmMain_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
+    Private Sub FrmFileView_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
         Me.LblHead.Text = Me.Text()
     End Sub
 

@@ -7,7 +7,7 @@ Public Class FrmMsgBox
     ''' <summary>
     ''' The form is borderless, so LblHead acts as its title bar.
     ''' </summary>
-    Private Sub FrmMsgbox_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
+    Private Sub FrmMsgBox_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
         LblHead.Text = Text
     End Sub
 
