@@ -108,7 +108,7 @@ Setridit:
                     GoTo DalsiRadek
                 ElseIf hd(vld) = "#ISNULL#" And CStr(pole(ps(vld), fld)) <> "" Then
                     GoTo DalsiRadek
-                ElseIf hd(vld) <> "#NOTNULL#" And hd(vld) <> "#ISNULL#" And CStr(pole(ps(vld), fld)) <> CStr(hd(vld)) Then 'test shody s logikou AND
+                ElseIf hd(vld) <> "#NOTNULL#" And hd(vld) <> "#ISNULL#" And CStr(pole(ps(vld), fld)) <> hd(vld) Then 'test shody s logikou AND
                     GoTo DalsiRadek
                 End If
             Next vld
