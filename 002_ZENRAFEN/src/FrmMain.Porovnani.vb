@@ -13,25 +13,25 @@ Partial Public Class FrmMain
         On Error GoTo errproc
         'filtrovatsloupce = text ohraničený oddělovačem
         Dim a, b, c, d, e, f, g As Object
-        Dim filtrsloupce1, soub1, soub2, sloupcenazev, podminka As Object
-        Dim soubor1, soubor2, boolvz As Object
+        Dim filtrsloupce1, primklpriznaky, sloupcetypy, sloupcenazev, podminka As Object
+        Dim soubor1, soubor2, souboryexistuji As Object
         Dim pocet0, pocet1, pocet2 As Object
         Dim radek1, radek2 As Object
-        Dim sloupcek1, sloupceksoub1, zacatek, oddelovat1, stejny As Object
-        Dim rozdilyv, rozdilypole, headnotexist, rzradek1, rzradek2 As Object
-        Dim klicehazejich0, rzklicehazejich As Object
+        Dim data1, data2, zacatek, klicsloupce, stejny As Object
+        Dim rozdil1, rozdil2, radek1existuje, rzradek1, rzradek2 As Object
+        Dim polozky1, rzklic As Object
         Dim primkl1 As Object = ""
         Dim primkltyp1 As Object = ""
-        Dim primkltyp2 As Object = ""
+        Dim primklsmer1 As Object = ""
         Dim ulohaida As Object = -1
         Dim pocetrozdil As Object = 0
         Dim pocetnenal1 As Object = 0
         Dim pocetnenal2 As Object = 0
         Dim filtrsloupce() As Object
-        Dim roleoddel() As Object
-        Dim sloupcek2() As Object
-        Dim porovnatsloupcesoub1sep As Object = ""
-        Dim vypln As Object = ""
+        Dim vynechat() As Object
+        Dim nalezeno2() As Object
+        Dim porovnatsloupcesep As Object = ""
+        Dim filtr As Object = ""
 
         '*****************************************************************************************************
         'porovnání sloupců - definice
@@ -51,14 +51,14 @@ Partial Public Class FrmMain
         'určeny sloupce je co porovnavat (pokud ne prazdne)
         If InStr(porovnatsloupce, "-") > 0 Then
             filtrsloupce = Split(porovnatsloupce, "-")
-            porovnatsloupcesoub1sep = "-"
+            porovnatsloupcesep = "-"
         Else
             If porovnatsloupce <> "" Then
                 filtrsloupce = Split(porovnatsloupce, "+")
-                porovnatsloupcesoub1sep = "+"
+                porovnatsloupcesep = "+"
             Else
                 ReDim filtrsloupce(-1)
-                porovnatsloupcesoub1sep = "n"
+                porovnatsloupcesep = "n"
             End If
         End If
 
@@ -71,58 +71,58 @@ Partial Public Class FrmMain
                 ulohaida = a
 
                 'seznam sloupcu primarniho klice
-                Dim aktsloccsv1(-1) As Object
+                Dim klicindexy(-1) As Object
                 ' Row 8 marks key columns with "Y", and their indices form primkl1, e.g. "Y;N;Y"
                 ' gives "0;2". With no "Y", primkl1 stays empty, and differing files (or RZA) end
                 ' in tabnendefvpriklic.
-                soub1 = Split(ulohasoubory(8, a), ";")
-                For b = 0 To UBound(soub1)
-                    If soub1(b) = "Y" Then
-                        ReDim Preserve aktsloccsv1(UBound(aktsloccsv1) + 1)
-                        aktsloccsv1(UBound(aktsloccsv1)) = b
+                primklpriznaky = Split(ulohasoubory(8, a), ";")
+                For b = 0 To UBound(primklpriznaky)
+                    If primklpriznaky(b) = "Y" Then
+                        ReDim Preserve klicindexy(UBound(klicindexy) + 1)
+                        klicindexy(UBound(klicindexy)) = b
                     End If
                 Next b
-                primkl1 = Join(aktsloccsv1, ";")
+                primkl1 = Join(klicindexy, ";")
 
                 'typy sloupcu primarniho klice a smer razeni
-                soub2 = Split(ulohasoubory(4, a), ";")
-                Dim primklpol(UBound(aktsloccsv1)) As Object
-                Dim primkltyp(UBound(aktsloccsv1)) As Object
-                For c = 0 To UBound(aktsloccsv1)
-                    primklpol(c) = soub2(aktsloccsv1(c))
+                sloupcetypy = Split(ulohasoubory(4, a), ";")
+                Dim primklpol(UBound(klicindexy)) As Object
+                Dim primklsmer(UBound(klicindexy)) As Object
+                For c = 0 To UBound(klicindexy)
+                    primklpol(c) = sloupcetypy(klicindexy(c))
                     ' One "A" per key column, passed to raditPole2d as the sort direction.
-                    primkltyp(c) = "A"
+                    primklsmer(c) = "A"
                 Next c
                 primkltyp1 = Join(primklpol, ";")
-                primkltyp2 = Join(primkltyp, ";")
+                primklsmer1 = Join(primklsmer, ";")
 
                 'nazvy sloupcu
                 sloupcenazev = Split(ulohasoubory(3, a), ";")
-                ReDim roleoddel(UBound(sloupcenazev))
+                ReDim vynechat(UBound(sloupcenazev))
 
                 'samotne filtrovani sloupcu k porovnani v uloze1
-                For b = 0 To UBound(roleoddel)
-                    If porovnatsloupcesoub1sep = "-" Then 'zakázané sloupce
-                        roleoddel(b) = False
+                For b = 0 To UBound(vynechat)
+                    If porovnatsloupcesep = "-" Then 'zakázané sloupce
+                        vynechat(b) = False
                         For d = 0 To UBound(filtrsloupce)
                             If filtrsloupce(d) = sloupcenazev(b) Then
-                                roleoddel(b) = True
+                                vynechat(b) = True
                             End If
                         Next d
-                    ElseIf porovnatsloupcesoub1sep = "+" Then 'povolené sloupce
-                        roleoddel(b) = True
+                    ElseIf porovnatsloupcesep = "+" Then 'povolené sloupce
+                        vynechat(b) = True
                         For d = 0 To UBound(filtrsloupce)
                             If filtrsloupce(d) = sloupcenazev(b) Then
-                                roleoddel(b) = False
+                                vynechat(b) = False
                             End If
                         Next d
                     Else                           'vsechny
-                        roleoddel(b) = False
+                        vynechat(b) = False
                     End If
                 Next b
 
                 'filtrovaci podminky ve tvaru index:hodnota
-                vypln = ""
+                filtr = ""
                 ' Each name=value condition becomes index:value, joined by ";". For example,
                 ' "KOD=5" with KOD as column 2 gives "2:5". Conditions without "=" or with unknown
                 ' names are dropped.
@@ -131,8 +131,8 @@ Partial Public Class FrmMain
                         podminka = Split(filtrsloupce1(b), "=")
                         For d = 0 To UBound(sloupcenazev)
                             If sloupcenazev(d) = podminka(0) Then
-                                If vypln <> "" Then vypln = vypln & ";"
-                                vypln = vypln & d & ":" & podminka(1)
+                                If filtr <> "" Then filtr = filtr & ";"
+                                filtr = filtr & d & ":" & podminka(1)
                                 Exit For
                             End If
                         Next d
@@ -153,9 +153,9 @@ Partial Public Class FrmMain
 
         'Test existence souboru
         If Not IO.File.Exists(soubor1) Or Not IO.File.Exists(soubor2) Then
-            boolvz = False
+            souboryexistuji = False
         Else
-            boolvz = True
+            souboryexistuji = True
         End If
 
         'vypis informaci
@@ -176,7 +176,7 @@ Partial Public Class FrmMain
         End If
 
         'Soubor neexistuje
-        If boolvz = False Then GoTo soubnonex
+        If souboryexistuji = False Then GoTo soubnonex
 
         'vypocet pro vsechny radky pokud neni toto nastaveno (zbytecne)
         If kontrolaobsahu = False Then Return "OK"
@@ -240,32 +240,32 @@ Partial Public Class FrmMain
 
             'samotne porovnani radku
             If primkl1 = "" Then GoTo tabnendefvpriklic
-            sloupcek1 = DLLTOOLS.ClassIO.nacistSouborF(soubor1, ulohasoubory(3, ulohaida), ulohasoubory(4, ulohaida), odd, -1, vypln, "", LblUkN)
-            sloupceksoub1 = DLLTOOLS.ClassIO.nacistSouborF(soubor2, ulohasoubory(3, ulohaida), ulohasoubory(4, ulohaida), odd, -1, vypln, "", LblUkN)
+            data1 = DLLTOOLS.ClassIO.nacistSouborF(soubor1, ulohasoubory(3, ulohaida), ulohasoubory(4, ulohaida), odd, -1, filtr, "", LblUkN)
+            data2 = DLLTOOLS.ClassIO.nacistSouborF(soubor2, ulohasoubory(3, ulohaida), ulohasoubory(4, ulohaida), odd, -1, filtr, "", LblUkN)
             ' Sorting both arrays the same way is what lets the matching below only move forward.
-            sloupcek1 = DLLTOOLS.ClassArrays.raditPole2d(sloupcek1, primkl1, primkltyp1, primkltyp2, LblUkN)
-            sloupceksoub1 = DLLTOOLS.ClassArrays.raditPole2d(sloupceksoub1, primkl1, primkltyp1, primkltyp2, LblUkN)
+            data1 = DLLTOOLS.ClassArrays.raditPole2d(data1, primkl1, primkltyp1, primklsmer1, LblUkN)
+            data2 = DLLTOOLS.ClassArrays.raditPole2d(data2, primkl1, primkltyp1, primklsmer1, LblUkN)
 
             ' One slot per file-2 record. "OK" marks records matched by a file-1 record.
-            ReDim sloupcek2(UBound(sloupceksoub1, 2))
+            ReDim nalezeno2(UBound(data2, 2))
             zacatek = 0
-            oddelovat1 = Split(primkl1, ";")
+            klicsloupce = Split(primkl1, ";")
 
-            For a = 0 To UBound(sloupcek1, 2)
+            For a = 0 To UBound(data1, 2)
                 stejny = False
-                For b = zacatek To UBound(sloupceksoub1, 2)
+                For b = zacatek To UBound(data2, 2)
                     stejny = True
-                    For e = 0 To UBound(oddelovat1) 'projiti cely prkl cely zaznam
-                        If sloupcek1(oddelovat1(e), a) <> sloupceksoub1(oddelovat1(e), b) Then
+                    For e = 0 To UBound(klicsloupce) 'projiti cely prkl cely zaznam
+                        If data1(klicsloupce(e), a) <> data2(klicsloupce(e), b) Then
                             stejny = False
                             ' On a mismatch the scan moves to the next file-2 record. At the last
                             ' record it falls through instead, with stejny False, so the file-1
                             ' record is reported as missing in task 2.
-                            If b < UBound(sloupceksoub1, 2) Then GoTo dalsibs
+                            If b < UBound(data2, 2) Then GoTo dalsibs
                         End If
                     Next e
                     If stejny = True Then
-                        sloupcek2(b) = "OK"
+                        nalezeno2(b) = "OK"
 
                         ' Both arrays are sorted, so the scan for the next file-1 record starts
                         ' after this match. File-2 records skipped over are never marked "OK" and
@@ -274,12 +274,12 @@ Partial Public Class FrmMain
 
                         'porovnani obsah radku
                         'zjisteni rozdilu aktualniho radku
-                        For f = 0 To UBound(sloupcek1)
+                        For f = 0 To UBound(data1)
                             'podle aktualnich sloupcu v uloze 1
-                            If UBound(roleoddel) < UBound(sloupcek1) Then ReDim Preserve roleoddel(UBound(sloupcek1))
-                            ' roleoddel(f) True means the column is left out of the comparison.
+                            If UBound(vynechat) < UBound(data1) Then ReDim Preserve vynechat(UBound(data1))
+                            ' vynechat(f) True means the column is left out of the comparison.
                             ' Values are compared as strings.
-                            If CStr(sloupcek1(f, a)) <> CStr(sloupceksoub1(f, b)) And roleoddel(f) <> True Then
+                            If CStr(data1(f, a)) <> CStr(data2(f, b)) And vynechat(f) <> True Then
                                 pocet0 = pocet0 + 1
                                 pocetrozdil = pocetrozdil + 1
                                 ' pocet0 counts changed and missing records together, so vypsrad1
@@ -287,25 +287,25 @@ Partial Public Class FrmMain
                                 ' continues past the limit.
                                 If vypsrad1 = -1 Or pocet0 <= vypsrad1 Then
 
-                                    rozdilyv = ""
-                                    For d = 0 To UBound(sloupcek1)
-                                        rozdilyv = rozdilyv & odd & sloupcek1(d, a)
+                                    rozdil1 = ""
+                                    For d = 0 To UBound(data1)
+                                        rozdil1 = rozdil1 & odd & data1(d, a)
                                     Next d
-                                    rozdilypole = ""
-                                    For d = 0 To UBound(sloupceksoub1)
-                                        rozdilypole = rozdilypole & odd & sloupceksoub1(d, b)
+                                    rozdil2 = ""
+                                    For d = 0 To UBound(data2)
+                                        rozdil2 = rozdil2 & odd & data2(d, b)
                                     Next d
 
                                     If typporovnani = "STD" Then
                                         ' a + 1 is the position in the sorted file-1 array, not
                                         ' the line in the file. For example, a = 41 prints
                                         ' "0000042".
-                                        PrintLine(1, Format(a + 1, "0000000") & ": úloha 1 " & rozdilyv)
-                                        PrintLine(1, Format(a + 1, "0000000") & ": úloha 2 " & rozdilypole)
+                                        PrintLine(1, Format(a + 1, "0000000") & ": úloha 1 " & rozdil1)
+                                        PrintLine(1, Format(a + 1, "0000000") & ": úloha 2 " & rozdil2)
                                     ElseIf typporovnani = "RZ" Or typporovnani = "RZA" Then
-                                        headnotexist = False
-                                        rzradek1 = uloha1 & odd & ulohatyp0 & odd & rozdiltyp0 & rozdilyv
-                                        rzradek2 = uloha2 & odd & ulohatyp1 & odd & rozdiltyp1 & rozdilypole
+                                        radek1existuje = False
+                                        rzradek1 = uloha1 & odd & ulohatyp0 & odd & rozdiltyp0 & rozdil1
+                                        rzradek2 = uloha2 & odd & ulohatyp1 & odd & rozdiltyp1 & rozdil2
 
                                         ' A task-1 line already present in rzhlavniulohaexrows is
                                         ' not written again, but the task-2 line always is.
@@ -313,11 +313,11 @@ Partial Public Class FrmMain
                                         ' raises an error and the function returns "ERR".
                                         For g = 0 To UBound(rzhlavniulohaexrows)
                                             If rzradek1 = rzhlavniulohaexrows(g) Then
-                                                headnotexist = True
+                                                radek1existuje = True
                                                 Exit For
                                             End If
                                         Next g
-                                        If headnotexist = False Then
+                                        If radek1existuje = False Then
                                             PrintLine(1, rzradek1)
                                         End If
                                         PrintLine(1, rzradek2)
@@ -332,26 +332,26 @@ Partial Public Class FrmMain
                         ' jumps to dalsia. RZA also reports equal records, marked with rozdiltyp4.
                         If typporovnani = "RZA" Then
 
-                            rozdilyv = ""
-                            For d = 0 To UBound(sloupcek1)
-                                rozdilyv = rozdilyv & odd & sloupcek1(d, a)
+                            rozdil1 = ""
+                            For d = 0 To UBound(data1)
+                                rozdil1 = rozdil1 & odd & data1(d, a)
                             Next d
-                            rozdilypole = ""
-                            For d = 0 To UBound(sloupceksoub1)
-                                rozdilypole = rozdilypole & odd & sloupceksoub1(d, b)
+                            rozdil2 = ""
+                            For d = 0 To UBound(data2)
+                                rozdil2 = rozdil2 & odd & data2(d, b)
                             Next d
 
-                            headnotexist = False
-                            rzradek1 = uloha1 & odd & ulohatyp0 & odd & rozdiltyp0 & rozdilyv
-                            rzradek2 = uloha2 & odd & ulohatyp1 & odd & rozdiltyp4 & rozdilypole
+                            radek1existuje = False
+                            rzradek1 = uloha1 & odd & ulohatyp0 & odd & rozdiltyp0 & rozdil1
+                            rzradek2 = uloha2 & odd & ulohatyp1 & odd & rozdiltyp4 & rozdil2
 
                             For g = 0 To UBound(rzhlavniulohaexrows)
                                 If rzradek1 = rzhlavniulohaexrows(g) Then
-                                    headnotexist = True
+                                    radek1existuje = True
                                     Exit For
                                 End If
                             Next g
-                            If headnotexist = False Then
+                            If radek1existuje = False Then
                                 PrintLine(1, rzradek1)
                             End If
                             PrintLine(1, rzradek2)
@@ -369,39 +369,39 @@ dalsibs:
 
                         If vypsrad1 = -1 Or pocet0 <= vypsrad1 Then
                             'vysledkovy list
-                            rozdilyv = ""
-                            For d = 0 To UBound(sloupcek1)
-                                rozdilyv = rozdilyv & odd & sloupcek1(d, a)
+                            rozdil1 = ""
+                            For d = 0 To UBound(data1)
+                                rozdil1 = rozdil1 & odd & data1(d, a)
                             Next d
 
                             If typporovnani = "STD" Then
-                                PrintLine(1, Format(a + 1, "0000000") & ": úloha 1 " & rozdilyv)
+                                PrintLine(1, Format(a + 1, "0000000") & ": úloha 1 " & rozdil1)
                                 PrintLine(1, Format(a + 1, "0000000") & ": úloha 2 - záznam nenalezen")
                             ElseIf typporovnani = "RZ" Or typporovnani = "RZA" Then
                                 '26.02.2021 11:49 - záznam s chybějícím klíčem
-                                klicehazejich0 = Split(rozdilyv, odd)
-                                Dim klicehazejich1(UBound(klicehazejich0)) As Object
-                                For d = 0 To UBound(oddelovat1)
-                                    ' Splitting rozdilyv gives an empty first element because
-                                    ' rozdilyv starts with odd, so field i sits at index i+1.
+                                polozky1 = Split(rozdil1, odd)
+                                Dim klicpolozky(UBound(polozky1)) As Object
+                                For d = 0 To UBound(klicsloupce)
+                                    ' Splitting rozdil1 gives an empty first element because
+                                    ' rozdil1 starts with odd, so field i sits at index i+1.
                                     ' Example: fields "7" and "x" split to "", "7", "x", and key
                                     ' index 0 fills slot 1. Non-key slots stay Nothing and join as
                                     ' empty fields.
-                                    klicehazejich1(oddelovat1(d) + 1) = klicehazejich0(oddelovat1(d) + 1)
+                                    klicpolozky(klicsloupce(d) + 1) = polozky1(klicsloupce(d) + 1)
                                 Next d
-                                rzklicehazejich = Join(klicehazejich1, odd)
+                                rzklic = Join(klicpolozky, odd)
 
-                                headnotexist = False
-                                rzradek1 = uloha1 & odd & ulohatyp0 & odd & rozdiltyp0 & rozdilyv
-                                rzradek2 = uloha2 & odd & ulohatyp1 & odd & rozdiltyp2 & rzklicehazejich
+                                radek1existuje = False
+                                rzradek1 = uloha1 & odd & ulohatyp0 & odd & rozdiltyp0 & rozdil1
+                                rzradek2 = uloha2 & odd & ulohatyp1 & odd & rozdiltyp2 & rzklic
 
                                 For g = 0 To UBound(rzhlavniulohaexrows)
                                     If rzradek1 = rzhlavniulohaexrows(g) Then
-                                        headnotexist = True
+                                        radek1existuje = True
                                         Exit For
                                     End If
                                 Next g
-                                If headnotexist = False Then
+                                If radek1existuje = False Then
                                     PrintLine(1, rzradek1)
                                 End If
                                 PrintLine(1, rzradek2)
@@ -414,18 +414,18 @@ dalsia:
             Next a
 
             'zaznamy ulohy 2, ktere v uloze 1 chybi
-            For a = 0 To UBound(sloupcek2)
-                If sloupcek2(a) <> "OK" Then
+            For a = 0 To UBound(nalezeno2)
+                If nalezeno2(a) <> "OK" Then
                     pocetnenal1 = pocetnenal1 + 1
-                    rozdilypole = ""
-                    For d = 0 To UBound(sloupceksoub1)
-                        rozdilypole = rozdilypole & odd & sloupceksoub1(d, a)
+                    rozdil2 = ""
+                    For d = 0 To UBound(data2)
+                        rozdil2 = rozdil2 & odd & data2(d, a)
                     Next d
                     If typporovnani = "STD" Then
                         PrintLine(1, Format(a + 1, "0000000") & ": úloha 1 - záznam nenalezen")
-                        PrintLine(1, Format(a + 1, "0000000") & ": úloha 2 " & rozdilypole)
+                        PrintLine(1, Format(a + 1, "0000000") & ": úloha 2 " & rozdil2)
                     ElseIf typporovnani = "RZ" Or typporovnani = "RZA" Then
-                        PrintLine(1, uloha2 & odd & ulohatyp1 & odd & rozdiltyp3 & rozdilypole)
+                        PrintLine(1, uloha2 & odd & ulohatyp1 & odd & rozdiltyp3 & rozdil2)
                     End If
                 End If
             Next a
