@@ -19,20 +19,20 @@ Partial Public Class FrmMain
 
         Dim i, j, k As Object
 
-        'stávající had.
-        Dim had As Object = DLLTOOLS.ClassIO.nacistHlavicku(soubor)
-        ' One C per header column, so the request has the same column count as the header.
-        Dim poleHad() As Object = Split(had, odd)
-        For i = 0 To UBound(poleHad)
-            poleHad(i) = "C"
+        'stávající hlavička.
+        Dim hlavicka As Object = DLLTOOLS.ClassIO.nacistHlavicku(soubor)
+        ' One C per header column, so the type list has the same column count as the header.
+        Dim poleHlavicka() As Object = Split(hlavicka, odd)
+        For i = 0 To UBound(poleHlavicka)
+            poleHlavicka(i) = "C"
         Next
-        Dim zadost As Object = Join(poleHad, odd)
+        Dim typy As Object = Join(poleHlavicka, odd)
 
-        Dim bloky As Object = DLLTOOLS.ClassIO.nacistSoubor(soubor, had, zadost, odd, -1, LblUkN)
+        Dim bloky As Object = DLLTOOLS.ClassIO.nacistSoubor(soubor, hlavicka, typy, odd, -1, LblUkN)
 
         If UBound(bloky) = -1 Then Return "ERR"
 
-        Dim req(), param As Object
+        Dim req(), radek As Object
         ' If several rows of ulohasoubory match, the last one wins. Its row 8 holds the
         ' ;-separated Y flags.
         For i = 0 To UBound(ulohasoubory, 2)
@@ -44,12 +44,12 @@ Partial Public Class FrmMain
         ReDim Preserve req(UBound(bloky) - 3)
 
         'zápis záhlaví
-        DLLTOOLS.ClassIO.zapsatHlavicku(soubor, odd, had)
+        DLLTOOLS.ClassIO.zapsatHlavicku(soubor, odd, hlavicka)
 
         ' All rows were read into bloky first, because they are written back to the same file
         ' after its header.
-        Dim vstreaming As Object = FreeFile()
-        FileOpen(vstreaming, soubor, OpenMode.Append)
+        Dim cislosouboru As Object = FreeFile()
+        FileOpen(cislosouboru, soubor, OpenMode.Append)
 
         Dim pridat As Object
         For j = 0 To UBound(bloky, 2)
@@ -79,15 +79,15 @@ Partial Public Class FrmMain
                 End If
             End If
             If pridat = True Then
-                param = bloky(0, j)
+                radek = bloky(0, j)
                 For i = 1 To UBound(bloky)
-                    param = param & odd & bloky(i, j)
+                    radek = radek & odd & bloky(i, j)
                 Next
-                PrintLine(vstreaming, param)
+                PrintLine(cislosouboru, radek)
             End If
         Next
 
-        FileClose(vstreaming)
+        FileClose(cislosouboru)
 
         Return "OK"
 
