@@ -15,11 +15,11 @@ Partial Public Class FrmMain
     Public Sub Vypocet()
         Dim hodnota As Object, i As Object, ii As Object, iii As Object, iv As Object
         Dim paramui As Object, rpm As Object, pocvyp As Object, zpracovani As Object
-        Dim povzobrazeni, ulohazak, separator, tabulky, ulohahlavni, ulohavedl, soutmp, soutmp2, pp, soubortab As Object
-        Dim rozdilex, rozdilxp, rozdilxm, rozdilr, pocrozdtab, pb, pb2, vrcena, vedlradek, vedlarr, novytxt As Object
+        Dim povzobrazeni, ulohazak, polozky, tabulky, ulohahlavni, ulohavedl, soutmp, soutmp2, pp, soubortab As Object
+        Dim rozdilex, rozdilxp, rozdilxm, rozdilr, pocrozdtab, pb, pb2, vrcena, radek, radekpole, novytxt As Object
         Dim cmdargs() As Object
         Dim spustitdialog As Boolean
-        Dim ptabarr(), stabarr(), temparr(), arrvedl() As Object
+        Dim ptabarr(), stabarr(), souborrzdat(), arrhlavni() As Object
         Dim arrrz(,) As Object
 
         On Error GoTo chyba
@@ -260,94 +260,94 @@ lblspustitdialog:
 
                 ' Config lines are "#"-separated: for FILE#@ entries field 2 holds a file name
                 ' relative to the main folder, and for CODE entries field 3 holds the code value.
-                separator = Split(hodnota, "#")
+                polozky = Split(hodnota, "#")
 
                 ' CompareMethod.Text makes every key test a case-insensitive prefix match.
                 If InStr(hodnota, "SEPARATOR#", CompareMethod.Text) = 1 Then
-                    odd = separator(1)
+                    odd = polozky(1)
                     If odd = "" Then odd = "#"
 
                 ElseIf InStr(hodnota, "FILE#@LOG#", CompareMethod.Text) = 1 Then
-                    souborlog = adresarvar & "\" & separator(2)
+                    souborlog = adresarvar & "\" & polozky(2)
 
                 ElseIf InStr(hodnota, "FILE#@ERR#", CompareMethod.Text) = 1 Then
-                    souborerr = adresarvar & "\" & separator(2)
+                    souborerr = adresarvar & "\" & polozky(2)
 
                 ElseIf InStr(hodnota, "FILE#@MSG#", CompareMethod.Text) = 1 Then
-                    soubormsg = adresarvar & "\" & separator(2)
+                    soubormsg = adresarvar & "\" & polozky(2)
 
                 ElseIf InStr(hodnota, "FILE#@INFO#", CompareMethod.Text) = 1 Then
-                    souborinf = adresarvar & "\" & separator(2)
+                    souborinf = adresarvar & "\" & polozky(2)
                     ' The same info file name is used in both task folders.
-                    souborinf2 = adresarvar2 & "\" & separator(2)
+                    souborinf2 = adresarvar2 & "\" & polozky(2)
 
                 ElseIf InStr(hodnota, "FILE#@RZ_ULO#", CompareMethod.Text) = 1 Then
-                    souborrzulo(0) = adresarvar & "\" & separator(2)
+                    souborrzulo(0) = adresarvar & "\" & polozky(2)
                     souborrzulo(1) = "ULOHA;ULOHA_TYP;DTM_POROV;ROZDIL_EX;ROZDILR;ROZDILXP;ROZDILXM;CESTA;RZ_TYP"
                     souborrzulo(2) = "C;C;C;N;N;N;C"
                     souborrzulo(3) = "RZ_ULO"
 
                 ElseIf InStr(hodnota, "FILE#@RZ_TAB#", CompareMethod.Text) = 1 Then
-                    souborrztab(0) = adresarvar & "\" & separator(2)
+                    souborrztab(0) = adresarvar & "\" & polozky(2)
                     souborrztab(1) = "ULOHA;TAB_ID;TAB_NM;ROZDIL_EX;ROZDILR;ROZDILXP;ROZDILXM"
                     souborrztab(2) = "C;C;C;C;C;N;N"
                     souborrztab(3) = "RZ_TAB"
 
                 ElseIf InStr(hodnota, "FILE#@RZ_INF#", CompareMethod.Text) = 1 Then
-                    souborrzinf(0) = adresarvar & "\" & separator(2)
+                    souborrzinf(0) = adresarvar & "\" & polozky(2)
                     souborrzinf(1) = "ULOHA;ULOHA_ID;SESTAVENI;DATUM;STAV;TEXT1;TEXT2;TEXT3;TEXT4;TEXT5;TEXT6"
                     souborrzinf(2) = "C;C;C;C;C;C;C;C;C;C;C"
                     souborrzinf(3) = "RZ_INF"
 
                 ElseIf InStr(hodnota, "FILE#@RZ_DAT#", CompareMethod.Text) = 1 Then
-                    souborrzdatnm = adresarvar & "\" & separator(2)
+                    souborrzdatnm = adresarvar & "\" & polozky(2)
                     If InStr(souborrzdatnm, "*") = 0 Then
                         souborrzdatnm = Mid(souborrzdatnm, 1, InStrRev(souborrzdatnm, ".") - 1) & Replace(souborrzdatnm, ".", "*.", InStrRev(souborrzdatnm, "."), 1)
                     End If
 
                 ElseIf InStr(hodnota, "FILE#", CompareMethod.Text) = 1 Then
-                    separator = Split(hodnota, "#")
+                    polozky = Split(hodnota, "#")
                     ReDim Preserve ulohasoubory(8, UBound(ulohasoubory, 2) + 1)
 
                     ' Only fields 0 to 8 are kept; missing fields stay Nothing.
                     For i = 0 To 8
-                        If i <= UBound(separator) Then ulohasoubory(i, UBound(ulohasoubory, 2)) = separator(i)
+                        If i <= UBound(polozky) Then ulohasoubory(i, UBound(ulohasoubory, 2)) = polozky(i)
                     Next
 
                 ElseIf InStr(hodnota, "UI#", CompareMethod.Text) = 1 Then
-                    separator = Split(hodnota, "#")
+                    polozky = Split(hodnota, "#")
                     ReDim Preserve ulohazak(3, UBound(ulohazak, 2) + 1)
 
                     For i = 0 To 3
-                        If i <= UBound(separator) Then ulohazak(i, UBound(ulohazak, 2)) = separator(i)
+                        If i <= UBound(polozky) Then ulohazak(i, UBound(ulohazak, 2)) = polozky(i)
                     Next
 
                 ElseIf InStr(hodnota, "CODE#RZ_ROZDILEX#0", CompareMethod.Text) = 1 Then
-                    rozdilex0 = separator(3)
+                    rozdilex0 = polozky(3)
 
                 ElseIf InStr(hodnota, "CODE#RZ_ROZDILEX#1", CompareMethod.Text) = 1 Then
-                    rozdilex1 = separator(3)
+                    rozdilex1 = polozky(3)
 
                 ElseIf InStr(hodnota, "CODE#RZ_ULOHATYP#0", CompareMethod.Text) = 1 Then
-                    ulohatyp0 = separator(3)
+                    ulohatyp0 = polozky(3)
 
                 ElseIf InStr(hodnota, "CODE#RZ_ULOHATYP#1", CompareMethod.Text) = 1 Then
-                    ulohatyp1 = separator(3)
+                    ulohatyp1 = polozky(3)
 
                 ElseIf InStr(hodnota, "CODE#RZ_ROZDILTYP#0", CompareMethod.Text) = 1 Then
-                    rozdiltyp0 = separator(3)
+                    rozdiltyp0 = polozky(3)
 
                 ElseIf InStr(hodnota, "CODE#RZ_ROZDILTYP#1", CompareMethod.Text) = 1 Then
-                    rozdiltyp1 = separator(3)
+                    rozdiltyp1 = polozky(3)
 
                 ElseIf InStr(hodnota, "CODE#RZ_ROZDILTYP#2", CompareMethod.Text) = 1 Then
-                    rozdiltyp2 = separator(3)
+                    rozdiltyp2 = polozky(3)
 
                 ElseIf InStr(hodnota, "CODE#RZ_ROZDILTYP#3", CompareMethod.Text) = 1 Then
-                    rozdiltyp3 = separator(3)
+                    rozdiltyp3 = polozky(3)
 
                 ElseIf InStr(hodnota, "CODE#RZ_ROZDILTYP#4", CompareMethod.Text) = 1 Then
-                    rozdiltyp4 = separator(3)
+                    rozdiltyp4 = polozky(3)
 
                 End If
 
@@ -458,28 +458,28 @@ lblspustitdialog:
 
             Do While EOF(1) = False
 
-                separator = Split(LineInput(1), "#")
+                polozky = Split(LineInput(1), "#")
 
-                If separator(0) = "ULOHA_ID" Then
-                    infarr(2, 0) = separator(1)
-                ElseIf separator(0) = "SESTAVENI" Then
-                    infarr(3, 0) = separator(1)
-                ElseIf separator(0) = "DATUM" Then
-                    infarr(4, 0) = separator(1)
-                ElseIf separator(0) = "STAV" Then
-                    infarr(5, 0) = separator(1)
-                ElseIf separator(0) = "TEXT1" Then
-                    infarr(6, 0) = separator(1)
-                ElseIf separator(0) = "TEXT2" Then
-                    infarr(7, 0) = separator(1)
-                ElseIf separator(0) = "TEXT3" Then
-                    infarr(8, 0) = separator(1)
-                ElseIf separator(0) = "TEXT4" Then
-                    infarr(9, 0) = separator(1)
-                ElseIf separator(0) = "TEXT5" Then
-                    infarr(10, 0) = separator(1)
-                ElseIf separator(0) = "TEXT6" Then
-                    infarr(11, 0) = separator(1)
+                If polozky(0) = "ULOHA_ID" Then
+                    infarr(2, 0) = polozky(1)
+                ElseIf polozky(0) = "SESTAVENI" Then
+                    infarr(3, 0) = polozky(1)
+                ElseIf polozky(0) = "DATUM" Then
+                    infarr(4, 0) = polozky(1)
+                ElseIf polozky(0) = "STAV" Then
+                    infarr(5, 0) = polozky(1)
+                ElseIf polozky(0) = "TEXT1" Then
+                    infarr(6, 0) = polozky(1)
+                ElseIf polozky(0) = "TEXT2" Then
+                    infarr(7, 0) = polozky(1)
+                ElseIf polozky(0) = "TEXT3" Then
+                    infarr(8, 0) = polozky(1)
+                ElseIf polozky(0) = "TEXT4" Then
+                    infarr(9, 0) = polozky(1)
+                ElseIf polozky(0) = "TEXT5" Then
+                    infarr(10, 0) = polozky(1)
+                ElseIf polozky(0) = "TEXT6" Then
+                    infarr(11, 0) = polozky(1)
                 End If
 
             Loop
@@ -498,28 +498,28 @@ lblspustitdialog:
 
                 Do While EOF(1) = False
 
-                    separator = Split(LineInput(1), "#")
+                    polozky = Split(LineInput(1), "#")
 
-                    If separator(0) = "ULOHA_ID" Then
-                        infarr(2, 1) = separator(1)
-                    ElseIf separator(0) = "SESTAVENI" Then
-                        infarr(3, 1) = separator(1)
-                    ElseIf separator(0) = "DATUM" Then
-                        infarr(4, 1) = separator(1)
-                    ElseIf separator(0) = "STAV" Then
-                        infarr(5, 1) = separator(1)
-                    ElseIf separator(0) = "TEXT1" Then
-                        infarr(6, 1) = separator(1)
-                    ElseIf separator(0) = "TEXT2" Then
-                        infarr(7, 1) = separator(1)
-                    ElseIf separator(0) = "TEXT3" Then
-                        infarr(8, 1) = separator(1)
-                    ElseIf separator(0) = "TEXT4" Then
-                        infarr(9, 1) = separator(1)
-                    ElseIf separator(0) = "TEXT5" Then
-                        infarr(10, 1) = separator(1)
-                    ElseIf separator(0) = "TEXT6" Then
-                        infarr(11, 1) = separator(1)
+                    If polozky(0) = "ULOHA_ID" Then
+                        infarr(2, 1) = polozky(1)
+                    ElseIf polozky(0) = "SESTAVENI" Then
+                        infarr(3, 1) = polozky(1)
+                    ElseIf polozky(0) = "DATUM" Then
+                        infarr(4, 1) = polozky(1)
+                    ElseIf polozky(0) = "STAV" Then
+                        infarr(5, 1) = polozky(1)
+                    ElseIf polozky(0) = "TEXT1" Then
+                        infarr(6, 1) = polozky(1)
+                    ElseIf polozky(0) = "TEXT2" Then
+                        infarr(7, 1) = polozky(1)
+                    ElseIf polozky(0) = "TEXT3" Then
+                        infarr(8, 1) = polozky(1)
+                    ElseIf polozky(0) = "TEXT4" Then
+                        infarr(9, 1) = polozky(1)
+                    ElseIf polozky(0) = "TEXT5" Then
+                        infarr(10, 1) = polozky(1)
+                    ElseIf polozky(0) = "TEXT6" Then
+                        infarr(11, 1) = polozky(1)
                     End If
 
                 Loop
@@ -597,17 +597,17 @@ lblspustitdialog:
         ' not both.
         For i = 0 To UBound(tabulky)
 
-            separator = Split(tabulky(i), "@")
-            ReDim Preserve separator(2)
+            polozky = Split(tabulky(i), "@")
+            ReDim Preserve polozky(2)
 
-            If InStr(separator(1), "+") > 0 And InStr(separator(1), "-") > 0 Then
-                logtext = "Chybná definice volání aplikace, nelze kombinovat nastavení sloupců pro porovnání výčtem a vyloučením zároveň (tabulka " & separator(0) & ")."
+            If InStr(polozky(1), "+") > 0 And InStr(polozky(1), "-") > 0 Then
+                logtext = "Chybná definice volání aplikace, nelze kombinovat nastavení sloupců pro porovnání výčtem a vyloučením zároveň (tabulka " & polozky(0) & ")."
                 GoTo chyba
             End If
 
-            tabulky(i) = separator(0)
-            ptabarr(i) = separator(1)
-            stabarr(i) = separator(2)
+            tabulky(i) = polozky(0)
+            ptabarr(i) = polozky(1)
+            stabarr(i) = polozky(2)
         Next
 
         ' rozdilex starts as rozdilex0 and switches to rozdilex1 once any table reports a flag of
@@ -700,11 +700,11 @@ lblspustitdialog:
             ulohazak = raditPole2d(ulohazak, "2", "C", "A", LblUkN)
 
             'názvy souborů dat jednotlivých tabulek
-            ReDim temparr(UBound(tabulky))
-            For i = 0 To UBound(temparr)
+            ReDim souborrzdat(UBound(tabulky))
+            For i = 0 To UBound(souborrzdat)
                 ' The "*" in the data file pattern is replaced by the lowercased table name
                 ' without underscores, e.g. "TAB_A" becomes "taba".
-                temparr(i) = Replace(souborrzdatnm, "*", LCase(Replace(tabulky(i), "_", "")), 1)
+                souborrzdat(i) = Replace(souborrzdatnm, "*", LCase(Replace(tabulky(i), "_", "")), 1)
             Next
 
             'načtení souborů rz a kontrola existence záznamu výchozí úlohy
@@ -752,8 +752,8 @@ lblspustitdialog:
 
                 If File.Exists(souborrztab(0)) Then File.Delete(souborrztab(0))
 
-                For i = 0 To UBound(temparr)
-                    If File.Exists(temparr(i)) Then File.Delete(temparr(i))
+                For i = 0 To UBound(souborrzdat)
+                    If File.Exists(souborrzdat(i)) Then File.Delete(souborrzdat(i))
                 Next
 
                 If zpracovani = "DELETE" Then
@@ -808,12 +808,12 @@ lblspustitdialog:
                     ulohaRemove(souborrztab(0), vrcena, ulohahlavni, Nothing, rpm)
 
 
-                    For i = 0 To UBound(temparr)
-                        pb2 = 5 + (i + 1) / (UBound(temparr) + 1) * 90
+                    For i = 0 To UBound(souborrzdat)
+                        pb2 = 5 + (i + 1) / (UBound(souborrzdat) + 1) * 90
                         logtext = zpracProgress(startproc, pb2, "odstranění dat z tabulky " & tabulky(i), ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
                         ' Table data files also get the table name, unlike the three summary files
                         ' above.
-                        ulohaRemove(temparr(i), vrcena, ulohahlavni, tabulky(i), rpm)
+                        ulohaRemove(souborrzdat(i), vrcena, ulohahlavni, tabulky(i), rpm)
                     Next
 
                     GoTo ukonceni
@@ -899,30 +899,30 @@ lblspustitdialog:
 
                 For ii = 0 To UBound(ulohasoubory, 2)
                     If ulohasoubory(6, ii) = tabulky(i) Then
-                        If File.Exists(temparr(i)) = False Then
-                            zapsatHlavicku(temparr(i), odd, "ULOHA" & odd & "ULOHA_TYP" & odd & "ROZDIL_TYP" & odd & ulohasoubory(3, ii))
+                        If File.Exists(souborrzdat(i)) = False Then
+                            zapsatHlavicku(souborrzdat(i), odd, "ULOHA" & odd & "ULOHA_TYP" & odd & "ROZDIL_TYP" & odd & ulohasoubory(3, ii))
                         End If
                     End If
                 Next
 
                 'načtení záznamů hlavní úlohy ze souboru dat tabulky
 
-                ReDim arrvedl(-1)
+                ReDim arrhlavni(-1)
 
                 ' The header line is skipped, then only rows whose first field is the main task
                 ' name are collected; they go to porovnatSoubory as the baseline the compared task
                 ' is checked against.
-                FileOpen(1, temparr(i), OpenMode.Input)
+                FileOpen(1, souborrzdat(i), OpenMode.Input)
                 LineInput(1)
 
                 Do While EOF(1) = False
-                    vedlradek = LineInput(1)
+                    radek = LineInput(1)
 
-                    vedlarr = Split(vedlradek, odd)
+                    radekpole = Split(radek, odd)
 
-                    If vedlarr(0) = ulohahlavni Then
-                        ReDim Preserve arrvedl(UBound(arrvedl) + 1)
-                        arrvedl(UBound(arrvedl)) = vedlradek
+                    If radekpole(0) = ulohahlavni Then
+                        ReDim Preserve arrhlavni(UBound(arrhlavni) + 1)
+                        arrhlavni(UBound(arrhlavni)) = radek
                     End If
 
                 Loop
@@ -932,15 +932,15 @@ lblspustitdialog:
                 If zpracovani = "COMPARE" Then
                     ' File number 1 stays open for appending to the table data file for the whole
                     ' porovnatSoubory call.
-                    FileOpen(1, temparr(i), OpenMode.Append)
+                    FileOpen(1, souborrzdat(i), OpenMode.Append)
 
-                    hodnota = porovnatSoubory(adresarvar, adresarvar2, tabulky(i), -1, True, rpm, i, ulohahlavni, ulohavedl, arrvedl, ptabarr(i), stabarr(i))
+                    hodnota = porovnatSoubory(adresarvar, adresarvar2, tabulky(i), -1, True, rpm, i, ulohahlavni, ulohavedl, arrhlavni, ptabarr(i), stabarr(i))
 
                     FileClose(1)
 
                 ElseIf zpracovani = "CREATE" And rpm = "RZA" Then
 
-                    FileOpen(1, temparr(i), OpenMode.Append)
+                    FileOpen(1, souborrzdat(i), OpenMode.Append)
 
                     For ii = 0 To UBound(ulohasoubory, 2)
 
@@ -948,17 +948,17 @@ lblspustitdialog:
 
                             novytxt = adresarvar & "\" & ulohasoubory(2, ii)
 
-                            separator = nacistSoubor(novytxt, ulohasoubory(3, ii), ulohasoubory(4, ii), odd, -1, LblUkN)
+                            polozky = nacistSoubor(novytxt, ulohasoubory(3, ii), ulohasoubory(4, ii), odd, -1, LblUkN)
 
-                            For iii = 0 To UBound(separator, 2)
+                            For iii = 0 To UBound(polozky, 2)
 
-                                vedlradek = ulohahlavni & odd & ulohatyp0 & odd & rozdiltyp0
+                                radek = ulohahlavni & odd & ulohatyp0 & odd & rozdiltyp0
 
-                                For iv = 0 To UBound(separator, 1)
-                                    vedlradek = vedlradek & odd & separator(iv, iii)
+                                For iv = 0 To UBound(polozky, 1)
+                                    radek = radek & odd & polozky(iv, iii)
                                 Next
 
-                                PrintLine(1, vedlradek)
+                                PrintLine(1, radek)
 
                                 ' The counter label is refreshed only on multiples of 1000 rows.
                                 If iii / 1000 = Math.Round(iii / 1000) Then LblUkN.Text = iii
