@@ -58,7 +58,7 @@ Public Class FrmParams
         Dim cfg As Object = Me.Tag
         Dim line As Object
         Dim parts As Object
-        Dim def, cesta, soubor As Object
+        Dim souborlogu, cesta, soubor As Object
 
         If Not System.IO.File.Exists(cfg) Then
 
@@ -82,7 +82,7 @@ Public Class FrmParams
                 cesta = TxtData1.Text & "\"
                 soubor = parts(2)
 
-                def = cesta & soubor
+                souborlogu = cesta & soubor
 
             End If
 
@@ -90,7 +90,7 @@ Public Class FrmParams
 
         FileClose(1)
 
-        Call FrmFileView.fileView(MenuLULog1.Text, def, True, Me)
+        Call FrmFileView.fileView(MenuLULog1.Text, souborlogu, True, Me)
 
     End Sub
 
@@ -102,7 +102,7 @@ Public Class FrmParams
         Dim cfg As Object = Me.Tag
         Dim line As Object
         Dim parts As Object
-        Dim def, cesta, soubor As Object
+        Dim souborlogu, cesta, soubor As Object
 
         If Not System.IO.File.Exists(cfg) Then
 
@@ -126,7 +126,7 @@ Public Class FrmParams
                 cesta = TxtData2.Text & "\"
                 soubor = parts(2)
 
-                def = cesta & soubor
+                souborlogu = cesta & soubor
 
             End If
 
@@ -134,7 +134,7 @@ Public Class FrmParams
 
         FileClose(1)
 
-        Call FrmFileView.fileView(MenuLULog2.Text, def, True, Me)
+        Call FrmFileView.fileView(MenuLULog2.Text, souborlogu, True, Me)
 
     End Sub
 
@@ -224,7 +224,7 @@ Public Class FrmParams
         Dim adresar As Object = TxtData1.Text
         Dim line As Object
         Dim parts As Object
-        Dim text, velikost As Object
+        Dim soubor, velikost As Object
 
         ' The list is rebuilt on every change of the folder, so earlier check marks are lost. If
         ' the cfg file or the folder is missing, the list stays empty.
@@ -260,11 +260,11 @@ Public Class FrmParams
 
                     End If
 
-                    text = adresar & "\" & parts(2)
+                    soubor = adresar & "\" & parts(2)
 
                     ' Only files that exist in the chosen folder and have ".txt" somewhere in
                     ' their path are listed. Each one is added already checked.
-                    If File.Exists(text) And InStr(text, ".txt", vbTextCompare) Then
+                    If File.Exists(soubor) And InStr(soubor, ".txt", vbTextCompare) Then
 
                         LstTabs.Items.Add(LSet(CStr(parts(6)), velikost) & " " & parts(5), True)
 
