@@ -124,13 +124,13 @@ Partial Public Class FrmMain
         End If
 
         Dim kota1 As Double = -1
-        Dim objem1 As Double = 0
+        Dim prutok1 As Double = 0
         Dim kota2 As Double = 0
-        Dim objem2 As Double = 0
-        Dim objemvystup As Double = 0
+        Dim prutok2 As Double = 0
+        Dim prutokvystup As Double = 0
 
         ' The result stays -1 if the curve is missing or the level is above its highest point.
-        objemvystup = -1
+        prutokvystup = -1
 
         For mj = 0 To UBound(kkvpdat, 2)
 
@@ -138,31 +138,31 @@ Partial Public Class FrmMain
                 ' The -1 marks the first matching point, which then serves as both bounds.
                 If kota1 = -1 Then
                     kota1 = kkvpdat(1, mj)
-                    objem1 = kkvpdat(2, mj)
+                    prutok1 = kkvpdat(2, mj)
                 End If
 
                 kota2 = kkvpdat(1, mj)
-                objem2 = kkvpdat(2, mj)
+                prutok2 = kkvpdat(2, mj)
 
                 If kota2 >= kota Then
-                    If kota1 <> kota2 And objem2 <> objem1 Then
-                        objemvystup = ClassMath.interpolovat(kota1, kota2, objem1, objem2, kota, 0, 0)
+                    If kota1 <> kota2 And prutok2 <> prutok1 Then
+                        prutokvystup = ClassMath.interpolovat(kota1, kota2, prutok1, prutok2, kota, 0, 0)
                     Else
-                        objemvystup = objem2
+                        prutokvystup = prutok2
                     End If
                     Exit For
                 Else
                     kota1 = kota2
-                    objem1 = objem2
+                    prutok1 = prutok2
                 End If
             End If
 
         Next
-        VypocetPrutokuZKonzumpcniKrivky = objemvystup
+        VypocetPrutokuZKonzumpcniKrivky = prutokvystup
     End Function
     Public Function VypocetOmezeniZdrojeZOmezeniPoklesuHladin(ByVal nadrzid, ByVal objemaktualni, ByVal objemnazacatkukroku, ByVal mesic, ByVal stalenadrzeni)
-        Dim omezenizdroje As Double = -1
-        Dim objemzacatkukroku = ClassMath.PrutokNaObjem(stalenadrzeni, 1000, mesic, krok)
+        Dim povolenypokles As Double = -1
+        Dim stalenadrzenitism3 = ClassMath.PrutokNaObjem(stalenadrzeni, 1000, mesic, krok)
         Dim kotahladinyzacatkukroku = VypocetKotyHladiny(mesic, nadrzid, objemnazacatkukroku, stalenadrzeni)
 
         For mj = 0 To UBound(naoshl, 2)
@@ -173,20 +173,20 @@ Partial Public Class FrmMain
                 If krok = "H" Then
                     ' The allowed fall is per day. For example, 0.5 gives about 0.0208 per hour or
                     ' 15.5 in a 31-day month.
-                    omezenizdroje = naoshl(3, mj) / 24
+                    povolenypokles = naoshl(3, mj) / 24
                 ElseIf krok = "D" Then
-                    omezenizdroje = naoshl(3, mj)
+                    povolenypokles = naoshl(3, mj)
                 Else
-                    omezenizdroje = naoshl(3, mj) * ClassMath.dnyvmesici(mesic - 1)
+                    povolenypokles = naoshl(3, mj) * ClassMath.dnyvmesici(mesic - 1)
                 End If
 
                 Exit For
             End If
         Next
 
-        If omezenizdroje <> -1 Then
-            Dim kotahladinykonecrozdilu = kotahladinyzacatkukroku - omezenizdroje
-            Dim objemkonecrozdilu = VypocetObjemuZKoty(mesic, nadrzid, kotahladinykonecrozdilu, objemzacatkukroku)
+        If povolenypokles <> -1 Then
+            Dim kotahladinykonecrozdilu = kotahladinyzacatkukroku - povolenypokles
+            Dim objemkonecrozdilu = VypocetObjemuZKoty(mesic, nadrzid, kotahladinykonecrozdilu, stalenadrzenitism3)
             ' The water that may be taken is the current volume less the volume at the lowered
             ' level.
             Dim rozdilobjemu = objemaktualni - objemkonecrozdilu
