@@ -34,8 +34,7 @@ Partial Public Class FrmMain
         ' Seconds in the whole month are used whatever the step, with the month 1-based and the
         ' day table 0-based. Example: 30 mm over area 100 in a 30-day month gives
         ' 0.03*100*10000/2592000 ≈ 0.0116.
-        Dim vypar = mm / 1000 * plochaprumu * 10000 / (ClassMath.dnyvmesici(mesic - 1) * 24 * 3600)
-        Return vypar
+        Return mm / 1000 * plochaprumu * 10000 / (ClassMath.dnyvmesici(mesic - 1) * 24 * 3600)
     End Function
     Public Function VypocetKotyHladiny(ByVal mesic, ByVal nadrzid, ByVal objem, ByVal stalenadrzeni)
         Dim obj1 As Double = 0
@@ -189,8 +188,7 @@ Partial Public Class FrmMain
             Dim objemkonecrozdilu = VypocetObjemuZKoty(mesic, nadrzid, kotahladinykonecrozdilu, stalenadrzenitism3)
             ' The water that may be taken is the current volume less the volume at the lowered
             ' level.
-            Dim rozdilobjemu = objemaktualni - objemkonecrozdilu
-            Return rozdilobjemu
+            Return objemaktualni - objemkonecrozdilu
         End If
 
         Return -1

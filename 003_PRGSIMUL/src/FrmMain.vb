@@ -299,7 +299,7 @@ Partial Public Class FrmMain
 
                 ' Any answer other than "YES" leaves ukoncit False, so the run continues.
                 If ans = "YES" Then
-                    Dim b As Object = zpracProgress(0, 100, "Ukončení aplikace během výpočtu na žádost uživatele.",
+                    zpracProgress(0, 100, "Ukončení aplikace během výpočtu na žádost uživatele.",
                                       ProgressUk, LblUk, LblUkT, "", starttime, prgname)
                     ukoncit = True
                     ' Disabling the form stops further clicks and close requests after the stop
