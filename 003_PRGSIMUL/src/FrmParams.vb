@@ -55,7 +55,7 @@ Public Class FrmParams
         On Error Resume Next
         souborcfg = Tag
 
-        Dim b, a, soub
+        Dim radek, polozky, soub
         If Not IO.File.Exists(souborcfg) Then
             FrmMsgBox.zprava(Me.Text, "Konfigurační soubor aplikace cfg nebyl nalezen !", False, False, "CRITICAL")
             Exit Sub
@@ -63,12 +63,12 @@ Public Class FrmParams
         FileOpen(1, souborcfg, OpenMode.Input)
         If Err.Number <> 0 Then FrmMsgBox.zprava(Me.Text, "Konfigurační soubor aplikace cfg nelze otevřít !", False, False, "CRITICAL") : Exit Sub
         Do While Not EOF(1)
-            b = LineInput(1)
-            a = Split(b, "#")
-            ' A line such as FILE#@LOG#run.log gives a(2) = "run.log" and the path <data
+            radek = LineInput(1)
+            polozky = Split(radek, "#")
+            ' A line such as FILE#@LOG#run.log gives polozky(2) = "run.log" and the path <data
             ' folder>\run.log. The prefix must start the line, case ignored; a later match
             ' overrides an earlier one.
-            If InStr(b, "FILE#@LOG#", CompareMethod.Text) = 1 Then soub = TxtData.Text & "\" & a(2)
+            If InStr(radek, "FILE#@LOG#", CompareMethod.Text) = 1 Then soub = TxtData.Text & "\" & polozky(2)
         Loop
         FileClose(1)
         FrmFileView.fileView(MenuLULog.Text, soub, True, Me)
