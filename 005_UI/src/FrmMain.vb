@@ -17,19 +17,6 @@ Partial Public Class FrmMain
     ''' </summary>
     Dim frmsplash As FrmSplash
     Dim frmuvod As FrmUvod
-#Region "Events from UI sections 1/7"
-
-#End Region
-
-#Region "Events from UI 2/7"
-
-#End Region
-
-#Region "Events from UI 3/7"
-
-#End Region
-
-#Region "Events from UI 4/7"
     Private drag As Boolean               ' Used for a system bar drag
     Private rs As Boolean                 ' This variable holds the current resize state of the resize label
 
@@ -39,17 +26,5 @@ Partial Public Class FrmMain
     ''' </summary>
     Private mousex As Integer
     Private mousey As Integer
-#End Region
-
-#Region "Events from UI 5/7"
-
-#End Region
-#Region "Events from UI 6/7"
-
-#End Region
-
-#Region "Events from UI 7/7"
-
-#End Region
 
 End Class
