@@ -45,7 +45,7 @@ Partial Public Class FrmConfig
     Private Sub LblResize_MouseUp(sender As Object, e As MouseEventArgs) Handles LblResize.MouseUp
         rs = False
     End Sub
-    Private Sub FrmMain_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
+    Private Sub FrmConfig_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
         LblHead.Text = Me.Text
     End Sub
     Private Sub FrmConfig_Load(sender As Object, e As EventArgs) Handles MyBase.Load

@@ -48,7 +48,7 @@ Public Class FrmConfigRow
         rs = False
     End Sub
 
-    Private Sub FrmMain_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
+    Private Sub FrmConfigRow_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
         ' The form has no border, so the header label shows the title.
         LblHead.Text = Text
     End Sub

@@ -47,7 +47,7 @@ Public Class FrmConfigRowA
     ''' <summary>
     ''' The borderless form has no title bar, so the header label shows the caption.
     ''' </summary>
-    Private Sub FrmMain_TextChanged(sender As Object, e As EventArgs) Handles MyBase.TextChanged
+    Private Sub FrmConfigRowA_TextChanged(sender As Object, e As EventArgs) Handles MyBase.TextChanged
         LblHead.Text = Me.Text
     End Sub
 

@@ -56,7 +56,7 @@ Public Class FrmFiles
     ''' <summary>
     ''' The borderless form shows its title through the header label.
     ''' </summary>
-    Private Sub FrmMain_TextChanged(sender As Object, e As EventArgs) Handles MyBase.TextChanged
+    Private Sub FrmFiles_TextChanged(sender As Object, e As EventArgs) Handles MyBase.TextChanged
         LblHead.Text = Me.Text
     End Sub
 

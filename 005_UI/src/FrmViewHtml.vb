@@ -85,7 +85,7 @@ Partial Public Class FrmViewHtml
 
     'Událost změny textu (titulku) formuláře
     '---------------------------------------
-    Private Sub FrmMain_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
+    Private Sub FrmViewHtml_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
         ' The form has no border, so this label is the only visible title.
         LblHead.Text = Text
     End Sub
