@@ -218,10 +218,7 @@ chyba:
         zprava(FrmMain.Text, "Chyba při ukládání konfigurace!", False, False, "CRITICAL")
     End Sub
     Private Sub dgCell_DoubleClick(sender As Object, e As DataGridViewCellEventArgs)
-        Dim dg As DataGridView = sender
-        Dim row As Integer = e.RowIndex
-        editConfigRow(dg, row)
-        sender = dg
+        editConfigRow(sender, e.RowIndex)
     End Sub
     Private Sub dgCell_ValueChanged(sender As Object, e As DataGridViewCellEventArgs)
         cfgsaved = "N"

@@ -203,13 +203,12 @@ Partial Public Class FrmConfig
             ' needs Col1 to Col3.
             For col = 1 To dgobject.Columns.Count
                 Dim colname = dgobject.Name & "Col" & col
-                Dim valuetxtline = dgobject.Rows(radka).Cells.Item(colname)
+                Dim bunka = dgobject.Rows(radka).Cells.Item(colname)
                 ' '#' separates fields, so a '#' inside a value becomes a space. Without this, it
                 ' would shift every later field on reading.
-                txtline &= "#" & Replace(valuetxtline.value, "#", " ")
-                valuetxtline = dgobject.Rows(radka).Cells.Item(colname)
+                txtline &= "#" & Replace(bunka.value, "#", " ")
                 ' Counts non-empty cells. The row is printed only when at least one cell has text.
-                If valuetxtline.value <> "" Then
+                If bunka.value <> "" Then
                     pocet += 1
                 End If
             Next
