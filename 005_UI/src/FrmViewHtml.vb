@@ -231,11 +231,11 @@ Partial Public Class FrmViewHtml
     End Sub
 
     Private Sub WBMenuDInfo_Click(sender As Object, e As EventArgs) Handles WBMenuDInfo.Click
-        Dim os As Object = WBMenuDFiltr.Text
-        os = InputBox("Nastavit filtr dat (budou vybrány všechny záznamy obshující zadaný řetězec):", "Filtr", os)
-        WBMenuDFiltr.Text = os
+        Dim filtr As Object = WBMenuDFiltr.Text
+        filtr = InputBox("Nastavit filtr dat (budou vybrány všechny záznamy obshující zadaný řetězec):", "Filtr", filtr)
+        WBMenuDFiltr.Text = filtr
         ' A non-empty filter turns the record info red, and an empty one turns it black.
-        If os <> "" Then
+        If filtr <> "" Then
             WBMenuDInfo.ForeColor = Color.Red
         Else
             WBMenuDInfo.ForeColor = Color.Black
@@ -310,11 +310,11 @@ Partial Public Class FrmViewHtml
     End Sub
 
     Private Sub WBMenuSC_Click(sender As Object, e As EventArgs) Handles WBMenuSC.Click
-        Dim OD As Object = DLLTOOLS.FrmMsgBox.zpravaInputList(Text, "Zadejte počet sloupců přehledu tabulek:" & Chr(13) & Chr(10) & "(současné nastavení: " & vmPOCETSLOUPCU & ")", "1;2;3;4;5;6;7;8;9;10", False, True, "INPUT")
+        Dim odpoved As Object = DLLTOOLS.FrmMsgBox.zpravaInputList(Text, "Zadejte počet sloupců přehledu tabulek:" & vbCrLf & "(současné nastavení: " & vmPOCETSLOUPCU & ")", "1;2;3;4;5;6;7;8;9;10", False, True, "INPUT")
         ' A confirmed answer starts with "YES" and the chosen value follows from position 4. For
         ' example, "YES3" gives 3. The list offers only 1 to 10.
-        If Mid(OD, 1, 3) = "YES" Then
-            vmPOCETSLOUPCU = Mid(OD, 4)
+        If Mid(odpoved, 1, 3) = "YES" Then
+            vmPOCETSLOUPCU = Mid(odpoved, 4)
             ' The column count is saved to the configuration before the page is redrawn.
             ModulePublic.konfiguraceUiCfgModifikovat("VMPOCETSLOUPCU", vmPOCETSLOUPCU)
             vypisDatovehoModelu()
