@@ -216,7 +216,7 @@ Partial Public Class FrmMain
 		' The tag is split on "#"; field 0 picks the action. RUN reads fields 1 to 5 and EDIT
 		' reads 1 to 4, so tags for those actions need at least that many fields.
 		Dim polozka As Object = Split(sender.tag, "#")
-		Dim err As Object
+		Dim vysledek As Object
 		'Následuje aktivace v závislosti na akci
 		Dim ukljednotky As Object = LstVarianta.SelectedItems.Count
 
@@ -251,11 +251,11 @@ Partial Public Class FrmMain
 			' The centre is computed before the form is minimised, while Left, Top, Width and
 			' Height still describe the visible window. For example, Left 100 and Width 800 give
 			' "500".
-			Dim cont_parentcota As Object = Format(Me.Left + (Me.Width / 2), "#")
-			Dim cont_parentcotb As Object = Format(Me.Top + (Me.Height / 2), "#")
+			Dim stredx As Object = Format(Me.Left + (Me.Width / 2), "#")
+			Dim stredy As Object = Format(Me.Top + (Me.Height / 2), "#")
 
 			'Pří potlačení okna hlavní aplikace uchování toho, kde tyto stálé prvky v rámci hlavního okna byly a které měla.
-			Dim cont_screen As Object = Screen.FromControl(Me)
+			Dim obrazovka As Object = Screen.FromControl(Me)
 			Dim curr_windowstate As Object = Me.WindowState
 
 			'kompletní potlačení okna, aby rušivě semi neblikalo
@@ -286,11 +286,11 @@ Partial Public Class FrmMain
 				If chck = True Then
 					' Only "ERR" and "OKMSG" are recorded. Any other result counts as processed
 					' without remarks.
-					err = provedeniVypoctu(polozka(1), polozka(2), i, ukljednotky, cont_parentcota, cont_parentcotb, cont_screen)
-					If err = "ERR" Then
+					vysledek = provedeniVypoctu(polozka(1), polozka(2), i, ukljednotky, stredx, stredy, obrazovka)
+					If vysledek = "ERR" Then
 						error_text &= vbCrLf & "úloha " & Chr(34) & LstVarianta.SelectedItems(0).Text & Chr(34) & " (nezpracováno z důvodu chyby v průběhu výpočtu)"
 						error_critical = True
-					ElseIf err = "OKMSG" Then
+					ElseIf vysledek = "OKMSG" Then
 						error_text &= vbCrLf & "úloha " & Chr(34) & LstVarianta.SelectedItems(0).Text & Chr(34) & " (zpracováno s varovnými zprávami)"
 						error_warning = True
 					End If
@@ -312,13 +312,13 @@ Partial Public Class FrmMain
 			Next
 
 			'Závěrečné zobrazení oznamovacích dialogů do uživatelem focused okna hlavní aplikace
-			Dim tpw As Object
+			Dim typzpravy As Object
 			If error_critical = True Then
-				tpw = "CRITICAL"
+				typzpravy = "CRITICAL"
 			ElseIf error_warning = True Then
-				tpw = "EXCLAMATION"
+				typzpravy = "EXCLAMATION"
 			Else
-				tpw = "OK"
+				typzpravy = "OK"
 			End If
 			If error_text <> "" Then
 				error_text = "Následující úlohy nebylo možné zpracovat nebo se při pokusu o jejich zpracování vyskytly chyby:" & error_text
@@ -329,7 +329,7 @@ Partial Public Class FrmMain
 			' The final text from field 5 goes first. With one task, no problems and an empty
 			' field 5, no dialog is shown.
 			If polozka(5) <> "" Then error_text = polozka(5) & vbCrLf & vbCrLf & error_text
-			If error_text <> "" Then FrmMsgBox.zprava(Me.Text, error_text, False, False, tpw)
+			If error_text <> "" Then FrmMsgBox.zprava(Me.Text, error_text, False, False, typzpravy)
 
 			'Editace souborů
 		ElseIf polozka(0) = "EDIT" Then
