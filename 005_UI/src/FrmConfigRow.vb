@@ -70,11 +70,11 @@ Public Class FrmConfigRow
         ' The original value is read from the cell's Tag, so Escape reverts only cells whose Tag
         ' holds it.
         If DGRow.CurrentCell IsNot Nothing AndAlso Not DGRow.CurrentCell.ReadOnly And e.KeyCode = Keys.Escape Then 'jestliže byla stisknuta ESC vyvolá naplnění původní hodnoty
-            Dim RIndx = DGRow.CurrentRow.Cells(0).Value
+            Dim polozka = DGRow.CurrentRow.Cells(0).Value
             If DGRow.CurrentCell.Value = DGRow.CurrentCell.Tag Then
-                MsgBox("Aktuální hodnota položky """ & RIndx & """ odpovídá původní hodnotě.", MsgBoxStyle.OkOnly, "Zrušit změny")
+                MsgBox("Aktuální hodnota položky """ & polozka & """ odpovídá původní hodnotě.", MsgBoxStyle.OkOnly, "Zrušit změny")
             Else
-                Dim oMsg = MsgBox("Nastavit hodnotu položky """ & RIndx & """ na původní hodnotu?" & vbNewLine &
+                Dim oMsg = MsgBox("Nastavit hodnotu položky """ & polozka & """ na původní hodnotu?" & vbNewLine &
                                   "Původní hodnota položky: """ & DGRow.CurrentCell.Tag & """", MsgBoxStyle.YesNo, "Zrušit změny")
                 If oMsg = vbYes Then DGRow.CurrentCell.Value = DGRow.CurrentCell.Tag
             End If
