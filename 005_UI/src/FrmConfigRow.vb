@@ -61,7 +61,7 @@ Public Class FrmConfigRow
         If DGRow.SelectedCells.Count > 0 And e.ColumnIndex = 1 Then
             ' Entry count is the upper bound plus one: "a;b;c" gives 3 and an empty value gives 1.
             ' The count is written to the current row, not necessarily to e.RowIndex.
-            DGRow.CurrentRow.Cells(2).Value = UBound(Split(DGRow.CurrentCell.Value, ";", , 0)) + 1
+            DGRow.CurrentRow.Cells(2).Value = UBound(Split(DGRow.CurrentCell.Value, ";", , CompareMethod.Binary)) + 1
         End If
     End Sub
 

@@ -404,7 +404,7 @@ Partial Public Module ModulePublic
 			.DGRow.Rows.Clear()
 			For i = 0 To dg.ColumnCount - 1
 				Dim hodnota As Object = dg.Rows(row).Cells(i).Value
-				.DGRow.Rows.Add(dg.Columns(i).HeaderText, hodnota, UBound(Split(hodnota, ";", , 0)) + 1)
+				.DGRow.Rows.Add(dg.Columns(i).HeaderText, hodnota, UBound(Split(hodnota, ";", , CompareMethod.Binary)) + 1)
 				.DGRow.Rows(i).Cells(1).Tag = hodnota
 			Next
 			.Text = dg.Parent.Text
