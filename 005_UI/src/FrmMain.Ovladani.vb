@@ -122,7 +122,7 @@ Partial Public Class FrmMain
 		LstVariantaC1.Width = LstVarianta.Width - 20
 
 		'Úvodní nastavení počtu vybraných řádků v listview tabulkách
-		LblUkN.Text = CStr(0)
+		LblUkN.Text = "0"
 	End Sub
 
 	'Uložení nastavení ================================================================================================
