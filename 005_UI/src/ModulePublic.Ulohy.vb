@@ -45,8 +45,8 @@ Nastala_chyba:
 					soubor = souborUlohy(t(1))
 					If File.Exists(adresarvar & "\" & t(1)) Or (File.Exists(soubor) And FrmKopieUlohy.CmbUloziste.Text <> FrmMain.LstUloziste.SelectedItems(0).Text) Then File.Copy(soubor, cil & "\" & t(1))
 				Next
-				Dim i As String = adresarvar & "\" & fsouborinfo
-				Call infoUlozit(False, cil & "\" & fsouborinfo, True, True, cfgHodnota(i, "SESTAVENI"), cfgHodnota(i, "DATUM"), cfgHodnota(i, "STAV"), cfgHodnota(i, "TEXT1"), cfgHodnota(i, "TEXT2"), cfgHodnota(i, "TEXT3"), cfgHodnota(i, "TEXT4"), cfgHodnota(i, "TEXT5"), cfgHodnota(i, "TEXT6"))
+				Dim info As String = adresarvar & "\" & fsouborinfo
+				Call infoUlozit(False, cil & "\" & fsouborinfo, True, True, cfgHodnota(info, "SESTAVENI"), cfgHodnota(info, "DATUM"), cfgHodnota(info, "STAV"), cfgHodnota(info, "TEXT1"), cfgHodnota(info, "TEXT2"), cfgHodnota(info, "TEXT3"), cfgHodnota(info, "TEXT4"), cfgHodnota(info, "TEXT5"), cfgHodnota(info, "TEXT6"))
 				Call ulohaVybrat()
 
 			Case "CHECK"
