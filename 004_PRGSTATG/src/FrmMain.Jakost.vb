@@ -1,4 +1,4 @@
-Imports DLLtools
+Imports DLLTOOLS
 Partial Public Class FrmMain ' hlavni formular
     Inherits Form
     Public Sub StatistikaJakost(ByRef rada As Object(,), sloupecid As Object, sloupecuk As Object, sloupechodnota As Object, vystupnisoubor() As Object, sloupecrok As Object, jednotliveroky As Object)

@@ -1,4 +1,3 @@
-Imports DLLTOOLS.ClassConstants
 Imports DLLTOOLS.ClassMath
 Imports DLLTOOLS.ClassArrays
 Imports DLLTOOLS.ClassIO

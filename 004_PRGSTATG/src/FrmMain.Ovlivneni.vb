@@ -9,7 +9,7 @@ Partial Public Class FrmMain
     '       zpracování hydrauliky - rozšíření globálních proměnných
     '       funkce:         PODELNEPROFILYOVLIVNENI - generuje data do html podkladů grafů podélných profilů
     '                       GRAFYOVLIVNENI - generuje data do html podkladů grafů průřezových charakteristik
-    '                       OdecetKotyHldiany - Vrací K hladiny
+    '                       OdecetKotyHladiny - Vrací K hladiny
     '    **********************************************************************************************************
 
 #Region "DEKLARACE"

@@ -1,7 +1,6 @@
 Option Explicit On
 
 Imports DLLTOOLS.ClassIO
-Imports DLLTOOLS.ClassBasicFunctions
 Imports DLLTOOLS.ClassMath
 Imports DLLTOOLS.ClassArrays
 Imports System.Math
