@@ -92,9 +92,9 @@ Partial Public Class FrmMain ' hlavni formular
         Next
         ' vystup jedné řady
         ReDim Preserve vystup(UBound(vystup, 1), j)
-        Dim chyba As Object = zapsatSoubor(vystup, vystupnisoubor(0), True, odd, "ALL", vystupnisoubor(1), vystupnisoubor(2), LblUkN)
+        Dim vysledekZapisu As Object = zapsatSoubor(vystup, vystupnisoubor(0), True, odd, "ALL", vystupnisoubor(1), vystupnisoubor(2), LblUkN)
         ' -1 from the write is turned into runtime error 75.
-        If chyba = -1 Then
+        If vysledekZapisu = -1 Then
             Err.Raise(75)
         End If
 
@@ -116,7 +116,7 @@ Partial Public Class FrmMain ' hlavni formular
     End Function
     Public Sub CasoveRadyJakost(ByVal paramcrdt, ByVal paramjcrj, ByVal ukazatel)
         prfcasj = raditPole2d(prfcasj, "0;1;2", "C;N;N", "A;A;A", LblUkN)
-        Dim pomnazev, PomPoradi, vystupgraf(8, -1), i, j, nazev, radajz, poradi
+        Dim pomnazev, PomPoradi, vystupgraf(8, -1), i, j, vysledekZapisu, radajz, poradi
         pomnazev = ""
         PomPoradi = 0
         j = -1
@@ -161,8 +161,8 @@ Partial Public Class FrmMain ' hlavni formular
             ' chunk is flushed on the final row.
             If j >= 10000 Or i = UBound(prfcasj, 2) Then
                 ReDim Preserve vystupgraf(8, j)
-                nazev = zapsatSoubor(vystupgraf, souborgrafjprf(0), True, odd, "ALL", souborgrafjprf(1), souborgrafjprf(2), )
-                If nazev = -1 Then
+                vysledekZapisu = zapsatSoubor(vystupgraf, souborgrafjprf(0), True, odd, "ALL", souborgrafjprf(1), souborgrafjprf(2), )
+                If vysledekZapisu = -1 Then
                     Err.Raise(75)
                 End If
                 ReDim vystupgraf(8, -1)

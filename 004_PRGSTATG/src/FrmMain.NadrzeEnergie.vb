@@ -12,7 +12,7 @@ Partial Public Class FrmMain
 
     Public Sub NevyuziteObjemyNadrzi()
         Dim najObj As Object
-        Dim ii, jj, jmeno, vstup(,) As Object
+        Dim ii, jj, vysledekZapisu, vstup(,) As Object
         ' The group-break tests below compare neighbouring columns on rows 0 and 2, so they rely
         ' on this call leaving each site and month contiguous.
         prfvscas = raditPole2d(prfvscas, "0;2", "C;N", "A;A", LblUkN)
@@ -49,13 +49,13 @@ Partial Public Class FrmMain
         LblUkN.Text = ii
         ' This trims the spare capacity so only filled columns are written.
         ReDim Preserve vstup(7, jj)
-        jmeno = zapsatSoubor(vstup, souborgrafprf(0), True, odd, "ALL", souborgrafprf(1), souborgrafprf(2))
-        If jmeno = -1 Then Err.Raise(75)
+        vysledekZapisu = zapsatSoubor(vstup, souborgrafprf(0), True, odd, "ALL", souborgrafprf(1), souborgrafprf(2))
+        If vysledekZapisu = -1 Then Err.Raise(75)
         ReDim vstup(7, -1)
     End Sub
     Public Sub MesicniVyrobaEnergie()
         Dim ukU, pocDNU, sumEN, minD, maxD, vstup(,) As Object
-        Dim ii, prumD, jmeno
+        Dim ii, prumD, vysledekZapisu
         prfvscas = raditPole2d(prfvscas, "0;2", "C;N", "A;A", LblUkN)
         ukU = -1
         pocDNU = 0
@@ -103,8 +103,8 @@ Partial Public Class FrmMain
         Next ii
         LblUkN.Text = ii
         ReDim Preserve vstup(7, ukU)
-        jmeno = zapsatSoubor(vstup, souborgrafprf(0), True, odd, "ALL", souborgrafprf(1), souborgrafprf(2))
-        If jmeno = -1 Then Err.Raise(75)
+        vysledekZapisu = zapsatSoubor(vstup, souborgrafprf(0), True, odd, "ALL", souborgrafprf(1), souborgrafprf(2))
+        If vysledekZapisu = -1 Then Err.Raise(75)
         ReDim vstup(7, -1)
     End Sub
 

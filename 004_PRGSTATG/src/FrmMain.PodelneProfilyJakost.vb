@@ -136,9 +136,9 @@ Partial Public Class FrmMain
         LblUkN.Text = i0
         ReDim Preserve pref(8, p)
         'zapis prevodniho souboru do grafu
-        Dim lll As Object = ClassIO.zapsatSoubor(pref, souborgrafjtok(0), True, odd, "ALL", souborgrafjtok(1), souborgrafjtok(2), Nothing)
+        Dim vysledekZapisu As Object = ClassIO.zapsatSoubor(pref, souborgrafjtok(0), True, odd, "ALL", souborgrafjtok(1), souborgrafjtok(2), Nothing)
         ' Error 75 is the path/file access error.
-        If lll = -1 Then Err.Raise(75)
+        If vysledekZapisu = -1 Then Err.Raise(75)
         ReDim pref(8, -1)
     End Sub
 End Class
