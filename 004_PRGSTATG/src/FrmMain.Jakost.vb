@@ -2,7 +2,7 @@ Imports DLLTOOLS
 Partial Public Class FrmMain ' hlavni formular
     Inherits Form
     Public Sub StatistikaJakost(ByRef rada As Object(,), sloupecid As Object, sloupecuk As Object, sloupechodnota As Object, vystupnisoubor() As Object, sloupecrok As Object, jednotliveroky As Object)
-        Dim vystup(6, -1) As Object, i As Integer, poc As Integer, j As Object, soubor As String
+        Dim vystup(6, -1) As Object, i As Integer, poc As Integer, j As Object, obdobi As String
         Dim soucet As Double
         ' When statistics are per year, the year is a sort key ahead of the value, so each site,
         ' indicator and year forms its own contiguous run sorted by value.
@@ -33,16 +33,16 @@ Partial Public Class FrmMain ' hlavni formular
                     ReDim Preserve vystup(UBound(vystup, 1), UBound(vystup, 2) + 1000)
                 End If
                 If jednotliveroky = True Then
-                    soubor = "Rok " & rada(sloupecrok, i)
+                    obdobi = "Rok " & rada(sloupecrok, i)
                 Else
-                    soubor = "Celá řada"
+                    obdobi = "Celá řada"
                 End If
 
                 j = j + 1
                 vystup(0, j) = statKONCPOC
                 vystup(1, j) = rada(sloupecid, i) 'kat_id
                 vystup(2, j) = rada(sloupecuk, i)
-                vystup(3, j) = soubor
+                vystup(3, j) = obdobi
                 vystup(4, j) = typobdR
                 vystup(5, j) = poc
                 vystup(6, j) = ""
@@ -50,7 +50,7 @@ Partial Public Class FrmMain ' hlavni formular
                 vystup(0, j) = statKONCMIN
                 vystup(1, j) = rada(sloupecid, i)
                 vystup(2, j) = rada(sloupecuk, i)
-                vystup(3, j) = soubor
+                vystup(3, j) = obdobi
                 vystup(4, j) = typobdR
                 ' Min and max come from the group's first and last rows, so the value must stay
                 ' the last sort key in ascending order.
@@ -60,7 +60,7 @@ Partial Public Class FrmMain ' hlavni formular
                 vystup(0, j) = statKONCMAX
                 vystup(1, j) = rada(sloupecid, i)
                 vystup(2, j) = rada(sloupecuk, i)
-                vystup(3, j) = soubor
+                vystup(3, j) = obdobi
                 vystup(4, j) = typobdR
                 vystup(5, j) = rada(sloupechodnota, i)
                 vystup(6, j) = ""
@@ -68,7 +68,7 @@ Partial Public Class FrmMain ' hlavni formular
                 vystup(0, j) = statKONCPRU
                 vystup(1, j) = rada(sloupecid, i)
                 vystup(2, j) = rada(sloupecuk, i)
-                vystup(3, j) = soubor
+                vystup(3, j) = obdobi
                 vystup(4, j) = typobdR
                 vystup(5, j) = Math.Round(soucet / poc, 3, MidpointRounding.AwayFromZero)
                 vystup(6, j) = ""
@@ -76,7 +76,7 @@ Partial Public Class FrmMain ' hlavni formular
                 vystup(0, j) = statKONCMED
                 vystup(1, j) = rada(sloupecid, i)
                 vystup(2, j) = rada(sloupecuk, i)
-                vystup(3, j) = soubor
+                vystup(3, j) = obdobi
                 vystup(4, j) = typobdR
                 vystup(5, j) = percentil(50, poc, rada, sloupechodnota, i)
                 vystup(6, j) = ""
@@ -84,7 +84,7 @@ Partial Public Class FrmMain ' hlavni formular
                 vystup(0, j) = statKONCP90
                 vystup(1, j) = rada(sloupecid, i)
                 vystup(2, j) = rada(sloupecuk, i)
-                vystup(3, j) = soubor
+                vystup(3, j) = obdobi
                 vystup(4, j) = typobdR
                 vystup(5, j) = percentil(90, poc, rada, sloupechodnota, i)
                 vystup(6, j) = ""
