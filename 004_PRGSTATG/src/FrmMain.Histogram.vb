@@ -8,8 +8,8 @@ Partial Public Class FrmMain
 
 
     Sub Histogramprfvscas(typgrafu, typobdobi, pocetintervalu, indexsloupce, medianyn)
-        Dim textdopu As Object = ""
-        Dim maxCi As Object = 0
+        Dim zpracovanybod As Object = ""
+        Dim hodnotaMedianu As Object = 0
         Dim ik As Object = -1
         Dim pocetprvk, nadrhq As Object
         Dim Hmn, Hmx As Object
@@ -18,10 +18,10 @@ Partial Public Class FrmMain
         Dim indexm, indexsl As Object
         Dim poctetnost As Object
         Dim pocdatav As Object
-        Dim prvintervaldo As Object
-        Dim Hmdo, Hmod As Object
+        Dim trida As Object
+        Dim Hmod, Hmdo As Object
         Dim stav As Object
-        Dim radek2(,) As Object = New Object(7, -1) {}
+        Dim radky(,) As Object = New Object(7, -1) {}
 
         ' HQ-delta data is sorted on column 32, other data on column 24, after the point code in
         ' column 0. The sort keeps each point's rows together, which the counting loop below
@@ -33,10 +33,10 @@ Partial Public Class FrmMain
         End If
 
         For indexm = 0 To UBound(prfvscas, 2)
-            ' Each point is processed once, at its first row. textdopu holds the last point done.
+            ' Each point is processed once, at its first row. zpracovanybod holds the last point done.
             ' Rows flagged other than "N" in column 33, or with a non-numeric value, cannot start
             ' a point.
-            If textdopu <> prfvscas(0, indexm) And prfvscas(33, indexm) = "N" And IsNumeric(prfvscas(indexsloupce, indexm)) Then
+            If zpracovanybod <> prfvscas(0, indexm) And prfvscas(33, indexm) = "N" And IsNumeric(prfvscas(indexsloupce, indexm)) Then
                 poctetnost = 0
                 ' Counts the run of consecutive rows with this point code. It is at least 1, so
                 ' the share below never divides by zero.
@@ -44,7 +44,7 @@ Partial Public Class FrmMain
                     If prfvscas(0, indexsl) <> prfvscas(0, indexm) Then Exit For
                     poctetnost = poctetnost + 1
                 Next
-                textdopu = prfvscas(0, indexm)
+                zpracovanybod = prfvscas(0, indexm)
                 Hmn = 0
                 Hmx = 0
 
@@ -77,56 +77,56 @@ Partial Public Class FrmMain
                 ' 7, it is row indexm+3.
                 If Math.Floor(pocetkroku / 2.0) = pocetkroku / 2.0 Then
                     pocdatav = pocetkroku / 2.0 - 1
-                    maxCi = (CDbl(prfvscas(indexsloupce, indexm + pocdatav)) + CDbl(prfvscas(indexsloupce, indexm + pocdatav + 1))) / 2.0
+                    hodnotaMedianu = (CDbl(prfvscas(indexsloupce, indexm + pocdatav)) + CDbl(prfvscas(indexsloupce, indexm + pocdatav + 1))) / 2.0
                 Else
                     pocdatav = Math.Floor(pocetkroku / 2.0)
-                    maxCi = CDbl(prfvscas(indexsloupce, indexm + pocdatav))
+                    hodnotaMedianu = CDbl(prfvscas(indexsloupce, indexm + pocdatav))
                 End If
 
                 If medianyn = "Y" Then
                     ik += 1
                     ' Grows by 1000 slots so the array is not resized for every row.
-                    If ik > UBound(radek2, 2) Then ReDim Preserve radek2(7, CInt(ik + 1000))
-                    radek2(0, ik) = typgrafu
-                    radek2(1, ik) = prfvscas(0, indexm)
-                    radek2(2, ik) = typobdobi
-                    radek2(3, ik) = "MEDIAN"
-                    radek2(4, ik) = ""
-                    radek2(5, ik) = ""
-                    radek2(6, ik) = Format(CDbl(maxCi), "0.000")
-                    radek2(7, ik) = "madián"
+                    If ik > UBound(radky, 2) Then ReDim Preserve radky(7, CInt(ik + 1000))
+                    radky(0, ik) = typgrafu
+                    radky(1, ik) = prfvscas(0, indexm)
+                    radky(2, ik) = typobdobi
+                    radky(3, ik) = "MEDIAN"
+                    radky(4, ik) = ""
+                    radky(5, ik) = ""
+                    radky(6, ik) = Format(CDbl(hodnotaMedianu), "0.000")
+                    radky(7, ik) = "madián"
                 End If
 
-                For prvintervaldo = 1 To pocetintervalu
+                For trida = 1 To pocetintervalu
                     pocetprvk = 0
-                    Hmdo = Hmn + (prvintervaldo - 1) * interval
-                    Hmod = Hmdo + interval
+                    Hmod = Hmn + (trida - 1) * interval
+                    Hmdo = Hmod + interval
 
                     For indexsl = indexm To (indexm + poctetnost - 1)
                         ' The first class also takes everything below Hmn, and the last takes
-                        ' everything from its lower bound up. Middle classes are half-open [Hmdo,
-                        ' Hmod).
-                        If (prfvscas(indexsloupce, indexsl) < Hmod And prvintervaldo = 1) Or (prfvscas(indexsloupce, indexsl) >= Hmdo And prvintervaldo = pocetintervalu) Or (prfvscas(indexsloupce, indexsl) >= Hmdo And prfvscas(indexsloupce, indexsl) < Hmod) Then
+                        ' everything from its lower bound up. Middle classes are half-open [Hmod,
+                        ' Hmdo).
+                        If (prfvscas(indexsloupce, indexsl) < Hmdo And trida = 1) Or (prfvscas(indexsloupce, indexsl) >= Hmod And trida = pocetintervalu) Or (prfvscas(indexsloupce, indexsl) >= Hmod And prfvscas(indexsloupce, indexsl) < Hmdo) Then
                             pocetprvk = pocetprvk + 1
                         End If
                     Next
 
                     ik = ik + 1
-                    If ik > UBound(radek2, 2) Then ReDim Preserve radek2(7, CInt(ik + 1000))
-                    radek2(0, ik) = typgrafu
-                    radek2(1, ik) = prfvscas(0, indexm)
-                    radek2(2, ik) = typobdobi
-                    radek2(3, ik) = ""
-                    radek2(4, ik) = Format((pocetprvk / poctetnost) * 100, "0.000")
-                    radek2(5, ik) = pocetprvk
-                    radek2(6, ik) = prvintervaldo
-                    If typgrafu = grafHQDELTANA And prvintervaldo = 1 Then
-                        radek2(7, ik) = "méně než " & Format(Hmod, nadrhq)
+                    If ik > UBound(radky, 2) Then ReDim Preserve radky(7, CInt(ik + 1000))
+                    radky(0, ik) = typgrafu
+                    radky(1, ik) = prfvscas(0, indexm)
+                    radky(2, ik) = typobdobi
+                    radky(3, ik) = ""
+                    radky(4, ik) = Format((pocetprvk / poctetnost) * 100, "0.000")
+                    radky(5, ik) = pocetprvk
+                    radky(6, ik) = trida
+                    If typgrafu = grafHQDELTANA And trida = 1 Then
+                        radky(7, ik) = "méně než " & Format(Hmdo, nadrhq)
                     Else
-                        If typgrafu = grafHQDELTANA And prvintervaldo = pocetintervalu Then
-                            radek2(7, ik) = "více než " & Format(Hmdo, nadrhq)
+                        If typgrafu = grafHQDELTANA And trida = pocetintervalu Then
+                            radky(7, ik) = "více než " & Format(Hmod, nadrhq)
                         Else
-                            radek2(7, ik) = Format(Hmdo, nadrhq) & " až " & Format(Hmod, nadrhq)
+                            radky(7, ik) = Format(Hmod, nadrhq) & " až " & Format(Hmdo, nadrhq)
                         End If
                     End If
                 Next
@@ -136,9 +136,9 @@ Partial Public Class FrmMain
         Next
         LblUkN.Text = indexm
         ' Trims the unused slots before writing.
-        ReDim Preserve radek2(7, ik)
-        stav = ClassIO.zapsatSoubor(radek2, souborgrafprf(0), True, odd, "ALL", souborgrafprf(1), souborgrafprf(2))
+        ReDim Preserve radky(7, ik)
+        stav = ClassIO.zapsatSoubor(radky, souborgrafprf(0), True, odd, "ALL", souborgrafprf(1), souborgrafprf(2))
         If stav = -1 Then Err.Raise(75)
-        ReDim radek2(7, -1)
+        ReDim radky(7, -1)
     End Sub
 End Class
