@@ -24,12 +24,12 @@ Partial Public Class FrmMain
         ' order within each group.
         prfvscas = raditPole2d(prfvscas, "0;2;24", "C;N;N", "A;A;D", LblUkN)
 
-        Dim icas, ikota, vPOMmer, pp, icasR, icasV, Costatek, procenta, iprc, popisprc, vysledekZapisu As Object
+        Dim icas, ikota, vPOMmer, pp, icasR, icasV, kotaPrc, procenta, iprc, popisprc, vysledekZapisu As Object
         Dim p(7, -1) As Object
 
-        Dim nach, NACHPOM
-        Dim char01, char02
-        NACHPOM = Nothing : char01 = "" : icasR = 0 : pp = 1 : vPOMmer = 0 : iprc = 999 : popisprc = "" : ikota = -1
+        Dim kotaAZ, predchmesic
+        Dim predchstanice, kotaAS
+        predchmesic = Nothing : predchstanice = "" : icasR = 0 : pp = 1 : vPOMmer = 0 : iprc = 999 : popisprc = "" : ikota = -1
 
         For icas = 0 To UBound(prfvscas, 2)
 
@@ -38,8 +38,8 @@ Partial Public Class FrmMain
 
                 ' A change of station or month starts a new group. The initial "" and Nothing make
                 ' the first row always start one.
-                If prfvscas(0, icas) <> char01 Or prfvscas(2, icas) <> NACHPOM Then
-                    iprc = 10 : char01 = prfvscas(0, icas) : NACHPOM = prfvscas(2, icas)
+                If prfvscas(0, icas) <> predchstanice Or prfvscas(2, icas) <> predchmesic Then
+                    iprc = 10 : predchstanice = prfvscas(0, icas) : predchmesic = prfvscas(2, icas)
                     vPOMmer = 0 : pp = 1 : icasR = 0
                     For icasV = icas To UBound(prfvscas, 2)
                         ' icasR counts every consecutive row of the group, whatever column 33
@@ -49,29 +49,29 @@ Partial Public Class FrmMain
                     Next icasV
                     ' A value of -1 means the characteristic level is not available, so no row is
                     ' written for it.
-                    char02 = -1 : nach = -1
+                    kotaAS = -1 : kotaAZ = -1
                     If parampph = "YC" Then
 
                         For icasV = 0 To UBound(nachar, 2)
                             ' The last AS match before the first AZ match is kept, and the search
                             ' stops at the first AZ match.
                             If prfvscas(0, icas) = nachar(0, icasV) And nachar(4, icasV) = charkotaAS Then
-                                char02 = nachar(1, icasV)
+                                kotaAS = nachar(1, icasV)
                             ElseIf prfvscas(0, icas) = nachar(0, icasV) And nachar(4, icasV) = charkotaAZ Then
-                                nach = nachar(1, icasV) : Exit For
+                                kotaAZ = nachar(1, icasV) : Exit For
                             End If
                         Next icasV
                     ElseIf parampph = "YP" Then
-                        char02 = OdecetKotyHladiny(prfvscas(2, icas), prfvscas(0, icas), 0, prfvscas(38, icas))
-                        nach = OdecetKotyHladiny(prfvscas(2, icas), prfvscas(0, icas), prfvscas(39, icas), prfvscas(38, icas))
+                        kotaAS = OdecetKotyHladiny(prfvscas(2, icas), prfvscas(0, icas), 0, prfvscas(38, icas))
+                        kotaAZ = OdecetKotyHladiny(prfvscas(2, icas), prfvscas(0, icas), prfvscas(39, icas), prfvscas(38, icas))
                     ElseIf parampph = "YM" Then
-                        char02 = OdecetKotyHladiny(prfvscas(2, icas), prfvscas(0, icas), 0, prfvscas(30, icas))
-                        nach = OdecetKotyHladiny(prfvscas(2, icas), prfvscas(0, icas), prfvscas(31, icas), prfvscas(30, icas))
+                        kotaAS = OdecetKotyHladiny(prfvscas(2, icas), prfvscas(0, icas), 0, prfvscas(30, icas))
+                        kotaAZ = OdecetKotyHladiny(prfvscas(2, icas), prfvscas(0, icas), prfvscas(31, icas), prfvscas(30, icas))
                     ElseIf parampph = "YN" Then
-                        char02 = -1 : nach = -1
+                        kotaAS = -1 : kotaAZ = -1
                     End If
 
-                    If char02 > -1 Then
+                    If kotaAS > -1 Then
                         ikota = ikota + 1
                         If ikota > UBound(p, 2) Then
                             ' ReDim Preserve can only resize the last dimension, so records run
@@ -86,11 +86,11 @@ Partial Public Class FrmMain
                         ' Month numbers in column 2 start at 1, while rkodymesicu is indexed from
                         ' 0.
                         p(5, ikota) = rkodymesicu(prfvscas(2, icas) - 1)
-                        p(6, ikota) = Format(char02, "0.000")
+                        p(6, ikota) = Format(kotaAS, "0.000")
                         p(7, ikota) = ""
                     End If
 
-                    If nach > -1 Then
+                    If kotaAZ > -1 Then
                         ikota = ikota + 1
                         If ikota > UBound(p, 2) Then
                             ReDim Preserve p(7, ikota + 1000)
@@ -101,7 +101,7 @@ Partial Public Class FrmMain
                         p(3, ikota) = grukAZ
                         p(4, ikota) = prfvscas(2, icas)
                         p(5, ikota) = rkodymesicu(prfvscas(2, icas) - 1)
-                        p(6, ikota) = Format(nach, "0.000")
+                        p(6, ikota) = Format(kotaAZ, "0.000")
                         p(7, ikota) = ""
                     End If
 
@@ -114,19 +114,19 @@ Partial Public Class FrmMain
                 If procenta >= iprc Then
 
 ZmenaPravdep:
-                    ' The first row has no previous row to interpolate from, so nach stands in at
+                    ' The first row has no previous row to interpolate from, so kotaAZ stands in at
                     ' 0 %. Without it, the threshold is skipped but still advanced.
-                    If pp = 1 And nach = -1 Then
-                        Costatek = -1
+                    If pp = 1 And kotaAZ = -1 Then
+                        kotaPrc = -1
                     ElseIf pp = 1 Then
                         ' Linear interpolation at iprc. For example, with vPOMmer 0, procenta 12,
-                        ' iprc 10, nach 5.0 and a level of 4.0, the result is 4.0 + 2*1.0/12 ≈
+                        ' iprc 10, kotaAZ 5.0 and a level of 4.0, the result is 4.0 + 2*1.0/12 ≈
                         ' 4.167.
-                        Costatek = prfvscas(25, icas) + ((procenta - iprc) * (nach - prfvscas(25, icas))) / (procenta - vPOMmer)
+                        kotaPrc = prfvscas(25, icas) + ((procenta - iprc) * (kotaAZ - prfvscas(25, icas))) / (procenta - vPOMmer)
                     Else
-                        Costatek = prfvscas(25, icas) + ((procenta - iprc) * (prfvscas(25, icas - 1) - prfvscas(25, icas))) / (procenta - vPOMmer)
+                        kotaPrc = prfvscas(25, icas) + ((procenta - iprc) * (prfvscas(25, icas - 1) - prfvscas(25, icas))) / (procenta - vPOMmer)
                     End If
-                    If Costatek <> -1 Then
+                    If kotaPrc <> -1 Then
                         If iprc = 10 Then
                             popisprc = grukP10
                         ElseIf iprc = 20 Then
@@ -154,7 +154,7 @@ ZmenaPravdep:
                         p(3, ikota) = popisprc
                         p(4, ikota) = prfvscas(2, icas)
                         p(5, ikota) = rkodymesicu(prfvscas(2, icas) - 1)
-                        p(6, ikota) = Format(Costatek, "0.000")
+                        p(6, ikota) = Format(kotaPrc, "0.000")
                         p(7, ikota) = ""
                     End If
 
@@ -182,8 +182,8 @@ ZmenaPravdep:
                 End If
                 vPOMmer = procenta
                 pp = pp + 1
-                char01 = prfvscas(0, icas)
-                NACHPOM = prfvscas(2, icas)
+                predchstanice = prfvscas(0, icas)
+                predchmesic = prfvscas(2, icas)
 
             End If
 
