@@ -25,7 +25,7 @@ Partial Public Class FrmMain
         Dim ipstart = 0
         Dim vyctrz
         Dim s = -1
-        Dim h
+        Dim toktext
         Dim vstup = New Object(7, -1) {}
         Dim iag, ip, iu, imp
         For iag = 0 To UBound(ftab, 2)
@@ -35,17 +35,17 @@ Partial Public Class FrmMain
                 'vyhledání profilu
                 If (prfjev(0, ip) = ftab(0, iag)) Then
                     vyctrz = 0
-                    h = ""
+                    toktext = ""
                     'vyhledání toku na profilu v seznamu toků
                     If Not UBound(utok, 1) = -1 Then
                         For iu = 0 To UBound(utok, 2)
                             If utok(2, iu) = prfjev(6, ip) Then
-                                h = utok(0, iu)
+                                toktext = utok(0, iu)
                                 Exit For
                             End If
                         Next
                     Else
-                        h = prfjev(3, ip)
+                        toktext = prfjev(3, ip)
                     End If
                     ' Writes 14 records per profile: months 0–11, then typobdR, then the average
                     ' as typobdL.
@@ -58,7 +58,7 @@ Partial Public Class FrmMain
                         End If
                         'vstupní pole pro generování výstupních dat
                         vstup(0, s) = grafFAG
-                        vstup(1, s) = h
+                        vstup(1, s) = toktext
                         If imp <= 11 Then
                             vstup(2, s) = typobdM(imp)
                         ElseIf imp = 12 Then
@@ -82,8 +82,8 @@ Partial Public Class FrmMain
                         vstup(7, s) = ""
                     Next
                     'generování výstupního pole
-                    If (h = "") Or Not IsNumeric(prfjev(8, ip)) Then
-                        logtext = zpracProgress(startproc, postupzpracovani, "! upozornění: k profilu " & prfjev(0, ip) & " nelze přiřadit id toku nebo není platný údaj o říčním kilometru, hodnota se v grafu nebude zobrazovat správně (název profilu: " & prfjev(2, ip) & ", id toku: " & h & ", km: " & prfjev(8, ip) & "), !", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
+                    If (toktext = "") Or Not IsNumeric(prfjev(8, ip)) Then
+                        logtext = zpracProgress(startproc, postupzpracovani, "! upozornění: k profilu " & prfjev(0, ip) & " nelze přiřadit id toku nebo není platný údaj o říčním kilometru, hodnota se v grafu nebude zobrazovat správně (název profilu: " & prfjev(2, ip) & ", id toku: " & toktext & ", km: " & prfjev(8, ip) & "), !", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
                         varovani = True
                     End If
                     ipstart = ip
