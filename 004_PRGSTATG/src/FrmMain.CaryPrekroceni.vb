@@ -4,7 +4,7 @@ Partial Public Class FrmMain
 Sub CaryPrekroceni(ovlivneni, obdobi, paramcpq)
     Dim pozadovany
     Dim odbQ
-    '--------------- Pèsouní vstupního pole
+    '--------------- Seřazení vstupního pole
     If ovlivneni = "O" And obdobi = "R" Then
         ' Each group (station, plus month or season) is sorted descending on the value column, so
         ' rank 1 is the largest value and percentages mean exceedance.
@@ -56,18 +56,18 @@ Sub CaryPrekroceni(ovlivneni, obdobi, paramcpq)
 
     Dim maxN
     Dim vahaV0, vahaV1, N
-    Dim in3, oddObd, odbN, paramH0, paramH1, paramPQ, prolasep, zp, predch
+    Dim ir, oddObd, odbN, paramH0, paramH1, paramPQ, iq, zp, predch
 
     Do While True
 
         Dim pocRadPQ As Object = 0
         Dim pocPrePQ As Object = 0
 
-        For in3 = j To UBound(prfvscas, 2)
+        For ir = j To UBound(prfvscas, 2)
             ' Group boundaries rely on the sort order set above.
-            If prfvscas(0, in3) <> prfvscas(0, j) Or (obdobi = "M" And prfvscas(2, in3) <> prfvscas(2, j)) Then Exit For
+            If prfvscas(0, ir) <> prfvscas(0, j) Or (obdobi = "M" And prfvscas(2, ir) <> prfvscas(2, j)) Then Exit For
             ' For seasons, only rows with column 2 inside typobdLod..typobdLdo count towards n.
-            If obdobi = "M" Or obdobi = "R" Or (obdobi = "L" And prfvscas(2, in3) >= typobdLod And prfvscas(2, in3) <= typobdLdo) Then pocPrePQ = pocPrePQ + 1
+            If obdobi = "M" Or obdobi = "R" Or (obdobi = "L" And prfvscas(2, ir) >= typobdLod And prfvscas(2, ir) <= typobdLdo) Then pocPrePQ = pocPrePQ + 1
             pocRadPQ = pocRadPQ + 1
         Next
 
@@ -79,15 +79,15 @@ Sub CaryPrekroceni(ovlivneni, obdobi, paramcpq)
             oddObd = typobdL
         End If
 
-        'MAXIMÁLNÍ POÈET N PODLE RADKY Q A P
+        'MAXIMÁLNÍ POČET N PODLE RADKY Q A P
         maxN = 5
         'percentily před polohou 1. pořadí nelze interpolovat, přeskočí se
         Do While (maxN * (pocPrePQ + 0.4) / 100) + 0.3 <= 1 : maxN = maxN + 5 : Loop
         odbN = 0
-            For in3 = 0 To pocRadPQ - 1
+            For ir = 0 To pocRadPQ - 1
 
                 'Radky Q P
-                If obdobi <> "L" Or (obdobi = "L" And prfvscas(2, j + in3) >= typobdLod And prfvscas(2, j + in3) <= typobdLdo) Then
+                If obdobi <> "L" Or (obdobi = "L" And prfvscas(2, j + ir) >= typobdLod And prfvscas(2, j + ir) <= typobdLdo) Then
 
                 odbN = odbN + 1
 
@@ -105,7 +105,7 @@ Sub CaryPrekroceni(ovlivneni, obdobi, paramcpq)
                     vahaV0 = ((odbN - 0.3) / (pocPrePQ + 0.4)) * 100
 
                     paramH0 = prfvscas(odbQ, predch)
-                    paramH1 = prfvscas(odbQ, j + in3)
+                    paramH1 = prfvscas(odbQ, j + ir)
                     ' Linear interpolation between ranks odbN - 1 and odbN. For the example above,
                     ' vahaV1 = 8.7 / 19.4 * 100 = 44.85, vahaV0 = 50, so paramPQ equals the value
                     ' at rank 10.
@@ -139,18 +139,18 @@ Sub CaryPrekroceni(ovlivneni, obdobi, paramcpq)
                         grafypqarr(7, j2) = grafypq(7, i2)  'PQ
                         'Pokud jsou meteoslm.
                         If ovlivneni = "N" And prfvscas(35, j) > -1 Then
-                            For prolasep = 0 To UBound(grafPQQarr)
-                                If IsNumeric(prfjevhlg(grafPQQarr(prolasep), prfvscas(35, j))) Then
+                            For iq = 0 To UBound(grafPQQarr)
+                                If IsNumeric(prfjevhlg(grafPQQarr(iq), prfvscas(35, j))) Then
                                     j2 = j2 + 1
                                     If j2 > UBound(grafypqarr, 2) Then ReDim Preserve grafypqarr(7, j2 + 1000)
                                     grafypqarr(0, j2) = grafPQ    'Q
                                     grafypqarr(1, j2) = prfvscas(0, j)  'clicislo
                                     grafypqarr(2, j2) = oddObd   'odd
-                                    grafypqarr(3, j2) = grukMQQarr(grafPQQarr(prolasep)) 'paramcislo
+                                    grafypqarr(3, j2) = grukMQQarr(grafPQQarr(iq)) 'paramcislo
                                     grafypqarr(4, j2) = Format(CDbl(maxN), "0.000")  'N
                                     grafypqarr(5, j2) = Math.Round(maxN, 3) & "%"  '%
-                                    grafypqarr(6, j2) = Format(CDbl(prfjevhlg(grafPQQarr(prolasep), prfvscas(35, j))), "0.000")  'PQ
-                                    grafypqarr(7, j2) = grukMQQarr(grafPQQarr(prolasep))  'PQ
+                                    grafypqarr(6, j2) = Format(CDbl(prfjevhlg(grafPQQarr(iq), prfvscas(35, j))), "0.000")  'PQ
+                                    grafypqarr(7, j2) = grukMQQarr(grafPQQarr(iq))  'PQ
                                 End If
                             Next
                         End If
@@ -174,7 +174,7 @@ Sub CaryPrekroceni(ovlivneni, obdobi, paramcpq)
                         maxN = 999
                     End If
                 End While
-                predch = j + in3
+                predch = j + ir
 
                 End If
             Next
