@@ -93,7 +93,7 @@ Partial Public Class FrmMain
                     radky(3, ik) = "MEDIAN"
                     radky(4, ik) = ""
                     radky(5, ik) = ""
-                    radky(6, ik) = Format(CDbl(hodnotaMedianu), "0.000")
+                    radky(6, ik) = Format(hodnotaMedianu, "0.000")
                     radky(7, ik) = "madián"
                 End If
 

@@ -151,7 +151,7 @@ Partial Public Class FrmMain ' hlavni formular
                     vystupgraf(5, j) = PomPoradi
                     vystupgraf(6, j) = poradi
                     If IsNumeric(prfcasj(radajz + 7, i)) Then
-                        vystupgraf(7, j) = Format(CDbl((prfcasj(radajz + 7, i))), "0.000") ' Práce s poli vs. regionální nastavení
+                        vystupgraf(7, j) = Format(CDbl(prfcasj(radajz + 7, i)), "0.000") ' Práce s poli vs. regionální nastavení
                     Else
                         vystupgraf(7, j) = ""
                     End If
