@@ -48,10 +48,10 @@ Partial Public Class FrmMain
                     End If
                 Next
             ElseIf typ = "HN" And IsNumeric(prfvscas(25, i)) Then
-                'VOLE Q
+                'KOTA hladiny
                 If k + 5 > UBound(grafarr, 2) Then ReDim Preserve grafarr(7, k + 1000)
-                ' The check just above makes room for Q plus up to four chemistry rows, so this
-                ' record needs no further resizing.
+                ' The check just above makes room for the level plus up to four characteristic
+                ' levels, so this record needs no further resizing.
                 k = k + 1
                 grafarr(0, k) = grafCHN
                 grafarr(1, k) = prfvscas(0, i)  'cislo stanice
@@ -59,12 +59,12 @@ Partial Public Class FrmMain
                 grafarr(3, k) = grukCHNarr(0)
                 grafarr(4, k) = cas
                 grafarr(5, k) = casRadek
-                grafarr(6, k) = Format(CDbl(prfvscas(25, i)), "0.000") 'Q
+                grafarr(6, k) = Format(CDbl(prfvscas(25, i)), "0.000") 'KOTA
                 grafarr(7, k) = ""
-                'NANO 3
+                'KOTA_AN
                 If Not prfvscas(43, i) = -1 Then
-                    ' A value of -1 in columns 40 to 43 means no measurement, and that chemistry
-                    ' row is skipped.
+                    ' A value of -1 in columns 40 to 43 means the characteristic level is not
+                    ' available, and that row is skipped.
                     k = k + 1
                     grafarr(0, k) = grafCHN
                     grafarr(1, k) = prfvscas(0, i)  'cislo stanice
@@ -72,10 +72,10 @@ Partial Public Class FrmMain
                     grafarr(3, k) = grukHNAN
                     grafarr(4, k) = cas
                     grafarr(5, k) = casRadek
-                    grafarr(6, k) = Format(CDbl(prfvscas(43, i)), "0.000") 'NANO 3
+                    grafarr(6, k) = Format(CDbl(prfvscas(43, i)), "0.000") 'KOTA_AN
                     grafarr(7, k) = ""
                 End If
-                'AMON
+                'KOTA_AO
                 If Not prfvscas(42, i) = -1 Then
                     k = k + 1
                     grafarr(0, k) = grafCHN
@@ -84,10 +84,10 @@ Partial Public Class FrmMain
                     grafarr(3, k) = grukHNAO
                     grafarr(4, k) = cas
                     grafarr(5, k) = casRadek
-                    grafarr(6, k) = Format(CDbl(prfvscas(42, i)), "0.000") 'NH4+
+                    grafarr(6, k) = Format(CDbl(prfvscas(42, i)), "0.000") 'KOTA_AO
                     grafarr(7, k) = ""
                 End If
-                'DUSICNANY
+                'KOTA_AZ
                 If Not prfvscas(41, i) = -1 Then
                     k = k + 1
                     grafarr(0, k) = grafCHN
@@ -96,10 +96,10 @@ Partial Public Class FrmMain
                     grafarr(3, k) = grukHNAZ
                     grafarr(4, k) = cas
                     grafarr(5, k) = casRadek
-                    grafarr(6, k) = Format(CDbl(prfvscas(41, i)), "0.000")  'NO3-
+                    grafarr(6, k) = Format(CDbl(prfvscas(41, i)), "0.000")  'KOTA_AZ
                     grafarr(7, k) = ""
                 End If
-                'SIRICNANY
+                'KOTA_AS
                 If Not prfvscas(40, i) = -1 Then
                     k = k + 1
                     grafarr(0, k) = grafCHN
@@ -108,7 +108,7 @@ Partial Public Class FrmMain
                     grafarr(3, k) = grukHNAS
                     grafarr(4, k) = cas
                     grafarr(5, k) = casRadek
-                    grafarr(6, k) = Format(CDbl(prfvscas(40, i)), "0.000") 'S04(2-)
+                    grafarr(6, k) = Format(CDbl(prfvscas(40, i)), "0.000") 'KOTA_AS
                     grafarr(7, k) = ""
                 End If
             End If
