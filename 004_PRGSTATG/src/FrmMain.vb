@@ -55,7 +55,7 @@ Partial Public Class FrmMain
     Dim souborjevpoz(3)         'soubor s naměřenými datami okr.a krég.objektů
     Dim souborjevzdr(3)         'soubor s naměřenými datami zdrojů kolektorů
     Dim souborzdrpoz(3)         'soubor s naměřenými datami zdrojů kolektorů
-    Dim souborutok(3)           'soubor s kulně vyjádřenými úroveň útoků
+    Dim souborutok(3)           'soubor s úseky toků
     Dim soubornachar(3)         'soubor s napočtenými charakteristikami naměřených dat
     Dim soubornavypar(3)        'soubor s napočtenými vymezovacími parametry
     Dim soubornazana(3)         'soubor s nastavením analýz
@@ -66,7 +66,7 @@ Partial Public Class FrmMain
     Dim souborpozcas(3)         'soubor s pozorovanými datami a časovými úseky
     Dim souborgrafprf(3)        'soubor s grafy pro profily vodních prvků
     Dim souborgrafprfudat(3)    'soubor s grafy pro profily vodních prvků unBOXového formátu dat
-    Dim souborgraftok(3)        'soubor s grafy pro úroveň útoků
+    Dim souborgraftok(3)        'soubor s grafy podélných profilů
     Dim souborstatprf(3)        'soubor se statistikami podle profilů vodních prvků
     Dim souborqekolpoz(3)       'soubor s Q ekologicky vyvážené řeky dle pořadových stanic
     Dim souborqekoldat(3)       'soubor s Q ekologicky vyvážené řeky dle dat
@@ -81,7 +81,7 @@ Partial Public Class FrmMain
     Dim souborukjak(3)          'soubor s ukazateli jakosti vod z ČHMÚ
     Dim souborprfcasj(3)        'soubor s profily vodních stavů a časovými úseky pro vzorky jakosti
     Dim souborgrafjprf(3)       'soubor s grafy pro profily vodních prvků jakosti
-    Dim souborgrafjtok(3)       'soubor s grafy pro úroveň útoků pro jakost
+    Dim souborgrafjtok(3)       'soubor s grafy podélných profilů jakosti
     Dim souborjakpoz(3)         'soubor s pozorovanými ukazateli a vzorky jakosti
     Dim souborjaklimit(3)       'soubor s limity jakosti vod
     Dim souborstatjprf(3)       'soubor se statistikami podle profilů vodních prvků pro jakost
@@ -97,7 +97,7 @@ Partial Public Class FrmMain
     ''' must be ReDim'd before anything is written to them.
     ''' </summary>
     Dim prfjev(-1, -1)                  'profily vodních prvků
-    Dim utok(-1, -1)                    'úroveň útoků na prvky
+    Dim utok(-1, -1)                    'úseky toků
     Dim nachar(-1, -1)                  'napočtené charakteristiky
     Dim nazana(-1, -1)                  'napočtená vymezovací čísla a hodnoty
     ''' <summary>
@@ -123,7 +123,7 @@ Partial Public Class FrmMain
     Dim prfjevag(-1, -1)                'tabulka profilů v rozlišení agregací
     Dim prfjevhlg(-1, -1)               'úplné tabulka profilů v rozlišení agregací
     Dim pozdat(-1, -1)                  'tabulka pozorovaných hodnot
-    Dim grafypq(-1, -1)                 'tabulka vstupních hodnot pro grafy Y versus Q+X(čas) a úrovně útoků
+    Dim grafypq(-1, -1)                 'tabulka vstupních hodnot pro grafy Y versus Q+X(čas)
     Dim grafprfudat(-1, -1)             'tabulka vstupních hodnot pro grafy profilů v unBOXovém formátu dat
     Dim stats(-1, -1)                   'tabulka statistik
     Dim ukjak(-1, -1)                   'tabulka ukazatelů jakosti vod
@@ -131,7 +131,7 @@ Partial Public Class FrmMain
     Dim jaklimit(-1, -1)                'tabulka limitů jakosti vod
     Dim prfcasj(-1, -1)                 'tabulka profilů vodních stavů a časových úseků pro jakost
     Dim grafyjprf(-1, -1)               'tabulka vstupních hodnot pro grafy Y versus X(čas) profilů jakosti
-    Dim grafyjtok(-1, -1)               'tabulka vstupních hodnot pro grafy Y versus X(čas) úrovně útoků jakosti
+    Dim grafyjtok(-1, -1)               'tabulka vstupních hodnot pro grafy podélných profilů jakosti
     Dim radajak(-1, -1)                 'tabulka výsledku radového doplnění limitů jakosti vod
 
     'proměnné s nastavením zpracování
@@ -176,7 +176,7 @@ Partial Public Class FrmMain
     Dim prmVPA                      'primární omezující využití pásma
     Dim typobdL                     'typická období - letní
     ''' <summary>
-    ''' Thirteen bounds would be 12; here the upper bound 11 gives twelve slots, 0 to 11.
+    ''' The upper bound 11 gives twelve slots, 0 to 11.
     ''' </summary>
     Dim typobdM(11)                 'typická období - období měsíců + nAoN
     Dim typobdLod                   'typická období - letní od
