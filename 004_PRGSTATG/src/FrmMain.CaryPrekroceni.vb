@@ -137,7 +137,7 @@ Sub CaryPrekroceni(ovlivneni, obdobi, paramcpq)
                         grafypqarr(5, j2) = grafypq(5, i2)  '%
                         grafypqarr(6, j2) = Format(CDbl(grafypq(6, i2)), "0.000")  'PQ
                         grafypqarr(7, j2) = grafypq(7, i2)  'PQ
-                        'Pokud jsou meteoslm.
+                        'Pokud má profil hydrologické údaje (prfjevhlg).
                         If ovlivneni = "N" And prfvscas(35, j) > -1 Then
                             For iq = 0 To UBound(grafPQQarr)
                                 If IsNumeric(prfjevhlg(grafPQQarr(iq), prfvscas(35, j))) Then
