@@ -50,13 +50,13 @@ Partial Public Class FrmMain
     ''' Each file array in this block is declared with upper bound 3. VB bounds are inclusive, so
     ''' every one holds four slots, indices 0 to 3.
     ''' </summary>
-    Dim souborprfjevhlg(3)      'soubor s profily vodních prvků
+    Dim souborprfjevhlg(3)      'soubor s hydrologickými údaji profilů
     Dim souborpozdat(3)         'soubor s naměřenými datami
     Dim souborjevpoz(3)         'soubor s naměřenými datami okr.a krég.objektů
     Dim souborjevzdr(3)         'soubor s naměřenými datami zdrojů kolektorů
     Dim souborzdrpoz(3)         'soubor s naměřenými datami zdrojů kolektorů
     Dim souborutok(3)           'soubor s úseky toků
-    Dim soubornachar(3)         'soubor s napočtenými charakteristikami naměřených dat
+    Dim soubornachar(3)         'soubor s charakteristikami nádrží
     Dim soubornavypar(3)        'soubor s napočtenými vymezovacími parametry
     Dim soubornazana(3)         'soubor s nastavením analýz
     Dim soubornastna(3)         'soubor s nastavením stanovení
@@ -121,7 +121,7 @@ Partial Public Class FrmMain
     Dim qovlwprfvs(-1, -1)              'tabulka ovlivnění odtoku v závislosti na singlovém zimním PVS
     Dim nadrz(-1, -1)                   'tabulka údajů nádrží + neovlivněnost
     Dim prfjevag(-1, -1)                'tabulka profilů v rozlišení agregací
-    Dim prfjevhlg(-1, -1)               'úplné tabulka profilů v rozlišení agregací
+    Dim prfjevhlg(-1, -1)               'tabulka hydrologických údajů profilů
     Dim pozdat(-1, -1)                  'tabulka pozorovaných hodnot
     Dim grafypq(-1, -1)                 'tabulka vstupních hodnot pro grafy Y versus Q+X(čas)
     Dim grafprfudat(-1, -1)             'tabulka vstupních hodnot pro grafy profilů v unBOXovém formátu dat
