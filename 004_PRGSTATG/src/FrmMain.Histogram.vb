@@ -33,9 +33,9 @@ Partial Public Class FrmMain
         End If
 
         For indexm = 0 To UBound(prfvscas, 2)
-            ' Each point is processed once, at its first row. zpracovanybod holds the last point done.
-            ' Rows flagged other than "N" in column 33, or with a non-numeric value, cannot start
-            ' a point.
+            ' Each point is processed once, at its first row. zpracovanybod holds the last point
+            ' done. Rows flagged other than "N" in column 33, or with a non-numeric value, cannot
+            ' start a point.
             If zpracovanybod <> prfvscas(0, indexm) And prfvscas(33, indexm) = "N" And IsNumeric(prfvscas(indexsloupce, indexm)) Then
                 poctetnost = 0
                 ' Counts the run of consecutive rows with this point code. It is at least 1, so
