@@ -1,3 +1,4 @@
+Imports DLLTOOLS.ClassConstants
 Imports DLLTOOLS.ClassMath
 Imports DLLTOOLS.ClassArrays
 Imports DLLTOOLS.ClassIO

@@ -1,6 +1,7 @@
 Option Explicit On
 
 Imports DLLTOOLS.ClassIO
+Imports DLLTOOLS.ClassBasicFunctions
 Imports DLLTOOLS.ClassMath
 Imports DLLTOOLS.ClassArrays
 Imports System.Math
